@@ -1,0 +1,55 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoRemoveUnusedParts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PartsMenu3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DoRemoveUnusedParts3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoRemoveUnusedParts2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoToolRemoveUnusedParts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoToolRemoveEmptyNets As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoInputOutputFormatList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoResetTabs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoListSingleNodeNets As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBListSingleNodeNets As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoCheckForShorts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBCheckForShorts As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoDisplayErrorsDetailed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoDisplayErrorsSimple As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBToolRemoveUnusedParts As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TBToolRemoveEmptyNets As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoViewToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoViewToolbarOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoViewToolbarTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBDisplayErrors2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoDisplayErrors2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoStats As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoCompareNetlists As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoResetDefaults As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSortOutput As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBSortOutput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoAutoDetectFileFormat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBToolSort As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoToolSort As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBAutoDetectFileFormat As System.Windows.Forms.ToolStripButton
+    Friend WithEvents C1 As DataGridViewTextBoxColumn
+    Friend WithEvents C2 As DataGridViewTextBoxColumn
+    Friend WithEvents C3 As DataGridViewTextBoxColumn
+    Friend WithEvents C4 As DataGridViewTextBoxColumn
+    Friend WithEvents C5 As DataGridViewTextBoxColumn
+    Friend WithEvents C6 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn1 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,53 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DoNetlist1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoNetlist2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBCompareNetlists As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents TBNetlist1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBNetlist2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TBClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBCompare As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoCompare As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator23 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoImportCSVFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator24 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoExportCSVFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoClearAllIC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoIllegalCharacters As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBIllegalCharacters As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CMDtxt As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripSeparator25 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoRunScript As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoMenu3CopyTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3MoveTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBFind As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator28 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoMenuCopyTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenuMoveTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoCopyMenuPartTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoCopyMenuPkgTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoCopyMenuLibTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMoveMenuPartTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMoveMenuPkgTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMoveMenuLibTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3CopyPart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3CopyPkg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3CopyLib As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3MovePart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3MovePkg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3MoveLib As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu3Sep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoMenu3AutoGenXref As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3GenXrefPart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3GenXrefPkg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3GenXrefLib As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMenu3GenXrefVal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents XrefMenu As ContextMenuStrip
+End Class
