@@ -30,6 +30,7 @@ Public Class Functions
     Public Sub New()
         Vendor = "DalvoLia - AsPacker"
         Tool = "Wirelist Translator"
+        KeyStates.Start()
 
         Quote = Chr(&H22)
         Hyphen = Chr(&H2D)
@@ -55,7 +56,15 @@ Public Class Functions
         Pound = Chr(&H23)
         Tilda = Chr(&H7E)
     End Sub
-    Public Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Long) As Integer
+    ''' <summary>
+    ''' Answers as the Windows call did, from the keys that KeyStates has seen go down and not yet up
+    ''' in this program's message loop: the high bits set while the key is held.
+    ''' </summary>
+    Public Function GetKeyState(ByVal nVirtKey As Long) As Integer
+        KeyStates.Start()
+        If KeyStates.IsDown(CInt(nVirtKey)) Then Return &HFFFF8000
+        Return 0
+    End Function
     Public Const VK_TAB As Integer = &H9
     Public Const VK_CR As Integer = &HD
     Public Const VK_Shift As Integer = &H10
@@ -84,7 +93,7 @@ Public Class Functions
         If Indx < 0 Or Indx >= UBound(Aray) Then Return ""
         Return Aray(Indx)
     End Function
-    Public Function SplitString(ByVal InString As String, ByVal Delim As String) As Integer
+    Public Function SplitString(ByVal InString As String, Optional ByVal Delim As String = " ") As Integer
         If Delim = "" Then Delim = " "
 
         Dim i As Integer = 0
@@ -289,7 +298,7 @@ Public Class Functions
         myCount -= tl.Split(cClose).Length - 1
         Return myCount
     End Function
-    Public Function ReadLine(ByVal obr As System.IO.StreamReader, ByRef LineNo As Integer, ByVal Trm As Boolean, ByVal ConvertTabs As Boolean) As String
+    Public Function ReadLine(ByVal obr As System.IO.StreamReader, ByRef LineNo As Integer, Optional ByVal Trm As Boolean = True, Optional ByVal ConvertTabs As Boolean = False) As String
         Dim tl As String = obr.ReadLine
         If Trm Then tl = Trim(tl)
         If ConvertTabs Then tl = tl.Replace(vbTab, " ")

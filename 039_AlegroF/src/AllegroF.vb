@@ -2,7 +2,6 @@ Imports System.IO
 Imports WTFunctions
 Imports DBArrays
 Imports System.Math
-Imports System.String
 
 Public Class AllegroF
     Private WTF As Functions

@@ -115,7 +115,7 @@ Partial Public Class DBArrays
         With InXref(n)
             For i As Integer = 0 To UBound(.AltPin) - 1
                 If .AltPin(i).AltPin <> "" Then
-                    tap(UBound(tap)).d = .AltPin(i).d
+                    tap(UBound(tap)).Pin = .AltPin(i).Pin
                     tap(UBound(tap)).AltPin = .AltPin(i).AltPin
                     ReDim Preserve tap(UBound(tap) + 1)
                 End If
@@ -129,7 +129,7 @@ Partial Public Class DBArrays
         With InXref(n)
             For i As Integer = 0 To UBound(.AltPinName) - 1
                 If .AltPinName(i).AltPin <> "" Then
-                    tap(UBound(tap)).d = .AltPinName(i).d
+                    tap(UBound(tap)).Pin = .AltPinName(i).Pin
                     tap(UBound(tap)).AltPin = .AltPinName(i).AltPin
                     ReDim Preserve tap(UBound(tap) + 1)
                 End If

@@ -24,7 +24,7 @@ Partial Public Class DBArrays
     Dim MyIndex As Integer = 0
 
     ' When the next entry belongs to another net, the count is 0 for a blank node and 1 otherwise.
-    If ARA(Start).b <> ARA(Start + 1).b Then
+    If ARA(Start).Net <> ARA(Start + 1).Net Then
       If ARA(Start).Pin = "" And ARA(Start).Component = "" Then
         MyIndex = Start
       Else
@@ -32,7 +32,7 @@ Partial Public Class DBArrays
       End If
     Else
       For MyIndex = Start To UBound(ARA) - 1
-        If ARA(MyIndex).b <> net Then
+        If ARA(MyIndex).Net <> net Then
           ' Counts the run of entries named net, starting at Start. A run reaching the end of the
           ' loop leaves MyIndex at UBound, so the count is UBound - Start.
           Counter = MyIndex - Start
@@ -61,7 +61,7 @@ Partial Public Class DBArrays
 
     For Counter = 0 To UBound(Parts) - 1
       If Len(Parts(Counter).Component) > CL Then CL = Len(Parts(Counter).Component)
-      If Len(Parts(Counter).a) > PrtL Then PrtL = Len(Parts(Counter).a)
+      If Len(Parts(Counter).Part) > PrtL Then PrtL = Len(Parts(Counter).Part)
       If Len(Parts(Counter).Package) > PkgL Then PkgL = Len(Parts(Counter).Package)
       If Len(Parts(Counter).Library) > LibL Then LibL = Len(Parts(Counter).Library)
       If Len(Parts(Counter).Value) > ValL Then ValL = Len(Parts(Counter).Value)
@@ -81,7 +81,7 @@ Partial Public Class DBArrays
 
     ' PinL covers both Pin and AltPin, so one column width fits either.
     For Counter = 0 To UBound(Nets) - 1
-      If Len(Nets(Counter).b) > NetL Then NetL = Len(Nets(Counter).b)
+      If Len(Nets(Counter).Net) > NetL Then NetL = Len(Nets(Counter).Net)
       If Len(Nets(Counter).Component) > CL Then CL = Len(Nets(Counter).Component)
       If Len(Nets(Counter).Pin) > PinL Then PinL = Len(Nets(Counter).Pin)
       If Len(Nets(Counter).AltPin) > PinL Then PinL = Len(Nets(Counter).AltPin)
@@ -164,7 +164,7 @@ Partial Public Class DBArrays
     For MyIndex = 0 To UBound(Nets) - 1
       ' Matches on either Pin or AltPin and returns the first hit, or "" when none is found.
       If Nets(MyIndex).Component = Comp And (Nets(MyIndex).Pin = Pin Or Nets(MyIndex).AltPin = Pin) Then
-        GetNetName = Nets(MyIndex).b
+        GetNetName = Nets(MyIndex).Net
         Exit For
       End If
     Next MyIndex
@@ -223,7 +223,7 @@ Partial Public Class DBArrays
     Dim MyIndex As Integer
     For MyIndex = 0 To UBound(Nets) - 1
       ' Only Pin is compared, not AltPin, and comparisons are case-sensitive.
-      If Nets(MyIndex).b = Net And Nets(MyIndex).Component = Comp And Nets(MyIndex).Pin = Pin Then _
+      If Nets(MyIndex).Net = Net And Nets(MyIndex).Component = Comp And Nets(MyIndex).Pin = Pin Then _
         Return True
     Next MyIndex
     Return False
@@ -271,7 +271,7 @@ Partial Public Class DBArrays
         Tsort = Tsort.Substring(NewStr, 8)
         Comp = .CompType & Tsort
         If Base Then
-          t.Rows.Add(.Component, .CompType, .a, .Package, .Library, .Value, .XRefID, Comp)
+          t.Rows.Add(.Component, .CompType, .Part, .Package, .Library, .Value, .XRefID, Comp)
         Else
           ' The row takes XPart, XPkg and XLib as they stand after this call.
           GetXrefFromEDWin(.XRefID, .Value, .CompType)
@@ -288,7 +288,7 @@ Partial Public Class DBArrays
       Index = UBound(SortedParts)
       SortedParts(Index).Component = Drv.Item("Comp")
       SortedParts(Index).CompType = Drv.Item("CompType").ToString
-      SortedParts(Index).a = Drv.Item("Part").ToString
+      SortedParts(Index).Part = Drv.Item("Part").ToString
       SortedParts(Index).Package = Drv.Item("Pkg").ToString
       SortedParts(Index).Library = Drv.Item("Lib").ToString
       SortedParts(Index).Value = Drv.Item("Val").ToString
@@ -346,7 +346,7 @@ Partial Public Class DBArrays
         Pin = ""
       End If
 skipadd:
-      t.Rows.Add(ARA(MyIndex).b, ARA(MyIndex).Component, ARA(MyIndex).Pin, ARA(MyIndex).AltPin, ARA(MyIndex).PinName, _
+      t.Rows.Add(ARA(MyIndex).Net, ARA(MyIndex).Component, ARA(MyIndex).Pin, ARA(MyIndex).AltPin, ARA(MyIndex).PinName, _
                  ARA(MyIndex).AltPinName, Pin, Comp, ARA(MyIndex).tag)
     Next MyIndex
     DV = New DataView(t)
@@ -354,7 +354,7 @@ skipadd:
     ReDim SortedNets(0)
     For Each Drv In DV
       Index = UBound(SortedNets)
-      SortedNets(Index).b = Drv.Item("Net").ToString
+      SortedNets(Index).Net = Drv.Item("Net").ToString
       SortedNets(Index).Component = Drv.Item("Comp").ToString
       SortedNets(Index).Pin = Drv.Item("Pin").ToString
       SortedNets(Index).AltPin = Drv.Item("AltPin").ToString
@@ -379,23 +379,23 @@ skipadd:
 
     ReDim SortedNets(0)
     For rcd = 0 To UBound(Nets) - 1
-      If LastNet <> Nets(rcd).b And LastNet <> "" Then
-        LastNet = Nets(rcd).b
+      If LastNet <> Nets(rcd).Net And LastNet <> "" Then
+        LastNet = Nets(rcd).Net
         ' On a name change, every later entry with the new name is pulled in and its name blanked,
         ' so the outer loop does not copy it twice.
         For RCD2 = rcd To UBound(Nets) - 1
-          If Nets(RCD2).b = LastNet And Nets(RCD2).b <> "" Then
+          If Nets(RCD2).Net = LastNet And Nets(RCD2).Net <> "" Then
             SortedNets(UBound(SortedNets)) = Nets(RCD2)
             ReDim Preserve SortedNets(UBound(SortedNets) + 1)
-            Nets(RCD2).b = ""
+            Nets(RCD2).Net = ""
           End If
         Next RCD2
       Else
-        If Nets(rcd).b <> "" Then
+        If Nets(rcd).Net <> "" Then
           SortedNets(UBound(SortedNets)) = Nets(rcd)
           ReDim Preserve SortedNets(UBound(SortedNets) + 1)
         End If
-        If LastNet = "" Then LastNet = Nets(rcd).b
+        If LastNet = "" Then LastNet = Nets(rcd).Net
       End If
     Next rcd
     ' Writes the regrouped entries over the front of Nets.

@@ -173,7 +173,7 @@ namespace PADS_PCBF
 					else
 					{
 						Extended = Extended + ARAN[i].Component + "." + obl + " ";
-						DBA.CheckCP(ARAN[i].Component, obl, i, x, Extended, ref NetErrors2, ref ARAN);
+						DBA.CheckCP(ARAN[i].Component, obl, i, x, ref Extended, ref NetErrors2, ref ARAN);
 						NetLen++;
 						if (NetLen == 8)
 						{

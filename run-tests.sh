@@ -1,0 +1,18 @@
+#!/bin/bash
+# Builds every part and runs the tests under Mono (in Xvfb when there is no display).
+set -eo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+dotnet build WireListTranslator.slnx -nologo -v q
+RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+RUN=(mono "$RUNNER" tests/bin/Debug/WireListTranslator.Tests.dll -xml tests/bin/TestResults.xml -parallel none)
+set +e
+if [ -z "$DISPLAY" ]; then xvfb-run -a -s "-screen 0 1280x1024x24" "${RUN[@]}"; else "${RUN[@]}"; fi
+rc=$?
+set -e
+python3 - <<'PY'
+import xml.etree.ElementTree as ET
+a = ET.parse('tests/bin/TestResults.xml').getroot().find('assembly')
+print(f"{int(a.get('passed'))} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed, {a.get('skipped')} skipped")
+PY
+exit $rc
