@@ -1,0 +1,2 @@
+Public Class CadlusF
+End Class

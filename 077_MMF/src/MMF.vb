@@ -1,0 +1,2 @@
+Public Class MMF
+End Class

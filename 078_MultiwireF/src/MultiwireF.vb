@@ -1,0 +1,2 @@
+Public Class MultiwireF
+End Class

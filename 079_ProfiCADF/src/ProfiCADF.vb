@@ -1,0 +1,2 @@
+Public Class ProfiCADF
+End Class

@@ -1,0 +1,2 @@
+Public Class PulsonixF
+End Class

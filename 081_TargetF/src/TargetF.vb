@@ -1,0 +1,2 @@
+Public Class TargetF
+End Class

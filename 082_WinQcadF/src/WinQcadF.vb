@@ -1,0 +1,2 @@
+Public Class WinQcadF
+End Class

@@ -1,0 +1,2 @@
+Public Class WorkviewF
+End Class
