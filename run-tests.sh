@@ -2,7 +2,6 @@
 # Builds every part and runs the tests under Mono (in Xvfb when there is no display).
 set -eo pipefail
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
 dotnet build WireListTranslator.slnx -nologo -v q
 RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 RUN=(mono "$RUNNER" tests/bin/Debug/WireListTranslator.Tests.dll -xml tests/bin/TestResults.xml -parallel none)

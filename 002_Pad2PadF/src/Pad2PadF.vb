@@ -89,7 +89,7 @@ Public Class Pad2PadF
                     Comma = False
 
                 If EmptyNets = True Then
-                    DBA.AddToET("EN", LineNo, 1, "N", "", DBA.Nets(i).Net, ET, "I")
+                    DBA.AddToET("EN", LineNo, 1, "N", "", ARAN(i).Net, ET, "I")
                     EmptyNets = False
                 End If
 
@@ -100,7 +100,7 @@ Public Class Pad2PadF
             If ARAN(j).Component = "" Then Netnm = "" Else Netnm = ARAN(j).Component & "."
 
             NetLine = NetLine & Netnm & NtCnct & ";"
-            DBA.CheckCP(Netnm, NtCnct, i, LineNo + 1, NetLine, ET, ARAN)
+            DBA.CheckCP(ARAN(j).Component, NtCnct, i, LineNo + 1, NetLine, ET, ARAN)
 
         Next
         NetErrors = NetErrors & ET
@@ -211,7 +211,7 @@ Public Class Pad2PadF
             needs = DBA.NeedsPunctuation(lno, needs)
         Loop
 
-        If HasComa And HasColonPeriods Then GetFileType = "Standatd"
+        If HasComa And HasColonPeriods Then GetFileType = "Standard"
         If bln <> 0 Then
             ln = bln
             DBA.PunctuationErr = err

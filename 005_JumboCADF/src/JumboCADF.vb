@@ -66,7 +66,7 @@ Public Class JumboCADF
         For i = 0 To UBound(ARAP) - 1
 
             If DBA.DSO Then
-                DBA.XPkg = ARAP(i).Package
+                DBA.XPart = ARAP(i).Part
                 DBA.XLib = ARAP(i).Library
             Else
                 DBA.GetXrefFromEDWin(ARAP(i).XRefID, ARAP(i).Value, ARAP(i).CompType)

@@ -54,7 +54,7 @@ Public Class IntergraphF
         ' The writer is closed before SaveEnd receives the path, so all lines are flushed by then.
         objw.Close()
         objw.Dispose()
-        Call DBA.SaveEnd(True, enp, Hdr, True, ProjectNum, ProjectMod, NetEr, NetHdr, NetErrors, WireListFile, filn, True)
+        Call DBA.SaveEnd(ComErr, PartHdr, PartErrors, True, ProjectNum, ProjectMod, NetEr, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef PartErrors As String, ByRef ARAP() As DBArrays.DBArrays.Part) As Boolean
         Dim s As String = "" 'For storing a component string.
@@ -232,7 +232,7 @@ NextNet:
         End If
         obr.Close()
         obr.Dispose()
-        Call DBA.LoadEnd(True, Hdr, ProjectNum, True, ProjectMod, "", ComponentHdr, ValNeeded, "", NetwHdr, NetHdr, NetErrors, NetwEnd, EndHdr, EndErrors, 0,
+        Call DBA.LoadEnd(True, Header, HeaderErrors, ComponentHdr, PartHdr, PartErrors, True, ValNeeded, "", NetwHdr, NetHdr, NetErrors, NetwEnd, EndHdr, EndErrors, 0,
                          "", 0, "", WireListFile, filn, True)
 
     End Sub

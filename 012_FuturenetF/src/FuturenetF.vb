@@ -52,19 +52,19 @@ Public Class FuturenetF
                 ' PIN lines can refer to "(SYM" numbers.
                 If DBA.DSO Then
                     PartsWritten = WriteNetParts(bw, LineNo, PartErrors, DBA.SortedParts)
-                    NetsWritten = WriteNetNets(bw, LineNo, PartErrors, DBA.SortedParts, DBA.SortedNets)
+                    NetsWritten = WriteNetNets(bw, LineNo, NetErrors, DBA.SortedParts, DBA.SortedNets)
                 Else
                     PartsWritten = WriteNetParts(bw, LineNo, PartErrors, DBA.Parts)
-                    NetsWritten = WriteNetNets(bw, LineNo, PartErrors, DBA.Parts, DBA.Nets)
+                    NetsWritten = WriteNetNets(bw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
                 End If
-            Case "PinlistPinName", "PinlistPinNumber"
+            Case Else
                 WritePinHeader(bw, LineNo, filn)
                 ' The pinlist format has no separate parts section, so parts count as written.
                 PartsWritten = True
                 If DBA.DSO Then
-                    NetsWritten = WritePinNets(bw, LineNo, PartErrors, DBA.SortedParts)
+                    NetsWritten = WritePinNets(bw, LineNo, NetErrors, DBA.SortedParts)
                 Else
-                    NetsWritten = WritePinNets(bw, LineNo, PartErrors, DBA.Parts)
+                    NetsWritten = WritePinNets(bw, LineNo, NetErrors, DBA.Parts)
                 End If
         End Select
 
@@ -138,7 +138,7 @@ Public Class FuturenetF
                 DBA.ChkOutVal("NET", lne2, LineNo, True, "N", tl, lne1)
                 DBA.ChkOutVal("PIN", np, LineNo, True, "N", tl, lne1)
 
-                If DBA.SubOutFileFormat = "PinNumber" And IsNumeric(np) = False Then
+                If DBA.SubOutFileFormat = "PinlistPinNumber" And IsNumeric(np) = False Then
                     DBA.AddToET("PINNN", LineNo, True, "N", tl, np, lne1, "E")
                 End If
 
@@ -218,7 +218,7 @@ Public Class FuturenetF
                 EmptyErr = False
                 WTF.WriteLine(obw, LineNo, tl)
 
-                If DBA.SubOutFileFormat = "NetNumber" Then
+                If DBA.SubOutFileFormat = "NetlistPinNumber" Then
                     If IsNumeric(pin) = False Then
                         DBA.AddToET("PINNN", LineNo, True, "N", tl, pin, en, "E")
                     End If
@@ -296,7 +296,7 @@ GoNext:
             WTF.WriteLine(obw, LineNo, tl)
 
             For y = 0 To UBound(DBA.Nets) - 1
-                If DBA.Nets(y).Component = DBA.Parts(ERC).Component Then
+                If DBA.Nets(y).Component = ARAP(ERC).Component Then
                     If DBA.Nets(y).AltPin <> "" Then
                         plns.Add(WTF.PadLeft(DBA.Nets(y).AltPin, 8))
                     ElseIf DBA.Nets(y).Pin <> "" Then
@@ -370,10 +370,10 @@ GoNext:
                     Case "NetlistPinName", "NetlistPinNumber"
                         ReadNetHeader(br, ln, t1)
                         PartsRead = ReadNetParts(br, ln, PartErrors, t1)
-                        NetsRead = ReadNetNets(br, ln, PartErrors, t1)
+                        NetsRead = ReadNetNets(br, ln, NetErrors, t1)
                     Case "PinlistPinName", "PinlistPinNumber"
                         ReadPinHeader(br, ln, t1)
-                        NetsRead = ReadPinNets(br, ln, PartErrors, t1)
+                        NetsRead = ReadPinNets(br, ln, NetErrors, t1)
                         PartsRead = NetsRead
                 End Select
 GoNext:

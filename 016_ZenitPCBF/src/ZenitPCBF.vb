@@ -462,7 +462,7 @@ REND:
             val = WTF.Aray(1)
             xp = WTF.Aray(2)
 
-            DBA.AddComponent(cmp, False, "", True, val, False, "", False, xp, LineNo, tl, True, ERR)
+            DBA.AddComponent(cmp, True, val, False, "", False, "", False, xp, LineNo, tl, True, ERR)
         End While
         DBA.AddToET("EOFE", LineNo, True, "C", tl, "", ERR, "C")
 REND:

@@ -144,7 +144,7 @@ Public Class AccelF
                 Call DBA.ChkOutVal("PIN", Pin, LineNo, True, "N", atl, t2)
                 ' The last node of a net also closes its "(net". Reading I + 1 stays in range
                 ' because the loop stops one short of UBound.
-                If (DBA.Nets(I + 1).Net <> LastNet) Then atl = atl & ")"
+                If (ARAN(I + 1).Net <> LastNet) Then atl = atl & ")"
             End If
             ' The final entry adds one more ")" to close the "(netlist" opened in SaveWireList.
             If (I + 1 = UBound(DBA.Nets, 1)) Then atl = atl & ")"

@@ -49,23 +49,19 @@ Public Class BoardMakerF
                 Else
                     DBA.GetXrefFromEDWin(.XRefID, .Value, .CompType)
                 End If
-                ' DBA.XPkg and DBA.XLib are read after either branch. The library falls back to
-                ' the part value, then to the BoardMaker default.
+                ' DBA.XPkg is read after either branch. The value falls back to the BoardMaker
+                ' default.
                 If DBA.XPkg = "" Then
                     PkgStr = DBA.GetDefault("BoardMaker", "Pkg")
                 Else
                     PkgStr = DBA.XPkg
                 End If
-                If DBA.XLib = "" Then
-                    If .Value = "" Then
-                        LibStr = DBA.GetDefault("BoardMaker", "Val")
-                    Else
-                        LibStr = .Value
-                    End If
+                If .Value = "" Then
+                    LibStr = DBA.GetDefault("BoardMaker", "Val")
                 Else
-                    LibStr = DBA.XLib
+                    LibStr = .Value
                 End If
-                ' A part U1 with package DIP14 and library 7400 gives "[U1,DIP14,7400]".
+                ' A part U1 with package DIP14 and value 7400 gives "[U1,DIP14,7400]".
                 ' GetFileType and ReadParts expect this three-field bracketed form.
                 pl = "[" & .Component & "," & PkgStr & "," & LibStr & "]"
                 DBA.ChkOutVal("C", .Component, LineNo, True, "C", pl, ScopeStr)

@@ -172,7 +172,7 @@ NX:
         tl = "" : Dim err As String = "" : Dim setnt1 As Boolean = False
         Dim sa As Integer = 0
         Do While obr.Peek <> -1
-            tl = WTF.ReadLine(obr, LineNo)
+            tl = WTF.ReadLine(obr, LineNo, False)
             If tl = "" Then
             ElseIf WTF.LeftStr(tl, 1) = " " Then
                 sa = WTF.SplitString(Trim(tl))

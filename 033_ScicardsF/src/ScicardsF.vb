@@ -473,6 +473,7 @@ AgainB2:
             xprt = WTF.Aray(0)
             Compon = WTF.Aray(1)
             part = WTF.Aray(2)
+            If FileType = "Standard" Then xprt = WTF.Aray(1) : Compon = WTF.Aray(0)
 
             DBA.AddComponent(part, True, xprt, SP, Compon, _
              False, "", False, "", LineNo, tl, True, ErrText)

@@ -311,7 +311,7 @@ Public Class UnknownF
                 If DBA.DDEN = True Then
                     Continue While
                 Else
-                    DBA.AddEmptyNet(LstValNetName, LastValidNetNameLine, LastRemInf, Errors)
+                    DBA.AddEmptyNet(net, LastValidNetNameLine, LastRemInf, Errors)
                 End If
             Else
 

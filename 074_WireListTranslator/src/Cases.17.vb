@@ -20,165 +20,165 @@ Partial Module Cases
                     Case "TT_ACCEL"
                         ' The text comes from field b of the entry. Key only selects which menu
                         ' entry receives it.
-                        DoOpenAccel.ToolTipText = TTips(i).b
+                        DoOpenAccel.ToolTipText = TTips(i).TT
                     Case "TT_ALGOREX"
-                        DoOpenAlgorex.ToolTipText = TTips(i).b
+                        DoOpenAlgorex.ToolTipText = TTips(i).TT
                     Case "TT_ALLEGRO"
-                        DoOpenAllegro.ToolTipText = TTips(i).b
+                        DoOpenAllegro.ToolTipText = TTips(i).TT
                     Case "TT_ALTIUM"
-                        DoOpenAltium.ToolTipText = TTips(i).b
+                        DoOpenAltium.ToolTipText = TTips(i).TT
                     Case "TT_APPLICON"
-                        DoOpenApplicon.ToolTipText = TTips(i).b
+                        DoOpenApplicon.ToolTipText = TTips(i).TT
                     Case "TT_AUTOTRAX"
-                        DoOpenAutoTRAX.ToolTipText = TTips(i).b
+                        DoOpenAutoTRAX.ToolTipText = TTips(i).TT
                     Case "TT_BAE"
-                        DoOpenBAE.ToolTipText = TTips(i).b
+                        DoOpenBAE.ToolTipText = TTips(i).TT
                     Case "TT_BOARDMAKER"
-                        DoOpenBoardMaker.ToolTipText = TTips(i).b
+                        DoOpenBoardMaker.ToolTipText = TTips(i).TT
                     Case "TT_BSCH"
-                        DoOpenBSch.ToolTipText = TTips(i).b
+                        DoOpenBSch.ToolTipText = TTips(i).TT
                     Case "TT_CADINT"
-                        DoOpenCADint.ToolTipText = TTips(i).b
+                        DoOpenCADint.ToolTipText = TTips(i).TT
                     Case "TT_CADLUS"
-                        DoOpenCadlus.ToolTipText = TTips(i).b
+                        DoOpenCadlus.ToolTipText = TTips(i).TT
                     Case "TT_CADNETIX"
-                        DoOpenCadnetix.ToolTipText = TTips(i).b
+                        DoOpenCadnetix.ToolTipText = TTips(i).TT
                     Case "TT_CADSTAR"
-                        DoOpenCadStar.ToolTipText = TTips(i).b
+                        DoOpenCadStar.ToolTipText = TTips(i).TT
                     Case "TT_CADVANCE"
-                        DoOpenCadvance.ToolTipText = TTips(i).b
+                        DoOpenCadvance.ToolTipText = TTips(i).TT
                     Case "TT_CALAY"
-                        DoOpenCalay.ToolTipText = TTips(i).b
+                        DoOpenCalay.ToolTipText = TTips(i).TT
                     Case "TT_CASE"
-                        DoOpenCase.ToolTipText = TTips(i).b
+                        DoOpenCase.ToolTipText = TTips(i).TT
                     Case "TT_CIRCAD"
-                        DoOpenCIRCAD.ToolTipText = TTips(i).b
+                        DoOpenCIRCAD.ToolTipText = TTips(i).TT
                     Case "TT_CIRCADIANDESIGNER"
-                        DoOpenCirCADianDesigner.ToolTipText = TTips(i).b
+                        DoOpenCirCADianDesigner.ToolTipText = TTips(i).TT
                     Case "TT_COMPUTERVISION"
-                        DoOpenComputerVision.ToolTipText = TTips(i).b
+                        DoOpenComputerVision.ToolTipText = TTips(i).TT
                     Case "TT_CR"
-                        DoOpenCR.ToolTipText = TTips(i).b
+                        DoOpenCR.ToolTipText = TTips(i).TT
                     Case "TT_CSIEDA5"
-                        DoOpenCSiEDA5.ToolTipText = TTips(i).b
+                        DoOpenCSiEDA5.ToolTipText = TTips(i).TT
                     Case "TT_CSV"
-                        DoOpenCSV.ToolTipText = TTips(i).b
+                        DoOpenCSV.ToolTipText = TTips(i).TT
                     Case "TT_D2CAD"
-                        DoOpenD2CAD.ToolTipText = TTips(i).b
+                        DoOpenD2CAD.ToolTipText = TTips(i).TT
                     Case "TT_DASH"
-                        DoOpenDash.ToolTipText = TTips(i).b
+                        DoOpenDash.ToolTipText = TTips(i).TT
                     Case "TT_DESIGNSPARK"
-                        DoOpenDesignSpark.ToolTipText = TTips(i).b
+                        DoOpenDesignSpark.ToolTipText = TTips(i).TT
                     Case "TT_DKMAGIC"
-                        DoOpenDKMagic.ToolTipText = TTips(i).b
+                        DoOpenDKMagic.ToolTipText = TTips(i).TT
                     Case "TT_DOUGLAS"
-                        DoOpenDouglas.ToolTipText = TTips(i).b
+                        DoOpenDouglas.ToolTipText = TTips(i).TT
                     Case "TT_DRAFTSMANEE"
-                        DoOpenDraftsmanEE.ToolTipText = TTips(i).b
+                        DoOpenDraftsmanEE.ToolTipText = TTips(i).TT
                     Case "TT_EAGLE"
-                        DoOpenEagle.ToolTipText = TTips(i).b
+                        DoOpenEagle.ToolTipText = TTips(i).TT
                     Case "TT_EASYPC"
-                        DoOpenEasyPC.ToolTipText = TTips(i).b
+                        DoOpenEasyPC.ToolTipText = TTips(i).TT
                     Case "TT_ECAD"
-                        DoOpenECAD.ToolTipText = TTips(i).b
+                        DoOpenECAD.ToolTipText = TTips(i).TT
                     Case "TT_EDIF200"
-                        DoOpenEDIF200.ToolTipText = TTips(i).b
+                        DoOpenEDIF200.ToolTipText = TTips(i).TT
                     Case "TT_EDWIN"
-                        DoOpenEDWin.ToolTipText = TTips(i).b
+                        DoOpenEDWin.ToolTipText = TTips(i).TT
                     Case "TT_EEDESIGNER"
-                        DoOpenEEDesigner.ToolTipText = TTips(i).b
+                        DoOpenEEDesigner.ToolTipText = TTips(i).TT
                     Case "TT_EXPRESSPCB"
-                        DoOpenExpressPCB.ToolTipText = TTips(i).b
+                        DoOpenExpressPCB.ToolTipText = TTips(i).TT
                     Case "TT_FREEPCB"
-                        DoOpenFreePCB.ToolTipText = TTips(i).b
+                        DoOpenFreePCB.ToolTipText = TTips(i).TT
                     Case "TT_FUTURENET"
-                        DoOpenFuturenet.ToolTipText = TTips(i).b
+                        DoOpenFuturenet.ToolTipText = TTips(i).TT
                     Case "TT_FRITZING"
-                        DoOpenFritzing.ToolTipText = TTips(i).b
+                        DoOpenFritzing.ToolTipText = TTips(i).TT
                     Case "TT_GEDA"
-                        DoOpengEDA.ToolTipText = TTips(i).b
+                        DoOpengEDA.ToolTipText = TTips(i).TT
                     Case "TT_GENERICPCB"
-                        DoOpenGenericPCB.ToolTipText = TTips(i).b
+                        DoOpenGenericPCB.ToolTipText = TTips(i).TT
                     Case "TT_INTERGRAPH"
-                        DoOpenIntergraph.ToolTipText = TTips(i).b
+                        DoOpenIntergraph.ToolTipText = TTips(i).TT
                     Case "TT_JUMBOCAD"
-                        DoOpenJumboCAD.ToolTipText = TTips(i).b
+                        DoOpenJumboCAD.ToolTipText = TTips(i).TT
                     Case "TT_KICAD"
-                        DoOpenKiCad.ToolTipText = TTips(i).b
+                        DoOpenKiCad.ToolTipText = TTips(i).TT
                     Case "TT_LAYO1PCB"
-                        DoOpenLayo1PCB.ToolTipText = TTips(i).b
+                        DoOpenLayo1PCB.ToolTipText = TTips(i).TT
                     Case "TT_MCCAD"
-                        DoOpenMcCAD.ToolTipText = TTips(i).b
+                        DoOpenMcCAD.ToolTipText = TTips(i).TT
                     Case "TT_MENTOR"
-                        DoOpenMentor.ToolTipText = TTips(i).b
+                        DoOpenMentor.ToolTipText = TTips(i).TT
                     Case "TT_MM"
-                        DoOpenMM.ToolTipText = TTips(i).b
+                        DoOpenMM.ToolTipText = TTips(i).TT
                     Case "TT_MULTIWIRE"
-                        DoOpenMultiWire.ToolTipText = TTips(i).b
+                        DoOpenMultiWire.ToolTipText = TTips(i).TT
                     Case "TT_ORCAD"
-                        DoOpenOrCAD.ToolTipText = TTips(i).b
+                        DoOpenOrCAD.ToolTipText = TTips(i).TT
                     Case "TT_OSMOND"
-                        DoOpenOsmond.ToolTipText = TTips(i).b
+                        DoOpenOsmond.ToolTipText = TTips(i).TT
                     Case "TT_PAD2PAD"
-                        DoOpenPad2Pad.ToolTipText = TTips(i).b
+                        DoOpenPad2Pad.ToolTipText = TTips(i).TT
                     ' The key and the menu entry name differ here: the TT_PADSPCB key sets
                     ' DoOpenPADS. Renaming either side breaks the link without any error.
                     Case "TT_PADSPCB"
-                        DoOpenPADS.ToolTipText = TTips(i).b
+                        DoOpenPADS.ToolTipText = TTips(i).TT
                     Case "TT_PCAD"
-                        DoOpenPCAD.ToolTipText = TTips(i).b
+                        DoOpenPCAD.ToolTipText = TTips(i).TT
                     Case "TT_PCB123"
-                        DoOpenPCB123.ToolTipText = TTips(i).b
+                        DoOpenPCB123.ToolTipText = TTips(i).TT
                     Case "TT_PCBARTIST"
-                        DoOpenPCBArtist.ToolTipText = TTips(i).b
+                        DoOpenPCBArtist.ToolTipText = TTips(i).TT
                     Case "TT_PCBELEGANCE"
-                        DoOpenPCBElegance.ToolTipText = TTips(i).b
+                        DoOpenPCBElegance.ToolTipText = TTips(i).TT
                     Case "TT_PCBINVESTIGATOR"
-                        DoOpenPCBInvestigator.ToolTipText = TTips(i).b
+                        DoOpenPCBInvestigator.ToolTipText = TTips(i).TT
                     Case "TT_PROCAD"
-                        DoOpenProCAD.ToolTipText = TTips(i).b
+                        DoOpenProCAD.ToolTipText = TTips(i).TT
                     Case "TT_PROFICAD"
-                        DoOpenProfiCAD.ToolTipText = TTips(i).b
+                        DoOpenProfiCAD.ToolTipText = TTips(i).TT
                     Case "TT_PROTEL"
-                        DoOpenProtel.ToolTipText = TTips(i).b
+                        DoOpenProtel.ToolTipText = TTips(i).TT
                     Case "TT_PULSONIX"
-                        DoOpenPulsonix.ToolTipText = TTips(i).b
+                        DoOpenPulsonix.ToolTipText = TTips(i).TT
                     Case "TT_REALPCB"
-                        DoOpenRealPCB.ToolTipText = TTips(i).b
+                        DoOpenRealPCB.ToolTipText = TTips(i).TT
                     Case "TT_REDAC"
-                        DoOpenRedac.ToolTipText = TTips(i).b
+                        DoOpenRedac.ToolTipText = TTips(i).TT
                     Case "TT_SCICARDS"
-                        DoOpenScicards.ToolTipText = TTips(i).b
+                        DoOpenScicards.ToolTipText = TTips(i).TT
                     Case "TT_SCRIPTING"
-                        DoOpenScripting.ToolTipText = TTips(i).b
+                        DoOpenScripting.ToolTipText = TTips(i).TT
                     Case "TT_TANGO"
-                        DoOpenTango.ToolTipText = TTips(i).b
+                        DoOpenTango.ToolTipText = TTips(i).TT
                     Case "TT_TARGET"
-                        DoOpenTarget.ToolTipText = TTips(i).b
+                        DoOpenTarget.ToolTipText = TTips(i).TT
                     Case "TT_TELESIS"
-                        DoOpenTelesis.ToolTipText = TTips(i).b
+                        DoOpenTelesis.ToolTipText = TTips(i).TT
                     Case "TT_TINYCAD"
-                        DoOpenTinyCAD.ToolTipText = TTips(i).b
+                        DoOpenTinyCAD.ToolTipText = TTips(i).TT
                     Case "TT_ULTIBOARD"
-                        DoOpenUltiboard.ToolTipText = TTips(i).b
+                        DoOpenUltiboard.ToolTipText = TTips(i).TT
                     Case "TT_ULTIMATE"
-                        DoOpenUltimate.ToolTipText = TTips(i).b
+                        DoOpenUltimate.ToolTipText = TTips(i).TT
                     Case "TT_UNKNOWN"
-                        DoOpenUnknown.ToolTipText = TTips(i).b
+                        DoOpenUnknown.ToolTipText = TTips(i).TT
                     Case "TT_VECTRON"
-                        DoOpenVectron.ToolTipText = TTips(i).b
+                        DoOpenVectron.ToolTipText = TTips(i).TT
                     Case "TT_VEECAD"
-                        DoOpenVeeCAD.ToolTipText = TTips(i).b
+                        DoOpenVeeCAD.ToolTipText = TTips(i).TT
                     Case "TT_VISULA"
-                        DoOpenVisula.ToolTipText = TTips(i).b
+                        DoOpenVisula.ToolTipText = TTips(i).TT
                     Case "TT_WORKVIEW"
-                        DoOpenWorkview.ToolTipText = TTips(i).b
+                        DoOpenWorkview.ToolTipText = TTips(i).TT
                     Case "TT_XLDESIGNER"
-                        DoOpenXLDesigner.ToolTipText = TTips(i).b
+                        DoOpenXLDesigner.ToolTipText = TTips(i).TT
                     Case "TT_XPEDITION"
-                        DoOpenXpedition.ToolTipText = TTips(i).b
+                        DoOpenXpedition.ToolTipText = TTips(i).TT
                     Case "TT_ZENITPCB"
-                        DoOpenZenitPCB.ToolTipText = TTips(i).b
+                        DoOpenZenitPCB.ToolTipText = TTips(i).TT
                 End Select
             Next
         Else

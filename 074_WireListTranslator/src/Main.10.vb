@@ -432,7 +432,7 @@ NLWsDone:
         OutNet.SelectionLength = 0
     End Sub
 
-    Private Sub OutPart_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OutNet.SelectionChanged
+    Private Sub OutPart_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         OutPart.SelectionLength = 0
     End Sub
 

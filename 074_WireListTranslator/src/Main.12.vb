@@ -668,7 +668,7 @@ SkipNet:
 
         If NLPath <> "" Then
             If File.Exists(NLPath) Then
-                OpenPartList(NLPath, True)
+                Cases.OpenPartList(NLPath, True)
                 LoadInNetTxt(NLPath, HasNumbers)
             End If
         End If

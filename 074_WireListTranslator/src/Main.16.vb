@@ -391,26 +391,26 @@ Partial Public Class Main
                                     vLibr = citms(2)
                             End Select
 
-                            For irec = 0 To .XL.RowCount - 1
-                                If UCase(CStr(.XL.Rows(irec).Cells(5).Value)) = vFullCmp Then
+                            For irec = 0 To Me.XL.RowCount - 1
+                                If UCase(CStr(Me.XL.Rows(irec).Cells(5).Value)) = vFullCmp Then
                                     ' Only blank cells in enabled columns are filled. Values the
                                     ' user typed are kept.
-                                    If CStr(.XL.Rows(irec).Cells(1).Value) = "" Then
+                                    If CStr(Me.XL.Rows(irec).Cells(1).Value) = "" Then
                                         If vDosUpd = True Then
-                                            .XL.Rows(irec).Cells(1).Selected = True
-                                            .XL.Rows(irec).Cells(1).Value = vPart
+                                            Me.XL.Rows(irec).Cells(1).Selected = True
+                                            Me.XL.Rows(irec).Cells(1).Value = vPart
                                         End If
                                     End If
-                                    If CStr(.XL.Rows(irec).Cells(2).Value) = "" Then
+                                    If CStr(Me.XL.Rows(irec).Cells(2).Value) = "" Then
                                         If vToUpd = True Then
-                                            .XL.Rows(irec).Cells(2).Selected = True
-                                            .XL.Rows(irec).Cells(2).Value = vPkg
+                                            Me.XL.Rows(irec).Cells(2).Selected = True
+                                            Me.XL.Rows(irec).Cells(2).Value = vPkg
                                         End If
                                     End If
-                                    If CStr(.XL.Rows(irec).Cells(3).Value) = "" Then
+                                    If CStr(Me.XL.Rows(irec).Cells(3).Value) = "" Then
                                         If vRefDesUpd = True Then
-                                            .XL.Rows(irec).Cells(3).Selected = True
-                                            .XL.Rows(irec).Cells(3).Value = vLibr
+                                            Me.XL.Rows(irec).Cells(3).Selected = True
+                                            Me.XL.Rows(irec).Cells(3).Value = vLibr
                                         End If
                                         ' The first XL row for this component whose column 3 is
                                         ' blank ends work on this file line. Any later rows for
@@ -431,14 +431,14 @@ Partial Public Class Main
                         vPart = citms(0) : vPkg = citms(1) : vLibr = citms(2) : vcm = citms(3) : vTyp = citms(4)
 
 
-                        For irec = 0 To .NL.RowCount - 1
+                        For irec = 0 To Me.NL.RowCount - 1
                             ' Only alternate pin rows whose column 3 is still blank are filled.
                             ' When the file holds several matching lines, the first one wins.
-                            If .NL.Rows(irec).Cells(2).Style.BackColor = Color.Tomato And CStr(.NL.Rows(irec).Cells(3).Value) = "" Then
+                            If Me.NL.Rows(irec).Cells(2).Style.BackColor = Color.Tomato And CStr(Me.NL.Rows(irec).Cells(3).Value) = "" Then
                                 If ComponentIs(vPart, vPkg, vLibr, vcm) Then
-                                    If CStr(.NL.Rows(irec).Cells(2).Value) = vTyp Then
-                                        .NL.Rows(irec).Cells(3).Selected = True
-                                        .NL.Rows(irec).Cells(3).Value = Lupd2Stng
+                                    If CStr(Me.NL.Rows(irec).Cells(2).Value) = vTyp Then
+                                        Me.NL.Rows(irec).Cells(3).Selected = True
+                                        Me.NL.Rows(irec).Cells(3).Value = Lupd2Stng
                                     End If
                                 End If
                             End If
@@ -448,7 +448,7 @@ Partial Public Class Main
                 INXR.Close()
                 INXR.Dispose()
                 ' Moves the selection back to the first cell after the load.
-                .XL.Rows(0).Cells(0).Selected = True
+                Me.XL.Rows(0).Cells(0).Selected = True
             End With
         End With
     End Sub

@@ -165,6 +165,8 @@ Partial Public Class Main
         ClearCompareDB(1)
         ClearCompareDB(2)
         ClearAll()
+        ' The part list tab starts out removed; AddTab5 brings it back with OutPart on it.
+        ClearTab5()
         ' This is the default generator mode, which LoadIni or LoadDefaults may replace.
         GenMode = "EDWin"
         LoadIni()

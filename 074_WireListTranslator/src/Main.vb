@@ -87,10 +87,10 @@ Partial Public Class Main
     Public Licensed As Boolean ' Is the product fully licensed
     ''' <summary>
     ''' OutPart is a plain Public field, not WithEvents. A Handles clause cannot bind to it, so any
-    ''' events it raises must be wired with AddHandler. It holds Nothing until something assigns a
-    ''' RichTextBox to it.
+    ''' events it raises must be wired with AddHandler (AddTab5 does, when it puts the box on its
+    ''' tab).
     ''' </summary>
-    Public OutPart As RichTextBox
+    Public OutPart As New RichTextBox
 
     ''' <summary>
     ''' Starts as False until assigned.

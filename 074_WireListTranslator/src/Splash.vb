@@ -48,7 +48,7 @@ NoShow:
 
         Me.Invalidate()
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-        If My.Forms.Main.IsExe = True Then NoLic = False Else NoLic = True
+        If Cases._Main.IsExe = True Then NoLic = False Else NoLic = True
         Lic.SetNoLic(NoLic)
         Lic.GetEnableData()
         If XACT Then
