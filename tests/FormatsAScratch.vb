@@ -83,7 +83,7 @@ Public Class FormatsAScratch
             "CirCADianDesigner||CirCADianDesignerF.CirCADianDesignerF|Part,Comp",
             "Pad2Pad||Pad2PadF.Pad2PadF|",
             "FreePCB||FreePCBF.FreePCBF|",
-            "D2CAD||D2CADF.D2CADF|Pkg, Comp",
+            "D2CAD||D2CADF.D2CADF|!Pkg, Comp",
             "JumboCAD||JumboCADF.JumboCADF|Part, Lib, Comp",
             "McCAD|Name|McCADF.McCADF|Part, Pkg, Comp",
             "McCAD|Number|McCADF.McCADF|Part, Pkg, Comp",
@@ -124,7 +124,7 @@ Public Class FormatsAScratch
             "Tango|Period|TangoF.TangoF|Pkg, Part, Comp",
             "Tango|Comma|TangoF.TangoF|Pkg, Part, Comp",
             "Tango|Hyphen|TangoF.TangoF|Pkg, Part, Comp",
-            "GenericPCB||GenericPCBF.GenericPCBF|Part, Pkg, Val, Comp"}
+            "GenericPCB||GenericPCBF.GenericPCBF|!Part, Pkg, Val, Comp"}
         For Each r In T
             Yield r.Split("|"c)
         Next
@@ -136,6 +136,10 @@ Public Class FormatsAScratch
         Dim Ty = Assembly.Load(asmName).GetType(TypeName)
         Dim WTF As New WTFunctions.Functions
         Dim W = NewDBA() : Seed(W) : W.SubOutFileFormat = SubF
+        Dim DSO = Environment.GetEnvironmentVariable("FA_DSO") <> "0"
+        W.DSO = DSO
+        If PKey.StartsWith("!") Then PKey = PKey.Substring(1) : W.SortParts(PKey, False)
+        If Not DSO Then W.Nets1 = W.Nets : GoTo Sorted
         If PKey <> "" Then W.SortParts(PKey, False)
         If Fmt = "RealPCB" Then
             ReDim W.Nets1(UBound(W.Nets))
@@ -145,13 +149,14 @@ Public Class FormatsAScratch
         Else
             W.SortNets("Net, Comp, Pin", W.Nets)
         End If
+Sorted:
         Dim m = Activator.CreateInstance(Ty) : m.SetDB(W) : m.SetWTF(WTF)
         Dim f = IO.Path.Combine(IO.Path.GetTempPath(), "fa_" & Fmt & SubF & ".net")
         Dim fp = IO.Path.Combine(IO.Path.GetTempPath(), "fa_" & Fmt & SubF & ".prt")
         Dim se As String = "", le As String = ""
         CallIt(m, "SaveWireList", f, se)
         CallIt(m, "SavePartsList", fp, se)
-        Dim R = NewDBA()
+        Dim R = NewDBA() : R.DSO = DSO
         Dim m2 = Activator.CreateInstance(Ty) : m2.SetDB(R) : m2.SetWTF(WTF)
         Dim dt = CStr(CallIt(m2, "GetFileType", f, le)) & "|" & R.PunctuationErr
         CallIt(m2, "LoadWireList", f, le)

@@ -89,7 +89,7 @@ Public Class CirCADianDesignerF
                         TotEmpty = True
                         GoTo NextNet
                     Else
-                        DBA.AddToET("EN", LineNo, True, "N", "", TNet, Component, "I")
+                        DBA.AddToET("EN", LineNo, True, "N", "", ARAN(ind).Net, Component, "I")
                     End If
                 End If
             End If

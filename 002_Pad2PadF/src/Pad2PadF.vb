@@ -275,6 +275,7 @@ Public Class Pad2PadF
                     ReDim Preserve MissingNets(UBound(MissingNets) + 1)
                 End If
 
+                Pno = -1
                 If obr.Peek <> -1 Then 'Read Next Line
                     lini = WTF.ReadLine(obr, LineNo, True, False)
                     Pno = WTF.SplitString(lini, ";")
@@ -313,9 +314,9 @@ Public Class Pad2PadF
 
             End If
         Loop
-        ' Pno still holds the pin count of the last net read, so an empty final net is reported
+        ' Pno is -1 when the file ends right after the last net name, so that empty net is added
         ' here.
-        If Pno = 0 Then DBA.AddEmptyNet(Pcomp, LinN, Net, ET)
+        If Pno = -1 Then DBA.AddEmptyNet(Pcomp, LinN, Net, ET)
         If PINCNT = 1 Then DBA.AddToET("SNN", LinN, 1, "N", Net, "", ET, "I")
         NetErrors = NetErrors & ET
         Return WTF.ToBool(ET)

@@ -388,8 +388,8 @@ Public Class McCADF
                     If IsNumeric(Comp) Then Comp = "NET" & Comp
                 End If
                 ' And binds tighter than Or, so this matches a row holding only a net name, or a
-                ' component and pin row whose component is #0.
-                If s1 = 1 And WTF.Aray(0) <> "" Or s1 = 2 And WTF.Aray(1) = "#0" Then
+                ' component and pin row whose component is #0 or empty.
+                If s1 = 1 And WTF.Aray(0) <> "" Or s1 = 2 And (WTF.Aray(1) = "#0" Or WTF.Aray(1) = "") Then
                     If DBA.DDEN Then
                     Else
                         DBA.AddEmptyNet(Comp, LineNo, tl, ErrorFldr)

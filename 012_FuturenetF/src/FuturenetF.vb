@@ -217,12 +217,6 @@ Public Class FuturenetF
 
                 EmptyErr = False
                 WTF.WriteLine(obw, LineNo, tl)
-
-                If DBA.SubOutFileFormat = "NetlistPinNumber" Then
-                    If IsNumeric(pin) = False Then
-                        DBA.AddToET("PINNN", LineNo, True, "N", tl, pin, en, "E")
-                    End If
-                End If
             End If
 
             ' This 1-based index matches the "(SYM" number WriteNetParts gave the part, because
@@ -241,6 +235,11 @@ Public Class FuturenetF
             End If
 
             tl = "PIN,1-1," & ComponentIndex & "," & ARAN(I).Component & ",1," & pin
+            If DBA.SubOutFileFormat = "NetlistPinNumber" Then
+                If IsNumeric(pin) = False Then
+                    DBA.AddToET("PINNN", LineNo, True, "N", tl, pin, en, "E")
+                End If
+            End If
             DBA.ChkOutVal("C", ARAN(I).Component, LineNo, True, "N", tl, en)
             DBA.ChkOutVal("PIN", pin, LineNo, True, "N", tl, en)
             WTF.WriteLine(obw, LineNo, tl)

@@ -42,11 +42,6 @@ Public Class FritzingF
         Else
             bnok = WriteNets(obw, cnt, NetErrors, DBA.Nets)
         End If
-
-        If DBA.SubOutFileFormat = "xml" Then
-            tl = "</netlist>"
-            WTF.WriteLine(obw, cnt, tl)
-        End If
         obw.Close()
         obw.Dispose()
         DBA.SaveEnd(True, "", "", True, "", "", bnok, NetHdr, NetErrors, WireListFile, filn, True)

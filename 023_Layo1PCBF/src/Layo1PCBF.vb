@@ -77,7 +77,7 @@ Public Class Layo1PCBF
             rl = rl & "PART " & WTF.PadRight(SubKey, 20)
             rl = rl & WTF.PadRight(t2, 20)
             DBA.ChkOutVal("C", sortedParts(LoopXfer).Component, fh, False, "C", rl, PartErr)
-            DBA.ChkOutVal("PRT", DBA.XPkg, SubKey, fh, False, "C", rl, PartErr)
+            DBA.ChkOutVal("PRT", DBA.XPart, SubKey, fh, False, "C", rl, PartErr)
             DBA.ChkOutVal("PKG", DBA.XPkg, t2, fh, False, "C", rl, PartErr)
             WTF.WriteLine(sw, fh, rl)
         Next

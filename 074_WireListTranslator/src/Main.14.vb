@@ -674,7 +674,7 @@ SkipType2:
 
     End Sub
 
-    Private Sub DoCopyPartToValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DoMenu3CopyTo.Click
+    Private Sub DoCopyPartToValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         CopyTo("Part", False)
 

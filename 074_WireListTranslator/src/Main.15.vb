@@ -42,7 +42,7 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub DoXrefMenuPart_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DoXrefMenuPart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoXrefMenuPart.Click
         '> 29-Jul-10
         AutoGenItem("Part")
     End Sub
@@ -122,23 +122,23 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub DoMenuGenXRefPart_Click_1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DoMenuGenXRefPart_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoMenuGenXRefPart.Click
         '> 31-Mar-11
         AutoGenXRef("Part")
     End Sub
 
-    Private Sub DoMenuGenXRefPkg_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DoMenuGenXRefPkg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoMenuGenXRefPkg.Click
         '> 20-May-14
         AutoGenXRef("Pkg")
     End Sub
 
-    Private Sub DoMenuGenXRefLib_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DoMenuGenXRefLib_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoMenuGenXRefLib.Click
         '> 23-Jul-13
         '> 20-May-14
         AutoGenXRef("Lib")
     End Sub
 
-    Private Sub DoMenuGenXRefVal_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DoMenuGenXRefVal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoMenuGenXRefVal.Click
         '> 8-Jan-14
         AutoGenXRef("Val")
     End Sub

@@ -215,7 +215,7 @@ Partial Public Class Main
 
     '= Input from here - Output to a file created by this same utility =========================
 
-    Private Sub DoXrefMenuLoadList_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DoXrefMenuLoadList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DoXrefMenuLoadList.Click
         ' Loads a cross-reference file and fills the blank part, package, library and alternate
         ' pin cells in the grids.
         Dim tmp As String = ""

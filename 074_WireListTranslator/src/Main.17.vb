@@ -8,6 +8,27 @@ Partial Public Class Main
     ''' </summary>
     Public XXX As Boolean = False
 
+    ''' <summary>
+    ''' Reads the alternate-pin file that GenAltPinList writes beside the Xref list.
+    ''' </summary>
+    Friend WithEvents DoLoadAltPinFile As New ToolStripMenuItem("Load AltPins file ...")
+
+    Public Sub New()
+        InitializeComponent()
+        XrefMenu.Items.Add(DoLoadAltPinFile)
+        DoTools.DropDownItems.Insert(DoTools.DropDownItems.IndexOf(DoIllegalCharacters) + 1, DoClearAllIC)
+    End Sub
+
+    ''' <summary>
+    ''' Switches off the three illegal-character replacements and empties their character lists.
+    ''' </summary>
+    Private Sub DoClearAllIC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoClearAllIC.Click
+        DBA.DRNN = False : DBA.DRNNIC = ""
+        DBA.DRCN = False : DBA.DRCNIC = ""
+        DBA.DRVN = False : DBA.DRVNIC = ""
+        UpdateOptions()
+    End Sub
+
     Public Function GetVersion() As String
         Return My.Application.Info.Version.ToString
     End Function

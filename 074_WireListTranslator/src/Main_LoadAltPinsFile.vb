@@ -17,7 +17,7 @@ Partial Public Class Main
     ''' Reads an alternate-pin file. Lines starting with ** set the output format and filter level.
     ''' Other name=value lines fill column 3 of the net-list grid.
     ''' </summary>
-    Private Sub DoLoadAltPinFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DoLoadAltPinFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoLoadAltPinFile.Click
         Dim Inp As String = ""
         Dim Item(0) As String
         Dim ATyp As String = ""
@@ -207,15 +207,15 @@ Partial Public Class Main
         Return ""
     End Function
 
-    Private Sub DoXrefMenu3CreateList_Click(sender As Object, e As EventArgs)
+    Private Sub DoXrefMenu3CreateList_Click(sender As Object, e As EventArgs) Handles DoXrefMenu3CreateList.Click
         GenXrfFileList()
     End Sub
 
-    Private Sub DoXrefMenuCreateList_Click(sender As Object, e As EventArgs)
+    Private Sub DoXrefMenuCreateList_Click(sender As Object, e As EventArgs) Handles DoXrefMenuCreateList.Click
         GenXrfFileList()
     End Sub
 
-    Private Sub DoXrefCreateList_Click(sender As Object, e As EventArgs)
+    Private Sub DoXrefCreateList_Click(sender As Object, e As EventArgs) Handles DoXrefCreateList.Click
         GenXrfFileList()
     End Sub
 
@@ -235,12 +235,12 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub DoXrefMenuPkg_Click(sender As Object, e As EventArgs)
+    Private Sub DoXrefMenuPkg_Click(sender As Object, e As EventArgs) Handles DoXrefMenuPkg.Click
 
         AutoGenItem("Pkg")
     End Sub
 
-    Private Sub DoXrefMenuLib_Click(sender As Object, e As EventArgs)
+    Private Sub DoXrefMenuLib_Click(sender As Object, e As EventArgs) Handles DoXrefMenuLib.Click
 
         AutoGenItem("Lib")
     End Sub

@@ -208,10 +208,7 @@ Public Class SortTool
         UpdateEnables()
     End Sub
 
-    ''' <summary>
-    ''' Despite its name this runs on Click and serves as Lib3's click handler.
-    ''' </summary>
-    Private Sub Lib3_CheckedChanged(sender As Object, e As EventArgs) Handles Lib3.Click
+    Private Sub Lib3_MouseClick(sender As Object, e As EventArgs) Handles Lib3.Click
         Lib1.Checked = False
         Lib2.Checked = False
         Lib4.Checked = False

@@ -113,10 +113,12 @@ Public Class CadlusF
         End While
         obr.Close()
         obr.Dispose()
+        ' Punctuation is reported only for a file of this format, so none is left over for the
+        ' next reader that Detect asks.
+        If Not (Title And HasNet And HasNode) Then DBA.PunctuationErr = "" : Return ""
         If BadLn <> 0 Then ln = BadLn
         DBA.PunctuationErr = BadChr
-        If Title And HasNet And HasNode Then Return "Standard"
-        Return ""
+        Return "Standard"
     End Function
 
     ''' <summary>

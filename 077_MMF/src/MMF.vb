@@ -136,10 +136,12 @@ Public Class MMF
         End While
         obr.Close()
         obr.Dispose()
+        ' Punctuation is reported only for a file of this format, so none is left over for the
+        ' next reader that Detect asks.
+        If Not (FT <> "" And HasNet And HasNode) Then DBA.PunctuationErr = "" : Return ""
         If BadLn <> 0 Then ln = BadLn
         DBA.PunctuationErr = BadChr
-        If HasNet And HasNode Then Return FT
-        Return ""
+        Return FT
     End Function
 
     Private Function ReadNets(ByVal obr As IO.StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByVal Sep As String, ByRef HasEnd As Boolean) As Boolean

@@ -27,7 +27,7 @@ Public Class MultiWireF
         Dim Errs As String = ""
         Dim Pin As String
         Dim NetW As Integer = 8
-        Dim CompW As Integer = 8
+        Dim CompW As Integer = 11
         If DBA.DSO Then Nts = DBA.SortedNets Else Nts = DBA.Nets
         ' Columns are two wider than their longest name.
         For i As Integer = 0 To UBound(Nts) - 1
@@ -102,10 +102,12 @@ Public Class MultiWireF
         End While
         obr.Close()
         obr.Dispose()
+        ' Punctuation is reported only for a file of this format, so none is left over for the
+        ' next reader that Detect asks.
+        If Not (Title And HasNode) Then DBA.PunctuationErr = "" : Return ""
         If BadLn <> 0 Then ln = BadLn
         DBA.PunctuationErr = BadChr
-        If Title And HasNode Then Return "Standard"
-        Return ""
+        Return "Standard"
     End Function
 
     ''' <summary>

@@ -105,7 +105,7 @@ Public Class PulsonixF
             needs = DBA.NeedsPunctuation(tl, needs)
             If tl = "PULSONIX NETLIST" Then Title = True
             If Not Rows Then
-                If WTF.SplitString(tl, " ") = 3 AndAlso WTF.Aray(0) = "NET" And WTF.Aray(1) = "COMPONENT" And WTF.Aray(2) = "PIN" Then Heads = True
+                If WTF.SplitString(tl, " ") = 3 AndAlso WTF.Aray(0) = "NET" AndAlso WTF.Aray(1) = "COMPONENT" AndAlso WTF.Aray(2) = "PIN" Then Heads = True
                 If Heads And WTF.LeftStr(tl, 3) = "---" Then Rows = True
                 Continue While
             End If
@@ -117,10 +117,12 @@ Public Class PulsonixF
         End While
         obr.Close()
         obr.Dispose()
+        ' Punctuation is reported only for a file of this format, so none is left over for the
+        ' next reader that Detect asks.
+        If Not (Title And HasNode) Then DBA.PunctuationErr = "" : Return ""
         If BadLn <> 0 Then ln = BadLn
         DBA.PunctuationErr = BadChr
-        If Title And HasNode Then Return "Standard"
-        Return ""
+        Return "Standard"
     End Function
 
     ''' <summary>

@@ -125,8 +125,9 @@ Public Class TargetF
     End Sub
 
     ''' <summary>
-    ''' "Standard" when the title, both sections with a line each, and [END] are found. ln ends on
-    ''' the first section line with a character from Bad, and DBA.PunctuationErr names it.
+    ''' "Standard" when the title and both sections with a line each are found; a missing [END] is
+    ''' left for the load to report. ln ends on the first section line with a character from Bad,
+    ''' and DBA.PunctuationErr names it.
     ''' </summary>
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         Dim tl As String
@@ -134,7 +135,6 @@ Public Class TargetF
         Dim Sec As String = ""
         Dim HasPart As Boolean = False
         Dim HasNet As Boolean = False
-        Dim HasEnd As Boolean = False
         Dim BadLn As Integer = 0
         Dim BadChr As String = ""
         needs = "[];."
@@ -147,7 +147,6 @@ Public Class TargetF
                 Title = True
             ElseIf tl = "[PARTS]" Or tl = "[NETS]" Or tl = "[END]" Then
                 Sec = tl
-                If tl = "[END]" Then HasEnd = True
             ElseIf Sec <> "" Then
                 If Sec = "[PARTS]" And InStr(tl, ";") > 1 Then HasPart = True
                 If Sec = "[NETS]" And InStr(tl, ".") > 1 Then HasNet = True
@@ -159,10 +158,12 @@ Public Class TargetF
         End While
         obr.Close()
         obr.Dispose()
+        ' Punctuation is reported only for a file of this format, so none is left over for the
+        ' next reader that Detect asks.
+        If Not (Title And HasPart And HasNet) Then DBA.PunctuationErr = "" : Return ""
         If BadLn <> 0 Then ln = BadLn
         DBA.PunctuationErr = BadChr
-        If Title And HasPart And HasNet And HasEnd Then Return "Standard"
-        Return ""
+        Return "Standard"
     End Function
 
     Private Function ReadComponents(ByVal obr As IO.StreamReader, ByRef PartErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean

@@ -137,9 +137,9 @@ Public Class WinQcadF
     End Sub
 
     ''' <summary>
-    ''' "Standard" when the title, a part line, a %NET line with a node line and %END are found. ln
-    ''' ends on the first part or node line with a character from Bad, and DBA.PunctuationErr
-    ''' names it.
+    ''' "Standard" when the title, a part line and a %NET line with a node line are found; a missing
+    ''' %END is left for the load to report. ln ends on the first part or node line with a
+    ''' character from Bad, and DBA.PunctuationErr names it.
     ''' </summary>
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         Dim tl As String
@@ -147,7 +147,6 @@ Public Class WinQcadF
         Dim Sec As String = ""
         Dim HasPart As Boolean = False
         Dim HasNet As Boolean = False
-        Dim HasEnd As Boolean = False
         Dim BadLn As Integer = 0
         Dim BadChr As String = ""
         needs = "%,-"
@@ -160,7 +159,7 @@ Public Class WinQcadF
                 If WTF.LeftStr(tl, 17) = "%WINQCAD WIRELIST" Then Title = True
                 If tl = "%PARTS" Then Sec = "P"
                 If WTF.LeftStr(tl, 5) = "%NET " Then Sec = "N"
-                If tl = "%END" Then HasEnd = True
+                If tl = "%END" Then Sec = ""
                 Continue While
             End If
             needs = DBA.NeedsPunctuation(tl, needs)
@@ -173,10 +172,12 @@ Public Class WinQcadF
         End While
         obr.Close()
         obr.Dispose()
+        ' Punctuation is reported only for a file of this format, so none is left over for the
+        ' next reader that Detect asks.
+        If Not (Title And HasPart And HasNet) Then DBA.PunctuationErr = "" : Return ""
         If BadLn <> 0 Then ln = BadLn
         DBA.PunctuationErr = BadChr
-        If Title And HasPart And HasNet And HasEnd Then Return "Standard"
-        Return ""
+        Return "Standard"
     End Function
 
     Private Function ReadComponents(ByVal obr As IO.StreamReader, ByRef PartErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
