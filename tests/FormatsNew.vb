@@ -2,10 +2,35 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' The eight format modules of issue 7, called directly as the program calls them: what each
-''' writer writes, its reader takes back, its GetFileType names and no other of the eight claims.
+''' The eight format modules of issue 7: through the program's Generate and Open as a user uses
+''' them, and called directly for the branches and error paths the program's sample does not reach.
 ''' </summary>
 Public Class FormatsNewTests
+
+    ' Fields: what PartsText compares of a part the format carries (P part, K package, V value).
+    <Theory>
+    <InlineData("Cadlus", "", "net", "Standard", "")>
+    <InlineData("MM", "2", "net", "2", "")>
+    <InlineData("MM", "Colmo", "net", "Colmo", "")>
+    <InlineData("MM", "ColmoNEO", "net", "ColmoNEO", "")>
+    <InlineData("MultiWire", "", "net", "Standard", "")>
+    <InlineData("ProfiCAD", "", "sxe", "Standard", "")>
+    <InlineData("Pulsonix", "", "net", "Standard", "")>
+    <InlineData("Target", "", "net", "Standard", "PKV")>
+    <InlineData("WinQcad", "", "net", "Standard", "PKV")>
+    <InlineData("Workview", "", "net", "Standard", "")>
+    Public Sub ProgramWritesDetectsAndReadsBack(ByVal Mode As String, ByVal SubOut As String, ByVal Ext As String, ByVal FileType As String, ByVal Fields As String)
+        ProgramHarness.LoadSample()
+        Dim Parts = ProgramHarness.PartsText(Fields)
+        Dim Nets = ProgramHarness.NetsText()
+        Dim kept = ProgramHarness.Kept(ProgramHarness.Save(Mode, SubOut, Ext))
+        Assert.Contains(Mode & "." & FileType, ProgramHarness.Detected(kept))
+        ProgramHarness.Open(Mode, kept)
+        Assert.NotEmpty(ProgramHarness.NetsText())
+        If Mode = "MM" Then Assert.Equal(SubOut, WireListTranslator.Vars.DBA.SubInFileFormat)
+        Assert.Subset(New HashSet(Of String)(Nets), New HashSet(Of String)(ProgramHarness.NetsText()))
+        Assert.Subset(New HashSet(Of String)(Parts), New HashSet(Of String)(ProgramHarness.PartsText(Fields)))
+    End Sub
 
     Private Shared ReadOnly Names() As String = {"Cadlus", "MM", "MultiWire", "ProfiCAD", "Pulsonix", "Target", "WinQcad", "Workview"}
     Private WTF As New WTFunctions.Functions
@@ -97,26 +122,25 @@ Public Class FormatsNewTests
         Return s(1) & s(3) & s(5) & s(7)
     End Function
 
+    ' An empty net and a nine node net (past a line of eight) come back whole, and no other of the
+    ' eight modules claims the file.
     <Theory>
-    <InlineData("Cadlus", "", "Standard")>
-    <InlineData("MM", "2", "2")>
-    <InlineData("MM", "Colmo", "Colmo")>
-    <InlineData("MM", "ColmoNEO", "ColmoNEO")>
-    <InlineData("MultiWire", "", "Standard")>
-    <InlineData("ProfiCAD", "", "Standard")>
-    <InlineData("Pulsonix", "", "Standard")>
-    <InlineData("Target", "", "Standard")>
-    <InlineData("WinQcad", "", "Standard")>
-    <InlineData("Workview", "", "Standard")>
-    Public Sub WrittenFileReadsBackAndIsDetected(ByVal Fmt As String, ByVal SubOut As String, ByVal FileType As String)
+    <InlineData("Cadlus", "Standard")>
+    <InlineData("MM", "2")>
+    <InlineData("MultiWire", "Standard")>
+    <InlineData("ProfiCAD", "Standard")>
+    <InlineData("Pulsonix", "Standard")>
+    <InlineData("Target", "Standard")>
+    <InlineData("WinQcad", "Standard")>
+    <InlineData("Workview", "Standard")>
+    Public Sub EmptyAndLongNetsReadBackWhole(ByVal Fmt As String, ByVal FileType As String)
         Dim W = Sample()
-        Dim filn = Save(Fmt, SubOut, W)
+        Dim filn = Save(Fmt, "2", W)
         Dim R = NewDBA()
         Dim Errs = Load(Fmt, filn, R)
         Assert.DoesNotContain("IFF", Errs)
         Assert.DoesNotContain(" - ", Errs)
         Assert.Equal(Text(W, Fmt), Text(R, Fmt))
-        If Fmt = "MM" Then Assert.Equal(SubOut, R.SubInFileFormat)
         For Each Other As String In Names
             Assert.Equal(If(Other = Fmt, FileType, ""), Make(Other, R).GetFileType(filn, 0))
         Next

@@ -118,7 +118,9 @@ Partial Public Class Main
                 Case "LASTPATH"
                     LastPath = WTF.Aray(1)
                 Case "METOP"
-                    ' These assignments replace the centred defaults worked out above.
+                    ' These assignments replace the centred defaults worked out above; a saved
+                    ' place is kept rather than centred again when the window opens.
+                    Me.StartPosition = FormStartPosition.Manual
                     Me.Top = WTF.Aray(1)
                 Case "MELEFT"
                     Me.Left = WTF.Aray(1)

@@ -179,6 +179,8 @@ Partial Public Class Main
         SR2 = DBA.SubOutFileFormat
         OpenTTips()
         LoadTTips()
+        ' The settings are in, so the window may now be laid out.
+        ResizeIt = True
         RS()
         UpdateEnables()
         ' The first project is loaded only when it has a path and DBA.DLL is set. Otherwise the

@@ -1,0 +1,146 @@
+Imports Xunit
+Imports System.Reflection
+
+''' <summary>
+''' Format modules 001-037: each writer's output is read back by its own reader and named by its
+''' own detector. Carries lists what the format keeps: P K L V part fields, N net names, E empty
+''' nets, # components renumbered.
+''' </summary>
+Public Class FormatsATests
+
+    Private Shared Function NewDBA() As DBArrays.DBArrays
+        Dim D As New DBArrays.DBArrays
+        ReDim D.Parts(0) : ReDim D.Nets(0) : ReDim D.NotFound(0) : ReDim D.ShortErrors(0) : ReDim D.NetLog(0)
+        ReDim D.PartsNotUsed(0) : ReDim D.DefValues(0) : ReDim D.InXref(0) : ReDim D.OutXref(0) : ReDim D.Xrefs(0)
+        ReDim D.PinList(0) : ReDim D.AltPins(0) : ReDim D.CompPosition(0) : ReDim D.ShortList(0)
+        ReDim D.SortedParts(0) : ReDim D.SortedNets(0) : ReDim D.Nets1(0)
+        Return D
+    End Function
+
+    ''' <summary>Parts with their out cross-reference, as a loaded list has them, and four nets out of order plus an empty one.</summary>
+    Private Shared Function Sample() As DBArrays.DBArrays
+        Dim D = NewDBA(), e As String = ""
+        For Each s In {"U2|NE555|DIP8|LIN|NE555", "C1|CAP|C0805|DISC|100N", "R2|RES|R0805|DISC|4K7", "C2|CAP|C0805|DISC|10U", "R1|RES|R0805|DISC|10K", "U1|LM358|SO8|LIN|LM358"}
+            Dim f = s.Split("|"c), k = UBound(D.OutXref)
+            D.AddComponent(f(0), False, f(1), False, f(2), False, f(3), False, f(4), 0, "", True, e)
+            D.Parts(UBound(D.Parts) - 1).XRefID = "X" & f(0)
+            With D.OutXref(k)
+                .CompType = D.GetComponentType(f(0)) : .XRefID = "X" & f(0) : .Value = f(4) : .Part = f(1) : .Package = f(2) : .Library = f(3)
+            End With
+            ReDim Preserve D.OutXref(k + 1)
+        Next
+        For Each s In {"VCC:U2.8,C1.1,C2.1,R1.2,R2.2,U1.8,U2.4,U1.5,U1.6,U2.7,U1.1,U1.2,U1.7,U2.3,U2.5,U1.10", "N2:R2.1,U2.2,U2.6", "GND:U2.1,C1.2,C2.2,U1.4", "N1:R1.1,U1.3"}
+            Dim n = s.Split(":"c), nw As Boolean = True
+            For Each cp In n(1).Split(","c)
+                D.AddNet(n(0), cp.Split("."c)(0), cp.Split("."c)(1), 0, 0, "", "", nw, e)
+            Next
+        Next
+        D.AddEmptyNet("SPARE", 0, "", e)
+        Return D
+    End Function
+
+    Private Shared Function NetsOf(D As DBArrays.DBArrays, Carries As String) As String
+        Dim G As New SortedDictionary(Of String, List(Of String))
+        For i = 0 To UBound(D.Nets) - 1
+            With D.Nets(i)
+                If .Component = "" And Not Carries.Contains("E") Then Continue For
+                If Not G.ContainsKey(.Net) Then G(.Net) = New List(Of String)
+                G(.Net).Add(If(.Component = "", "-", If(Carries.Contains("#"), "", .Component) & "." & .Pin))
+            End With
+        Next
+        Dim L As New List(Of String)
+        For Each k In G.Keys
+            G(k).Sort()
+            L.Add(If(Carries.Contains("N"), k, "") & ":" & String.Join(",", G(k)))
+        Next
+        L.Sort()
+        Return String.Join(" ", L)
+    End Function
+
+    Private Shared Function PartsOf(D As DBArrays.DBArrays, Carries As String) As String
+        Dim L As New List(Of String)
+        If Carries.Replace("N", "").Replace("E", "").Replace("#", "") = "" Then Return ""
+        For i = 0 To UBound(D.Parts) - 1
+            With D.Parts(i)
+                L.Add(.Component & If(Carries.Contains("P"), " " & .Part, "") & If(Carries.Contains("K"), " " & .Package, "") &
+                      If(Carries.Contains("L"), " " & .Library, "") & If(Carries.Contains("V"), " " & .Value, ""))
+            End With
+        Next
+        L.Sort()
+        Return String.Join(",", L)
+    End Function
+
+    ''' <summary>Calls a module member with the file name and empty strings for its ByRef texts.</summary>
+    Private Shared Function Run(m As Object, Name As String, filn As String, ByRef Texts As String) As Object
+        Dim mi = m.GetType().GetMethod(Name)
+        If mi Is Nothing Then Return Nothing
+        Dim a(mi.GetParameters().Length - 1) As Object
+        a(0) = filn
+        For i = 1 To UBound(a) : a(i) = If(Name = "GetFileType", CObj(0), "") : Next
+        Dim r = mi.Invoke(m, a)
+        For i = 1 To UBound(a) : Texts &= CStr(a(i)) & vbLf : Next
+        Return r
+    End Function
+
+    ''' <summary>Mode|Sub|Class|parts sort (! even without DSO)|nets sort|Carries|Detect, sorted as Cases.12 does.</summary>
+    Public Shared Iterator Function Formats() As IEnumerable(Of Object())
+        For Each r In {"CirCADianDesigner||CirCADianDesignerF|Part,Comp||PVNE|Standard", "Pad2Pad||Pad2PadF|||NE|Standard",
+                       "FreePCB||FreePCBF|||NE|Standard", "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard", "JumboCAD||JumboCADF|Part, Lib, Comp||PLNE|Standard",
+                       "McCAD|Name|McCADF|Part, Pkg, Comp||PKNE|Name", "McCAD|Number|McCADF|Part, Pkg, Comp||PK#|Number",
+                       "Intergraph||IntergraphF|Part, Comp||PNE|Standard", "EasyPC||EasyPCF|Part, Pkg, Comp||PKNE|Standard",
+                       "RealPCB||RealPCBF|Pkg, Lib, Comp|R|KLVN|Standard", "Algorex||AlgorexF|||PNE|Standard",
+                       "Futurenet|NetlistPinName|FuturenetF|Part, Comp||PNE|NetlistPinNumber", "Futurenet|NetlistPinNumber|FuturenetF|Part, Comp||PNE|NetlistPinNumber",
+                       "Futurenet|PinlistPinName|FuturenetF|Part, Comp||PN|PinlistPinNumber", "Futurenet|PinlistPinNumber|FuturenetF|Part, Comp||PN|PinlistPinNumber",
+                       "Dash||DashF|Pkg, Comp||KNE|Standard", "BSch||BSchF|Pkg, Comp||KNE|Standard", "DKMagic||DKMagicF|||NE|Standard",
+                       "ZenitPCB||ZenitPCBF|Part, Val, Comp||PVNE|Standard", "gEDA||gEDAF|||NE|Standard", "Case||CaseF|Pkg, Comp||KN|Standard",
+                       "Accel||AccelF|Pkg, Val, Comp||KVNE|Standard", "BoardMaker||BoardMakerF|Pkg, Comp||KVNE|Standard",
+                       "Fritzing|Board|FritzingF|||PE|Board", "Fritzing|Schematic|FritzingF|||PE|Schematic", "Telesis||TelesisF|Pkg, Val, Comp||KVNE|Standard",
+                       "Layo1PCB||Layo1PCBF|Part, Pkg, Comp||PKNE|Standard", "Applicon|BRAVO|AppliconF|Part, Val, Comp||PNE|BRAVO",
+                       "Applicon|LEAP|AppliconF|||PNE|LEAP", "Vectron||VectronF|Pkg, Comp||KNE|Standard", "ECAD||ECADF|||NE|Standard",
+                       "DraftsmanEE||DraftsmanEEF|||NE|Standard", "Mentor|Hyphen|MentorF|Part, Pkg, Comp||PKNE|Hyphen",
+                       "Mentor|Period|MentorF|Part, Pkg, Comp||PKNE|Period", "XLDesigner||XLDesignerF.XLDesigner|Part, Pkg, Val, Comp||PKVNE|Standard",
+                       "DesignSpark||DesignSparkF|Part, Pkg, Comp||PKNE|Standard", "ComputerVision||ComputerVisionF|||NE|Standard",
+                       "Scicards|Formatted|ScicardsF|Pkg, Part, Comp||PKNE|Formatted", "Scicards|Standard|ScicardsF|Pkg, Part, Comp||PKNE|Standard",
+                       "Unknown||UnknownF||||Standard", "KiCad||KiCadF|Pkg, Lib, Comp|CP|KLVN|EESchema", "Tango|Period|TangoF|Pkg, Part, Comp||PKNE|Period",
+                       "Tango|Comma|TangoF|Pkg, Part, Comp||PKNE|Comma", "Tango|Hyphen|TangoF|Pkg, Part, Comp||PKNE|Hyphen",
+                       "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard"}
+            For Each DSO In {True, False}
+                Yield New Object() {r, DSO}
+            Next
+        Next
+    End Function
+
+    <Theory, MemberData(NameOf(Formats))>
+    Public Sub WriterOutputReadsBackAndIsDetected(Row As String, DSO As Boolean)
+        Dim f = Row.Split("|"c), Carries = f(5), PKey = f(3)
+        Dim Cls = If(f(2).Contains("."), f(2), f(2) & "." & f(2))
+        Dim Ty = Assembly.Load(Cls.Split("."c)(0)).GetType(Cls)
+        Dim WTF As New WTFunctions.Functions
+        Dim W = Sample()
+        W.SubOutFileFormat = f(1) : W.DSO = DSO
+        If PKey.StartsWith("!") Then PKey = PKey.Substring(1) : W.SortParts(PKey, False)
+        If DSO And PKey <> "" Then W.SortParts(PKey, False)
+        If f(4) = "R" Then
+            W.Nets1 = W.Nets
+            If DSO Then ReDim W.Nets1(UBound(W.Nets)) : W.SortNets("Net", W.Nets) : W.SortedNets.CopyTo(W.Nets1, 0)
+        End If
+        If DSO Then W.SortNets(If(f(4) = "", "Net, Comp, Pin", "Comp, Pin"), W.Nets)
+        Dim fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_" & f(0) & f(1) & DSO)
+        Dim SaveTexts As String = "", LoadTexts As String = ""
+        Dim m = Activator.CreateInstance(Ty) : m.SetDB(W) : m.SetWTF(WTF)
+        Run(m, "SaveWireList", fn & ".net", SaveTexts)
+        Run(m, "SavePartsList", fn & ".prt", SaveTexts)
+        If SaveTexts.Contains(" EN ") Then Assert.Contains("EN Empty net [SPARE]", SaveTexts)
+
+        Dim R = NewDBA() : R.DSO = DSO
+        m = Activator.CreateInstance(Ty) : m.SetDB(R) : m.SetWTF(WTF)
+        Assert.Equal(f(6), CStr(Run(m, "GetFileType", fn & ".net", LoadTexts)))
+        Assert.Equal("", R.PunctuationErr)
+        Run(m, "LoadWireList", fn & ".net", LoadTexts)
+        If IO.File.Exists(fn & ".prt") Then Run(m, "LoadPartList", fn & ".prt", LoadTexts)
+        Assert.Equal(NetsOf(W, Carries), NetsOf(R, Carries))
+        Assert.Equal(PartsOf(W, Carries), PartsOf(R, Carries))
+        Assert.DoesNotContain(" PCE ", LoadTexts)
+        Assert.DoesNotContain(" CNM ", LoadTexts)
+    End Sub
+End Class
