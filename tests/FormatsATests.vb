@@ -140,7 +140,56 @@ Public Class FormatsATests
         If IO.File.Exists(fn & ".prt") Then Run(m, "LoadPartList", fn & ".prt", LoadTexts)
         Assert.Equal(NetsOf(W, Carries), NetsOf(R, Carries))
         Assert.Equal(PartsOf(W, Carries), PartsOf(R, Carries))
-        Assert.DoesNotContain(" PCE ", LoadTexts)
-        Assert.DoesNotContain(" CNM ", LoadTexts)
+        Assert.DoesNotContain("L - ", LoadTexts)
+        Assert.DoesNotContain("L ! ", LoadTexts)
+    End Sub
+
+    Private Shared Function Made(Of T As New)(D As DBArrays.DBArrays) As Object
+        Dim m As Object = New T()
+        m.SetDB(D) : m.SetWTF(New WTFunctions.Functions)
+        Return m
+    End Function
+
+    <Theory, InlineData("NetlistPinNumber"), InlineData("PinlistPinNumber"), InlineData("")>
+    Public Sub FuturenetFlagsPinNamesInNumberFormatsAndListsEachPartsOwnPins(SubF As String)
+        Dim W = Sample(), fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_Fn" & SubF)
+        W.Nets(0).Pin = "A"
+        W.SubOutFileFormat = SubF : W.SortParts("Part, Comp", False) : W.SortNets("Net, Comp, Pin", W.Nets)
+        Dim PH = "", PE = "", NH = "", NE = "", x = ""
+        Made(Of FuturenetF.FuturenetF)(W).SaveWireList(fn, PH, PE, NH, NE, x, x)
+        Assert.DoesNotContain("PINNN", PE)
+        If SubF = "" Then
+            Assert.Equal("PinlistPinName", Made(Of FuturenetF.FuturenetF)(NewDBA()).GetFileType(fn, 0))
+        Else
+            Assert.Contains("PINNN Pin is not a number [", NE)
+        End If
+        If SubF.StartsWith("Net") Then Assert.Matches("DATA,2,U2\s+DATA,3,NE555(\s+DATA,23,\d)+\s+DATA,23,A\s+\)", IO.File.ReadAllText(fn))
+    End Sub
+
+    <Fact>
+    Public Sub IntergraphReportsPartErrorsUnderTheirHeading()
+        Dim fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_Ig.net"), H = "", HE = "", PH = "", PE = "", NH = "", NE = "", EH = "", EE = "", x = ""
+        IO.File.WriteAllText(fn, "%PART" & vbCrLf & "RES R1 EXTRA" & vbCrLf & "%NET" & vbCrLf & "N1 R1-1 R1-2" & vbCrLf & "$" & vbCrLf)
+        Made(Of IntergraphF.IntergraphF)(NewDBA()).LoadWireList(fn, H, HE, PH, PE, NH, NE, EH, EE, x, x)
+        Assert.Contains("PCE", PE)
+        Assert.StartsWith("Components", PH)
+    End Sub
+
+    <Fact>
+    Public Sub Layo1PCBChecksThePartNotThePackage()
+        Dim W = Sample(), fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_L1.CMP"), PH = "", PE = "", x = ""
+        W.OutXref(0).Part = ""
+        W.SortParts("Part, Pkg, Comp", False)
+        Made(Of Layo1PCBF.Layo1PCBF)(W).SavePartsList(fn, PH, PE, x, x)
+        Assert.Contains("PRTNMDU", PE)
+    End Sub
+
+    <Fact>
+    Public Sub UnknownNamesAnEmptyNetByItsNumber()
+        Dim R = NewDBA(), fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_Un.net"), x = ""
+        IO.File.WriteAllText(fn, "Net  Part  Pad  Pin  Sheet" & vbCrLf & "N$1 R1 1 1 1" & vbCrLf & "  U1 3 3 1" & vbCrLf & "N$2" & vbCrLf)
+        Made(Of UnknownF.UnknownF)(R).LoadWireList(fn, x, x, x, x, x, x)
+        Assert.Equal("NET2", R.Nets(2).Net)
+        Assert.Equal("", R.Nets(2).Component)
     End Sub
 End Class

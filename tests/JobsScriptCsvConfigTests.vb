@@ -48,4 +48,45 @@ Public Class JobsScriptCsvConfigTests
         Console.WriteLine(File.ReadAllText(outp))
         Console.WriteLine(Vars.GenMode & " " & DBF.OutputWireListPath)
     End Sub
+
+    ''' <summary>Runs act once f shows (modal), then hides f if act left it open.</summary>
+    Private Shared Sub Modal(f As Form, act As Action)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               If Not f.Visible Then Exit Sub
+                               t.Stop() : act() : If f.Visible Then f.Hide()
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub Probe_Csv()
+        ProgramHarness.LoadSample()
+        Dim Parts = ProgramHarness.PartsText("PV") : Dim Nets = ProgramHarness.NetsText()
+        Dim c = Cases._CSVInOut
+        Vars.GenMode = "CSV"
+        Modal(c, Sub()
+                     CType(Ctl(c, "DefaultBton"), Button).PerformClick()
+                     c.PH(2).SelectedIndex = 3
+                     CType(Ctl(c, "ExecuteBton"), Button).PerformClick()
+                     Console.WriteLine("after exec vis=" & c.Visible)
+                     CType(Ctl(c, "CancelBton"), Button).PerformClick()
+                     Console.WriteLine("after cancel vis=" & c.Visible)
+                 End Sub)
+        Cases._Main.DoDoExportCSVFile()
+        Console.WriteLine("export returned " & DBF.OutputWireListPath & " | " & DBF.OutputPartListPath)
+        Console.WriteLine(File.ReadAllText(DBF.OutputWireListPath))
+        Console.WriteLine(File.ReadAllText(DBF.OutputPartListPath))
+        Dim n = ProgramHarness.Kept(DBF.OutputWireListPath)
+        c.ADNfiln = n : c.ADPfiln = DBF.OutputPartListPath
+        Modal(c, Sub()
+                     Console.WriteLine("import shown " & c.Text & " " & Ctl(c, "ExecuteBton").Text)
+                     CType(Ctl(c, "ExecuteBton"), Button).PerformClick()
+                 End Sub)
+        Cases._Main.DoDoImportCSVFile()
+        Console.WriteLine("import returned " & Vars.InMode)
+        Console.WriteLine(String.Join(";", ProgramHarness.NetsText()))
+        Console.WriteLine(String.Join(";", ProgramHarness.PartsText("PV")))
+        Console.WriteLine(String.Join(";", Parts))
+    End Sub
 End Class

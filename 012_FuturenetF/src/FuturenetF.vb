@@ -57,7 +57,7 @@ Public Class FuturenetF
                     PartsWritten = WriteNetParts(bw, LineNo, PartErrors, DBA.Parts)
                     NetsWritten = WriteNetNets(bw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
                 End If
-            Case Else
+            Case "PinlistPinName", "PinlistPinNumber"
                 WritePinHeader(bw, LineNo, filn)
                 ' The pinlist format has no separate parts section, so parts count as written.
                 PartsWritten = True

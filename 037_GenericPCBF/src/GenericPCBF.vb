@@ -106,7 +106,7 @@ Public Class GenericPCBF
             PinsPerPrintLine = PinsPerPrintLine + 1
             ' After 12 pins, wrap only when the next entry continues the same net. A net therefore
             ' never ends with an empty continuation line.
-            If PinsPerPrintLine = 12 And DBA.Nets(I + 1).Net = ARAN(I).Net Then
+            If PinsPerPrintLine = 12 And ARAN(I + 1).Net = ARAN(I).Net Then
                 If ARAN(I + 1).Net = PN Then
                     WTF.WriteLine(obw, LineNo, PL)
                     PL = ""

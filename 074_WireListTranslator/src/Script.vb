@@ -413,7 +413,7 @@ Public Class Script
             _Main.LoadInNetTxt(FilnPath, True)
             UpdateChangePinName()
         Else
-            OutputWireListPath = FilnPath : OutputPartListPath = PartFilnPath : LoadAll(True)
+            OutputWireListPath = FilnPath : OutputPartListPath = PartFilnPath : CaseRegenOutNet(FilnPath, "") : LoadAll(True)
             _Main.SST.SelectedIndex = 4 : _Main.OutNet.Select()
         End If
 
@@ -478,11 +478,9 @@ Public Class Script
 
         Dim cmd As String = "" : Dim param As String = "" : Dim Macro As String = "" : Dim cr As String = ""
         Dim ln As Integer = 0 : Dim LV As String = "" : Dim value As String = "" : Dim y As String = ""
-        ' tfn must name an existing file. This reader and the writer below are closed at once, so
-        ' ibr and obw hold closed streams until an Open command replaces them. Creating the writer
-        ' creates or empties a file named Tmp in the working directory.
-        Dim ibr As StreamReader = New StreamReader(tfn)
-        Dim obw As StreamWriter = New StreamWriter("Tmp")
+        ' ibr and obw hold closed streams until an Open command replaces them.
+        Dim ibr As StreamReader = StreamReader.Null
+        Dim obw As StreamWriter = StreamWriter.Null
 
         Dim Pause As Integer = 0 : Dim Msg As String = ""
         Dim Title As MsgBoxStyle = vbCritical
