@@ -57,12 +57,12 @@ Public Class FuturenetF
                     PartsWritten = WriteNetParts(bw, LineNo, PartErrors, DBA.Parts)
                     NetsWritten = WriteNetNets(bw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
                 End If
-            Case "PinlistPinName", "PinlistPinNumber"
+            Case Else
                 WritePinHeader(bw, LineNo, filn)
                 ' The pinlist format has no separate parts section, so parts count as written.
                 PartsWritten = True
                 If DBA.DSO Then
-                    NetsWritten = WritePinNets(bw, LineNo, NetErrors, DBA.SortedParts)
+                    NetsWritten = WritePinNets(bw, LineNo, PartErrors, DBA.SortedParts)
                 Else
                     NetsWritten = WritePinNets(bw, LineNo, NetErrors, DBA.Parts)
                 End If
