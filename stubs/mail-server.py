@@ -28,6 +28,9 @@ def login(server, session, envelope, mechanism, data):
 
 tls = ssl.create_default_context(ssl.Purpose.CLIENT_AUTH)
 tls.load_cert_chain(cert, key)
+# Mono's SmtpClient asks for TLS 1.0 only (SslProtocols.Default).
+tls.minimum_version = ssl.TLSVersion.TLSv1
+tls.set_ciphers("DEFAULT:@SECLEVEL=0")
 loop = asyncio.new_event_loop()
 loop.run_until_complete(loop.create_server(
     lambda: SMTP(Saver(), tls_context=tls, require_starttls=True, auth_required=True, authenticator=login),

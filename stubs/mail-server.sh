@@ -14,7 +14,7 @@ if [ ! -f /usr/local/share/ca-certificates/smtp-standin.crt ] || [ ! -f $D/key.p
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=$HOST" \
     -addext "subjectAltName=DNS:$HOST" -keyout $D/key.pem -out $D/cert.pem 2>/dev/null
   cp $D/cert.pem /usr/local/share/ca-certificates/smtp-standin.crt
-  update-ca-certificates >/dev/null
+  update-ca-certificates >/dev/null 2>&1
 fi
 up() { /usr/bin/python3 -c "import socket; socket.create_connection(('127.0.0.1', 587), 1).close()" 2>/dev/null; }
 up && exit 0

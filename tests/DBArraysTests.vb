@@ -61,9 +61,11 @@ Public Class DBArraysTests
         Dim tl As String = "."
         Dim errs As String = ""
         DBA.CheckCP("", "", 0, 7, tl, errs, DBA.Nets)
-        Assert.Contains("CNM", errs)
-        Assert.Contains("PINNM", errs)
+        Assert.Equal("", errs)
         Assert.Equal(".", tl)
+        DBA.CheckCP("R1", "", 1, 7, tl, errs, DBA.Nets)
+        Assert.Contains("PINNM", errs)
+        Assert.DoesNotContain("CNM", errs)
     End Sub
 
     <Fact>

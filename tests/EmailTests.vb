@@ -7,52 +7,65 @@ Imports WireListTranslator
 Public Class EmailTests
     Const MailDir As String = "/var/lib/smtp-standin/mail"
 
-    Private Shared Sub StartStandIn()
+    ''' <summary>Starts a stand-in of stubs/ (it does nothing when it runs already).</summary>
+    Friend Shared Sub StartStandIn(ByVal Script As String)
         Dim D As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(D, "stubs/mail-server.sh"))
+        Do Until File.Exists(Path.Combine(D, "stubs", Script))
             D = Path.GetDirectoryName(D.TrimEnd("/"c))
         Loop
-        Dim P = Process.Start("bash", Path.Combine(D, "stubs/mail-server.sh"))
+        Dim P = Process.Start("bash", Path.Combine(D, "stubs", Script))
         P.WaitForExit()
         Assert.Equal(0, P.ExitCode)
     End Sub
 
+    Private Shared Failed As Exception
+
     ''' <summary>Runs Act on the UI thread once the modal window opened next is up.</summary>
-    Private Shared Sub Later(ByVal Act As Action)
+    Friend Shared Function Later(ByVal Act As Action) As Timer
         Dim T As New Timer With {.Interval = 300}
         AddHandler T.Tick, Sub()
                                T.Dispose()
-                               Act()
+                               Try
+                                   Act()
+                               Catch ex As Exception
+                                   Failed = If(Failed, ex)
+                               End Try
                            End Sub
         T.Start()
-    End Sub
+        Return T
+    End Function
 
     ''' <summary>Reads and closes the message box on top.</summary>
     Private Shared Function Answer() As String
         Dim F As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-        Answer = CStr(F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F))
+        Dim Text = F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If Text Is Nothing Then Return ""
         F.Close()
+        Return CStr(Text.GetValue(F))
     End Function
 
     ''' <summary>Help > Format request, with Act done in the open dialog before it is cancelled.</summary>
     Private Shared Sub InDialog(ByVal Act As Action)
-        Dim Err As Exception = Nothing
+        Failed = Nothing
         ProgramHarness.Start()
         Later(Sub()
                   Try
                       Act()
-                  Catch ex As Exception
-                      Err = ex
+                  Finally
+                      Cases._Email.ECancel.PerformClick()
                   End Try
-                  Cases._Email.ECancel.PerformClick()
               End Sub)
         Cases._Main.DoFieFormatRequest.PerformClick()
-        If Err IsNot Nothing Then Throw Err
+        ' Forms still owned (the file dialog's) would lay out the disposed dialog when finalized at unload.
+        For Each F As Form In Cases._Email.OwnedForms
+            F.Owner = Nothing
+        Next
+        If Failed IsNot Nothing Then Throw Failed
     End Sub
 
     <Fact>
     Public Sub Send_ArrivesWithSubjectBodyAndAttachment()
-        StartStandIn()
+        StartStandIn("mail-server.sh")
         Dim Att As String = Path.Combine(Path.GetTempPath(), "request.net")
         File.WriteAllText(Att, "NET GND C1.2")
         Dim Before = Directory.GetDirectories(MailDir)
@@ -62,7 +75,11 @@ Public Class EmailTests
                      E.EName.Text = "Ann User"
                      E.EAddress.Text = "ann@example.com"
                      E.EMessage.Text = "Please add format X."
-                     Later(Sub() SendKeys.SendWait(Att & "{ENTER}"))
+                     Later(Sub()
+                               Dim Fl = BindingFlags.NonPublic Or BindingFlags.Instance
+                               CType(GetType(FileDialog).GetField("fileNameComboBox", Fl).GetValue(E.EFopen), ComboBox).Text = Att
+                               CType(GetType(FileDialog).GetField("openSaveButton", Fl).GetValue(E.EFopen), Button).PerformClick()
+                           End Sub)
                      E.EBrowse.PerformClick()
                      Assert.Contains(Att, E.EAttachments.Text)
                      Later(Sub() Said = Answer())
@@ -77,7 +94,7 @@ Public Class EmailTests
 
     <Fact>
     Public Sub Send_WithEmptyAddress_IsRefused()
-        StartStandIn()
+        StartStandIn("mail-server.sh")
         Dim Before = Directory.GetDirectories(MailDir).Length
         Dim Said As String = ""
         InDialog(Sub()
@@ -87,13 +104,41 @@ Public Class EmailTests
                      E.EMessage.Text = "Please add format X."
                      Assert.False(E.ESend.Enabled)
                      Assert.Equal("Email : *", E.Label2.Text)
-                     Dim T As New Timer With {.Interval = 2000}
-                     AddHandler T.Tick, Sub() Said = Answer()
-                     T.Start()
-                     E.ESend.PerformClick()
-                     T.Dispose()
+                     Using Later(Sub() Said = Answer())
+                         E.ESend.PerformClick()
+                     End Using
                  End Sub)
         Assert.Equal("", Said)
         Assert.Equal(Before, Directory.GetDirectories(MailDir).Length)
+    End Sub
+End Class
+
+''' <summary>File > Print through CUPS to the stand-in PDF printer (stubs/printer.sh).</summary>
+Public Class PrintTests
+    <Fact>
+    Public Sub Print_WireList_WritesPdfWithItsLines()
+        ' Mono reads the printers when the program starts, so .ci/run starts this stand-in before the tests.
+        EmailTests.StartStandIn("printer.sh")
+        ProgramHarness.LoadSample()
+        Dim M = Cases._Main
+        M.SST.SelectedIndex = 2
+        Dim Before = Directory.GetFiles("/var/lib/pdf-printer")
+        Using EmailTests.Later(Sub() Application.OpenForms(Application.OpenForms.Count - 1).AcceptButton.PerformClick())
+            M.DoPrint.PerformClick()
+        End Using
+        Dim Printed As String = ""
+        For i As Integer = 1 To 100
+            For Each F In Directory.GetFiles("/var/lib/pdf-printer").Except(Before)
+                Dim P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & F & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Printed = System.Text.RegularExpressions.Regex.Replace(P.StandardOutput.ReadToEnd(), " +", " ")
+            Next
+            If Printed.Contains("Wire List") Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Assert.Equal(M.NL.RowCount + 3, UBound(PDat))
+        For i As Integer = 0 To UBound(PDat) - 1
+            Assert.Contains(System.Text.RegularExpressions.Regex.Replace(PDat(i), " +", " ").Trim(), Printed)
+        Next
+        Assert.Contains("Wire List", PDat(0))
     End Sub
 End Class

@@ -1,12 +1,64 @@
 Imports Xunit
+Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' Format modules 001-037: each writer's output is read back by its own reader and named by its
-''' own detector. Carries lists what the format keeps: P K L V part fields, N net names, E empty
-''' nets, # components renumbered.
+''' Format modules 001-037: through the program's Generate, Detect and Open as a user uses them,
+''' and called directly for the whole of what each writer writes before the demo cut.
 ''' </summary>
 Public Class FormatsATests
+
+    ' Mode|Sub|Class|parts sort of Cases.12 (! even without DSO)|nets sort (R RealPCB, C Comp, Pin)|Carries|Detect|
+    ' why not through the program. Carries: P K L V part fields, N net names, E empty nets, # components renumbered.
+    ' "cut": the demo cut drops the end marker the reader needs; "dialog": Open asks for the part list in a window.
+    Private Shared ReadOnly Table() As String = {
+        "CirCADianDesigner||CirCADianDesignerF|Part,Comp||PVNE|Standard|cut", "Pad2Pad||Pad2PadF|||NE|Standard|",
+        "FreePCB||FreePCBF|||NE|Standard|", "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard|", "JumboCAD||JumboCADF|Part, Lib, Comp||PLNE|Standard|cut",
+        "McCAD|Name|McCADF|Part, Pkg, Comp||PKNE|Name|dialog", "McCAD|Number|McCADF|Part, Pkg, Comp||PK#|Number|dialog",
+        "Intergraph||IntergraphF|Part, Comp||PNE|Standard|cut", "EasyPC||EasyPCF|Part, Pkg, Comp||PKNE|Standard|",
+        "RealPCB||RealPCBF|Pkg, Lib, Comp|R|KLVN|Standard|cut", "Algorex||AlgorexF|||PNE|Standard|",
+        "Futurenet|NetlistPinName|FuturenetF|Part, Comp||PNE|NetlistPinNumber|", "Futurenet|NetlistPinNumber|FuturenetF|Part, Comp||PNE|NetlistPinNumber|",
+        "Futurenet|PinlistPinName|FuturenetF|Part, Comp||PN|PinlistPinNumber|", "Futurenet|PinlistPinNumber|FuturenetF|Part, Comp||PN|PinlistPinNumber|",
+        "Dash||DashF|Pkg, Comp||KNE|Standard|", "BSch||BSchF|Pkg, Comp||KNE|Standard|cut", "DKMagic||DKMagicF|||NE|Standard|",
+        "ZenitPCB||ZenitPCBF|Part, Val, Comp||PVNE|Standard|cut", "gEDA||gEDAF|||NE|Standard|", "Case||CaseF|Pkg, Comp||KN|Standard|",
+        "Accel||AccelF|Pkg, Val, Comp||KVNE|Standard|", "BoardMaker||BoardMakerF|Pkg, Comp||KVNE|Standard|",
+        "Fritzing|Board|FritzingF|||PE|Board|", "Fritzing|Schematic|FritzingF|||PE|Schematic|", "Telesis||TelesisF|Pkg, Val, Comp||KVNE|Standard|cut",
+        "Layo1PCB||Layo1PCBF|Part, Pkg, Comp||PKNE|Standard|dialog", "Applicon|BRAVO|AppliconF|Part, Val, Comp||PNE|BRAVO|",
+        "Applicon|LEAP|AppliconF|||PNE|LEAP|", "Vectron||VectronF|Pkg, Comp||KNE|Standard|dialog", "ECAD||ECADF|||NE|Standard|",
+        "DraftsmanEE||DraftsmanEEF|||NE|Standard|", "Mentor|Hyphen|MentorF|Part, Pkg, Comp||PKNE|Hyphen|dialog",
+        "Mentor|Period|MentorF|Part, Pkg, Comp||PKNE|Period|dialog", "XLDesigner||XLDesignerF.XLDesigner|Part, Pkg, Val, Comp||PKVNE|Standard|",
+        "DesignSpark||DesignSparkF|Part, Pkg, Comp||PKNE|Standard|", "ComputerVision||ComputerVisionF|||NE|Standard|",
+        "Scicards|Formatted|ScicardsF|Pkg, Part, Comp||PKNE|Formatted|", "Scicards|Standard|ScicardsF|Pkg, Part, Comp||PKNE|Standard|",
+        "Unknown||UnknownF||||Standard|", "KiCad||KiCadF|Pkg, Lib, Comp|C|KLVN|EESchema|", "Tango|Period|TangoF|Pkg, Part, Comp||PKNE|Period|",
+        "Tango|Comma|TangoF|Pkg, Part, Comp||PKNE|Comma|", "Tango|Hyphen|TangoF|Pkg, Part, Comp||PKNE|Hyphen|",
+        "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard|"}
+
+    Public Shared Iterator Function ThroughProgram() As IEnumerable(Of Object())
+        For Each r In Table
+            If r.Split("|"c)(7) = "" Then Yield New Object() {r}
+        Next
+    End Function
+
+    <Theory, MemberData(NameOf(ThroughProgram))>
+    Public Sub ProgramWritesDetectsAndReadsBack(Row As String)
+        Dim f = Row.Split("|"c), Fields = f(5).Replace("L", "")
+        ProgramHarness.LoadSample()
+        Dim Parts = ProgramHarness.PartsText(Fields), Nodes = Named(f(5))
+        Dim kept = ProgramHarness.Kept(ProgramHarness.Save(f(0), f(1), "net"))
+        Assert.Contains(f(0) & "." & f(6), ProgramHarness.Detected(kept))
+        ProgramHarness.Open(f(0), kept)
+        Assert.NotEmpty(ProgramHarness.NetsText())
+        Assert.Subset(Nodes, Named(f(5)))
+        Assert.Subset(New HashSet(Of String)(Parts), New HashSet(Of String)(ProgramHarness.PartsText(Fields)))
+    End Sub
+
+    Private Shared Function Named(Carries As String) As HashSet(Of String)
+        Dim r As New HashSet(Of String)
+        For Each n In ProgramHarness.NetsText()
+            r.Add(If(Carries.Contains("N"), n, n.Split(" "c)(1)))
+        Next
+        Return r
+    End Function
 
     Private Shared Function NewDBA() As DBArrays.DBArrays
         Dim D As New DBArrays.DBArrays
@@ -17,7 +69,7 @@ Public Class FormatsATests
         Return D
     End Function
 
-    ''' <summary>Parts with their out cross-reference, as a loaded list has them, and four nets out of order plus an empty one.</summary>
+    ''' <summary>Parts with their out cross-reference rows, four nets out of order (one of 16 pins) and an empty net.</summary>
     Private Shared Function Sample() As DBArrays.DBArrays
         Dim D = NewDBA(), e As String = ""
         For Each s In {"U2|NE555|DIP8|LIN|NE555", "C1|CAP|C0805|DISC|100N", "R2|RES|R0805|DISC|4K7", "C2|CAP|C0805|DISC|10U", "R1|RES|R0805|DISC|10K", "U1|LM358|SO8|LIN|LM358"}
@@ -59,7 +111,6 @@ Public Class FormatsATests
 
     Private Shared Function PartsOf(D As DBArrays.DBArrays, Carries As String) As String
         Dim L As New List(Of String)
-        If Carries.Replace("N", "").Replace("E", "").Replace("#", "") = "" Then Return ""
         For i = 0 To UBound(D.Parts) - 1
             With D.Parts(i)
                 L.Add(.Component & If(Carries.Contains("P"), " " & .Part, "") & If(Carries.Contains("K"), " " & .Package, "") &
@@ -70,7 +121,7 @@ Public Class FormatsATests
         Return String.Join(",", L)
     End Function
 
-    ''' <summary>Calls a module member with the file name and empty strings for its ByRef texts.</summary>
+    ''' <summary>Calls a module member with the file name and empty strings for its ByRef texts, which are gathered in Texts.</summary>
     Private Shared Function Run(m As Object, Name As String, filn As String, ByRef Texts As String) As Object
         Dim mi = m.GetType().GetMethod(Name)
         If mi Is Nothing Then Return Nothing
@@ -82,41 +133,19 @@ Public Class FormatsATests
         Return r
     End Function
 
-    ''' <summary>Mode|Sub|Class|parts sort (! even without DSO)|nets sort|Carries|Detect, sorted as Cases.12 does.</summary>
-    Public Shared Iterator Function Formats() As IEnumerable(Of Object())
-        For Each r In {"CirCADianDesigner||CirCADianDesignerF|Part,Comp||PVNE|Standard", "Pad2Pad||Pad2PadF|||NE|Standard",
-                       "FreePCB||FreePCBF|||NE|Standard", "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard", "JumboCAD||JumboCADF|Part, Lib, Comp||PLNE|Standard",
-                       "McCAD|Name|McCADF|Part, Pkg, Comp||PKNE|Name", "McCAD|Number|McCADF|Part, Pkg, Comp||PK#|Number",
-                       "Intergraph||IntergraphF|Part, Comp||PNE|Standard", "EasyPC||EasyPCF|Part, Pkg, Comp||PKNE|Standard",
-                       "RealPCB||RealPCBF|Pkg, Lib, Comp|R|KLVN|Standard", "Algorex||AlgorexF|||PNE|Standard",
-                       "Futurenet|NetlistPinName|FuturenetF|Part, Comp||PNE|NetlistPinNumber", "Futurenet|NetlistPinNumber|FuturenetF|Part, Comp||PNE|NetlistPinNumber",
-                       "Futurenet|PinlistPinName|FuturenetF|Part, Comp||PN|PinlistPinNumber", "Futurenet|PinlistPinNumber|FuturenetF|Part, Comp||PN|PinlistPinNumber",
-                       "Dash||DashF|Pkg, Comp||KNE|Standard", "BSch||BSchF|Pkg, Comp||KNE|Standard", "DKMagic||DKMagicF|||NE|Standard",
-                       "ZenitPCB||ZenitPCBF|Part, Val, Comp||PVNE|Standard", "gEDA||gEDAF|||NE|Standard", "Case||CaseF|Pkg, Comp||KN|Standard",
-                       "Accel||AccelF|Pkg, Val, Comp||KVNE|Standard", "BoardMaker||BoardMakerF|Pkg, Comp||KVNE|Standard",
-                       "Fritzing|Board|FritzingF|||PE|Board", "Fritzing|Schematic|FritzingF|||PE|Schematic", "Telesis||TelesisF|Pkg, Val, Comp||KVNE|Standard",
-                       "Layo1PCB||Layo1PCBF|Part, Pkg, Comp||PKNE|Standard", "Applicon|BRAVO|AppliconF|Part, Val, Comp||PNE|BRAVO",
-                       "Applicon|LEAP|AppliconF|||PNE|LEAP", "Vectron||VectronF|Pkg, Comp||KNE|Standard", "ECAD||ECADF|||NE|Standard",
-                       "DraftsmanEE||DraftsmanEEF|||NE|Standard", "Mentor|Hyphen|MentorF|Part, Pkg, Comp||PKNE|Hyphen",
-                       "Mentor|Period|MentorF|Part, Pkg, Comp||PKNE|Period", "XLDesigner||XLDesignerF.XLDesigner|Part, Pkg, Val, Comp||PKVNE|Standard",
-                       "DesignSpark||DesignSparkF|Part, Pkg, Comp||PKNE|Standard", "ComputerVision||ComputerVisionF|||NE|Standard",
-                       "Scicards|Formatted|ScicardsF|Pkg, Part, Comp||PKNE|Formatted", "Scicards|Standard|ScicardsF|Pkg, Part, Comp||PKNE|Standard",
-                       "Unknown||UnknownF||||Standard", "KiCad||KiCadF|Pkg, Lib, Comp|CP|KLVN|EESchema", "Tango|Period|TangoF|Pkg, Part, Comp||PKNE|Period",
-                       "Tango|Comma|TangoF|Pkg, Part, Comp||PKNE|Comma", "Tango|Hyphen|TangoF|Pkg, Part, Comp||PKNE|Hyphen",
-                       "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard"}
-            For Each DSO In {True, False}
-                Yield New Object() {r, DSO}
-            Next
+    Public Shared Iterator Function Direct() As IEnumerable(Of Object())
+        For Each r In Table
+            Yield New Object() {r, True}
+            Yield New Object() {r, False}
         Next
     End Function
 
-    <Theory, MemberData(NameOf(Formats))>
-    Public Sub WriterOutputReadsBackAndIsDetected(Row As String, DSO As Boolean)
+    <Theory, MemberData(NameOf(Direct))>
+    Public Sub WriterOutputReadsBackWholeAndIsDetected(Row As String, DSO As Boolean)
         Dim f = Row.Split("|"c), Carries = f(5), PKey = f(3)
         Dim Cls = If(f(2).Contains("."), f(2), f(2) & "." & f(2))
         Dim Ty = Assembly.Load(Cls.Split("."c)(0)).GetType(Cls)
-        Dim WTF As New WTFunctions.Functions
-        Dim W = Sample()
+        Dim W = Sample(), WTF As New WTFunctions.Functions
         W.SubOutFileFormat = f(1) : W.DSO = DSO
         If PKey.StartsWith("!") Then PKey = PKey.Substring(1) : W.SortParts(PKey, False)
         If DSO And PKey <> "" Then W.SortParts(PKey, False)
@@ -125,8 +154,7 @@ Public Class FormatsATests
             If DSO Then ReDim W.Nets1(UBound(W.Nets)) : W.SortNets("Net", W.Nets) : W.SortedNets.CopyTo(W.Nets1, 0)
         End If
         If DSO Then W.SortNets(If(f(4) = "", "Net, Comp, Pin", "Comp, Pin"), W.Nets)
-        Dim fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_" & f(0) & f(1) & DSO)
-        Dim SaveTexts As String = "", LoadTexts As String = ""
+        Dim fn = Path.Combine(Path.GetTempPath(), "FormatsA_" & f(0) & f(1) & DSO), SaveTexts = "", LoadTexts = ""
         Dim m = Activator.CreateInstance(Ty) : m.SetDB(W) : m.SetWTF(WTF)
         Run(m, "SaveWireList", fn & ".net", SaveTexts)
         Run(m, "SavePartsList", fn & ".prt", SaveTexts)
@@ -137,9 +165,9 @@ Public Class FormatsATests
         Assert.Equal(f(6), CStr(Run(m, "GetFileType", fn & ".net", LoadTexts)))
         Assert.Equal("", R.PunctuationErr)
         Run(m, "LoadWireList", fn & ".net", LoadTexts)
-        If IO.File.Exists(fn & ".prt") Then Run(m, "LoadPartList", fn & ".prt", LoadTexts)
+        If File.Exists(fn & ".prt") Then Run(m, "LoadPartList", fn & ".prt", LoadTexts)
         Assert.Equal(NetsOf(W, Carries), NetsOf(R, Carries))
-        Assert.Equal(PartsOf(W, Carries), PartsOf(R, Carries))
+        If Carries.IndexOfAny("PKLV".ToCharArray) >= 0 Then Assert.Equal(PartsOf(W, Carries), PartsOf(R, Carries))
         Assert.DoesNotContain("L - ", LoadTexts)
         Assert.DoesNotContain("L ! ", LoadTexts)
     End Sub
@@ -152,7 +180,7 @@ Public Class FormatsATests
 
     <Theory, InlineData("NetlistPinNumber"), InlineData("PinlistPinNumber"), InlineData("")>
     Public Sub FuturenetFlagsPinNamesInNumberFormatsAndListsEachPartsOwnPins(SubF As String)
-        Dim W = Sample(), fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_Fn" & SubF)
+        Dim W = Sample(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_Fn" & SubF)
         W.Nets(0).Pin = "A"
         W.SubOutFileFormat = SubF : W.SortParts("Part, Comp", False) : W.SortNets("Net, Comp, Pin", W.Nets)
         Dim PH = "", PE = "", NH = "", NE = "", x = ""
@@ -163,13 +191,17 @@ Public Class FormatsATests
         Else
             Assert.Contains("PINNN Pin is not a number [", NE)
         End If
-        If SubF.StartsWith("Net") Then Assert.Matches("DATA,2,U2\s+DATA,3,NE555(\s+DATA,23,\d)+\s+DATA,23,A\s+\)", IO.File.ReadAllText(fn))
+        If Not SubF.StartsWith("Net") Then Exit Sub
+        Assert.Matches("DATA,2,U2\s+DATA,3,NE555(\s+DATA,23,\d)+\s+DATA,23,A\s+\)", File.ReadAllText(fn))
+        NE = ""
+        Made(Of FuturenetF.FuturenetF)(NewDBA()).LoadWireList(fn, x, x, PH, PE, NH, NE, x, x)
+        Assert.Contains("Empty net [SPARE]", NE)
     End Sub
 
     <Fact>
     Public Sub IntergraphReportsPartErrorsUnderTheirHeading()
-        Dim fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_Ig.net"), H = "", HE = "", PH = "", PE = "", NH = "", NE = "", EH = "", EE = "", x = ""
-        IO.File.WriteAllText(fn, "%PART" & vbCrLf & "RES R1 EXTRA" & vbCrLf & "%NET" & vbCrLf & "N1 R1-1 R1-2" & vbCrLf & "$" & vbCrLf)
+        Dim fn = Path.Combine(Path.GetTempPath(), "FormatsA_Ig.net"), H = "", HE = "", PH = "", PE = "", NH = "", NE = "", EH = "", EE = "", x = ""
+        File.WriteAllText(fn, "%PART" & vbCrLf & "RES R1 EXTRA" & vbCrLf & "%NET" & vbCrLf & "N1 R1-1 R1-2" & vbCrLf & "$" & vbCrLf)
         Made(Of IntergraphF.IntergraphF)(NewDBA()).LoadWireList(fn, H, HE, PH, PE, NH, NE, EH, EE, x, x)
         Assert.Contains("PCE", PE)
         Assert.StartsWith("Components", PH)
@@ -177,7 +209,7 @@ Public Class FormatsATests
 
     <Fact>
     Public Sub Layo1PCBChecksThePartNotThePackage()
-        Dim W = Sample(), fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_L1.CMP"), PH = "", PE = "", x = ""
+        Dim W = Sample(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_L1.CMP"), PH = "", PE = "", x = ""
         W.OutXref(0).Part = ""
         W.SortParts("Part, Pkg, Comp", False)
         Made(Of Layo1PCBF.Layo1PCBF)(W).SavePartsList(fn, PH, PE, x, x)
@@ -186,8 +218,8 @@ Public Class FormatsATests
 
     <Fact>
     Public Sub UnknownNamesAnEmptyNetByItsNumber()
-        Dim R = NewDBA(), fn = IO.Path.Combine(IO.Path.GetTempPath(), "FormatsA_Un.net"), x = ""
-        IO.File.WriteAllText(fn, "Net  Part  Pad  Pin  Sheet" & vbCrLf & "N$1 R1 1 1 1" & vbCrLf & "  U1 3 3 1" & vbCrLf & "N$2" & vbCrLf)
+        Dim R = NewDBA(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_Un.net"), x = ""
+        File.WriteAllText(fn, "Net  Part  Pad  Pin  Sheet" & vbCrLf & "N$1 R1 1 1 1" & vbCrLf & "  U1 3 3 1" & vbCrLf & "N$2" & vbCrLf)
         Made(Of UnknownF.UnknownF)(R).LoadWireList(fn, x, x, x, x, x, x)
         Assert.Equal("NET2", R.Nets(2).Net)
         Assert.Equal("", R.Nets(2).Component)

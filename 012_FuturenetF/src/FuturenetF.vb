@@ -62,7 +62,7 @@ Public Class FuturenetF
                 ' The pinlist format has no separate parts section, so parts count as written.
                 PartsWritten = True
                 If DBA.DSO Then
-                    NetsWritten = WritePinNets(bw, LineNo, PartErrors, DBA.SortedParts)
+                    NetsWritten = WritePinNets(bw, LineNo, NetErrors, DBA.SortedParts)
                 Else
                     NetsWritten = WritePinNets(bw, LineNo, NetErrors, DBA.Parts)
                 End If

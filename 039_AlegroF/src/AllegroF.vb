@@ -291,7 +291,7 @@ Public Class AllegroF
         ibr.Dispose()
 
         DBA.LoadEnd(True, "", "", Part, PartHdr, PartErrors, True, "", "", _
-                     BadValue, NetHdr, NetErrors, EndReached, EndHdr, " ", 0, "", _
+                     BadValue, NetHdr, NetErrors, EndReached, EndHdr, EndErrors, 0, "", _
                      0, "", WireListFile, filn, True)
     End Sub
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String

@@ -58,7 +58,7 @@ Public Class CADintF
         WTF.WriteLine(obw, ln, Placeholder)
         obw.Close()
         obw.Dispose()
-        DBA.SaveEnd(XComExists, PartHdr, PartErrors, True, "", "", XNetExists, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(XComExists, PartHdr, PartErrors, XValExists, ValueHdr, ValueErrors, XNetExists, NetHdr, NetErrors, WireListFile, filn, True)
 
     End Sub
     Private Function WriteNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ARAN() As Net) As Boolean
@@ -497,10 +497,10 @@ Public Class CADintF
             If Not WTF.GetSplitVals(tl, comp, pinn, ",") Then DBA.AddToET("CMM", LineNo, True, "C", tl, ",", XisFile, "E")
 
             ' A value starting with "*" is a package; otherwise it is a part name. One starred
-            ' line switches SubInFileFormat to "Pkg" for the rest of the load, and it is never
+            ' line switches SubInFileFormat to "Package" for the rest of the load, and it is never
             ' switched back here.
             If WTF.LeftStr(pinn, 1) = "*" Then
-                DBA.SubInFileFormat = "Pkg"
+                DBA.SubInFileFormat = "Package"
                 PackageValue = WTF.TrimIt(pinn, "*")
                 PartValue = ""
                 upn = False

@@ -59,12 +59,11 @@ Public Class CadnetixF
         Dim Pin As String = ""
         Dim Errs As String = ""
 
-        ReDim Preserve DBA.Nets(UBound(ARAN) + 1)
         DidErrors = False
         tl = "NET LIST"
         WTF.WriteLine(obw, LineNo, tl)
         tl = ""
-        If DBA.SubOutFileFormat = "NODES" Then
+        If DBA.SubOutFileFormat = "Nodes" Then
             WTF.WriteLine(obw, LineNo, tl)
         End If
         ' The last element of ARAN is never visited. The i + 1 lookups below rely on this bound.

@@ -405,16 +405,16 @@ EndNet:
                     ' is still at the first line.
                     IFFLine = 0
                     Select Case TypeLine
-                        Case "CCF", "ECF"             ' a cable connection file
+                        Case "3000/5000CCF/8000CCF", "5000ECF"             ' a cable connection file
                             IsPartList = True
                             Call ReadCCF(filn, OBR, HeaderErrors, IsPartList, PartErrors, PartSectionOK, NetErrors, NodeSectionOK, EndErrors, EndSectionOK, IFFLine, Pcount, tmp)
-                        Case "NET"                    ' a wire list
+                        Case "2000"                    ' a wire list
                             IsPartList = True
                             Call ReadNET(filn, OBR, HeaderErrors, IsPartList, NetErrors, NodeSectionOK, EndErrors, EndSectionOK, IFFLine, tmp)
                             PartSectionOK = True
                         ' BD/NDF files have no parts section. Components are created from the
                         ' net lines as they are read.
-                        Case "BD/NDF"                 'a breadboard part file
+                        Case "5000BD/8000NDF"                 'a breadboard part file
                             IsPartList = True
                             Call ReadOther(filn, OBR, PartSectionOK, NetErrors, NodeSectionOK, IFFLine, tmp)
                             IsPartList = True
@@ -553,25 +553,25 @@ EndNet:
         If (HasCCF And Not HasDash And HasColon And HasOpenBrace And Not HasQuote And HasComma And _
             HasSemiColon) Then
             Needs = WTF.ReplaceNull(Needs, "-" + Chr(34))
-            ftype = "CCF"
+            ftype = "3000/5000CCF/8000CCF"
         End If
         If (HasECF And Not HasDash And HasColon And HasOpenBrace And Not HasQuote And HasComma And _
             HasSemiColon) Then
             Needs = WTF.ReplaceNull(Needs, "-" + Chr(34))
-            ftype = "ECF"
+            ftype = "5000ECF"
         End If
         ' BD/NDF has no header and needs colon, quote and semicolon, with no dash, brace or
         ' comma.
         If Not (HasCCF Or HasECF Or HasNETSection) And Not HasDash And HasColon And Not HasOpenBrace And HasQuote And Not HasComma And _
             HasSemiColon Then
             Needs = WTF.ReplaceNull(Needs, "-,$" + Chr(123) + Chr(125) + ",()")
-            ftype = "BD/NDF"
+            ftype = "5000BD/8000NDF"
         End If
         ' NET needs the NET line, dashes and commas, with no colon, brace, quote or semicolon.
         If (HasNETSection And HasNETSection And HasDash And Not HasColon And Not HasOpenBrace And Not HasQuote And HasComma And _
             Not HasSemiColon) Then
             Needs = WTF.ReplaceNull(Needs, Chr(123) + Chr(125) + ":;()" + Chr(34))
-            ftype = "NET"
+            ftype = "2000"
         End If
         If iff <> 0 Then
             ln = iff

@@ -245,13 +245,17 @@ Partial Public Class DBArrays
     End Function
 
     ''' <summary>
-    ''' Checks a node about to be written: a missing component or pin is logged against the line,
-    ''' and a node with neither leaves only its separator in tl.
+    ''' Checks a node about to be written: a missing component or pin is logged against the line.
+    ''' A node with neither (an empty net's entry, or the free last slot) is not a node: it is not
+    ''' logged, and a line holding only its separator is left as that separator.
     ''' </summary>
     Public Sub CheckCP(ByVal Comp As String, ByVal Pin As String, ByVal Index As Integer, ByVal LineNo As Integer, ByRef tl As String, ByRef Errors As String, ByRef ARA() As Net)
+        If Comp = "" And Pin = "" Then
+            If Len(Trim(tl)) = 1 Then tl = Trim(tl)
+            Exit Sub
+        End If
         ChkOutVal("C", Comp, LineNo, True, "N", tl, Errors)
         ChkOutVal("PIN", Pin, LineNo, True, "N", tl, Errors)
-        If Comp = "" And Pin = "" And Len(Trim(tl)) = 1 Then tl = Trim(tl)
     End Sub
 
     ''' <summary>

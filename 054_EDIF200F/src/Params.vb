@@ -92,9 +92,9 @@ Public Class Params
         ' This is set before Close so that FormClosing keeps OK True.
         BtonClose = True
 
-        SaveSetting("DalvoLia\Aspacker\WireListTranslator", "EDIF", "DefaultMode", DefaultMode)
-        SaveSetting("DalvoLia\Aspacker\WireListTranslator", "EDIF", "ApplyToAll", A2AC.ToString)
-        SaveSetting("DalvoLia\Aspacker\WireListTranslator", "EDIF", "WireListOnly", WLO.ToString)
+        SaveSetting("Dalvolia\AsPacker\WireListTranslator", "EDIF", "DefaultMode", DefaultMode)
+        SaveSetting("Dalvolia\AsPacker\WireListTranslator", "EDIF", "ApplyToAll", A2AC.ToString)
+        SaveSetting("Dalvolia\AsPacker\WireListTranslator", "EDIF", "WireListOnly", WLO.ToString)
         ' Only custom mode stores names; the other modes rebuild them from FN each time.
         If DefaultMode = "Custom" Then SaveCustomDefaults()
 
@@ -138,10 +138,10 @@ Public Class Params
     End Sub
 
     Private Sub SaveCustomDefaults()
-        SaveSetting("DalvoLia\Aspacker\WireListTranslator", "EDIF", "RefLibs", RL)
-        SaveSetting("DalvoLia\Aspacker\WireListTranslator", "EDIF", "LibName", LN)
-        SaveSetting("DalvoLia\Aspacker\WireListTranslator", "EDIF", "CircuitName", CN)
-        SaveSetting("DalvoLia\Aspacker\WireListTranslator", "EDIF", "DesignLib", DL)
+        SaveSetting("Dalvolia\AsPacker\WireListTranslator", "EDIF", "RefLibs", RL)
+        SaveSetting("Dalvolia\AsPacker\WireListTranslator", "EDIF", "LibName", LN)
+        SaveSetting("Dalvolia\AsPacker\WireListTranslator", "EDIF", "CircuitName", CN)
+        SaveSetting("Dalvolia\AsPacker\WireListTranslator", "EDIF", "DesignLib", DL)
 
     End Sub
 

@@ -412,10 +412,10 @@ Public Class ExpressPCBF
 			Pkg = WTF.TrimIt(Pkg, """")
 			CharCnt = Libn.Split(WTF.Quote).Length - 1
 			If CharCnt <> 2 Then
-				Call DBA.AddToET("LIBBM", LineNo, True, "C", Libn, """", Errors, "E")
+				Call DBA.AddToET("PKGBM", LineNo, True, "C", Libn, """", Errors, "E")
 			End If
 			Libn = WTF.TrimIt(Libn, """")
-			Call DBA.AddComponent(Pt, True, Pkg, False, "", True, Libn, False,
+			Call DBA.AddComponent(Pt, True, Pkg, True, Libn, False, "", False,
 			  "", LineNo, tl, True, Errors)
 		Loop
 

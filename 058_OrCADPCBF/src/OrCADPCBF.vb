@@ -1279,8 +1279,8 @@ Public Class OrCADPCBF
         ElseIf IsWirelist Then
             needs = WTF.ReplaceNull(needs, "#(),*""=.{}")
             FileType = "Wirelist"
-        ElseIf OpenParen And Not HasEOS And Not NetPartPad And Not Place And Not Device And Not StarParts And Not StarNets And Not Slash Then
-            needs = WTF.ReplaceNull(needs, "#,*""=.{}<>[]")
+        ElseIf OpenParen And CloseParen And Not HasEOS And Not NetPartPad And Not Place And Not Device And Not StarParts And Not StarNets And Not Slash Then
+            needs = WTF.ReplaceNull(needs, "#(),*""=.{}<>[]")
             FileType = "Netlist"
         End If
 

@@ -17,7 +17,7 @@ Public Class OsmondF
         WTF = WTFX
     End Function
 #End Region
-    Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef PartListFile As String, ByRef ProjectName As String)
+    Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef PartListFile As String, ByRef WireListFile As String, ByRef ProjectName As String)
         '  The print string variable
         Dim NetList() As DBArrays.DBArrays.Net
         Dim Lin As String = ""

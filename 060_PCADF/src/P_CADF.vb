@@ -613,7 +613,7 @@ Public Class P_CADF
             End If
         Loop
         If ALTPartsMid And ALTNetsMid Then
-            needs = WTF.ReplaceNull(needs, "-%{}.")
+            needs = WTF.ReplaceNull(needs, "-%{}.,")
             ft = "ALT"
         End If
         If NLTPartsEnd And NLTNetsMid Then
@@ -666,13 +666,13 @@ Public Class P_CADF
             If tl = "" Then
                 Continue Do
             End If
-            ' Reading stops at the first line starting with "}". LoadWireList reads the rest only
-            ' to keep the brace count in PCount.
+            ' A line starting with "}" closes a block, and the pin pairs of a {CN block end there.
             If WTF.LeftStr(tl, 1) = "}" Then
-                Exit Do
+                CNET = False
+                Continue Do
             End If
             CN = WTF.SplitString(tl, " ", False, False, WTF.Aray)
-            If CN < 2 Then
+            If CN < 2 And WTF.LeftStr(tl, 1) <> "{" Then
                 DBA.AddToET("PCE", LineNo, True, "C", tl, "", NetErrors, "E")
                 WTF.RedimIt(WTF.Aray, 2)
             End If

@@ -27,7 +27,7 @@ namespace PADS_PCBF
 			bool ret = false;
             return ret;
 		}
-        public void SaveWireList(string filn, ref string PartHdr, ref string PartErrors, ref string NetHdr, ref string NetErrors, ref string WireListFile, ref string PartListFile, ref string ProjectName)
+        public void SaveWireList(string filn, ref string PartHdr, ref string PartErrors, ref string NetHdr, ref string NetErrors, ref string PartListFile, ref string WireListFile, ref string ProjectName)
 		{
 			DBArrays.DBArrays.Net[] ARAN;
 			bool Xcasi;
@@ -249,7 +249,7 @@ namespace PADS_PCBF
 			T2 = "";
 			DBA.SaveEnd(Xcasi, ref PartHdr, ref PartErrors, true, ref ErrNL, ref T2, FixNets, ref NetHdr, ref NetErrors, ref WireListFile, ref filn, true);
 		}
-		public bool SavePartsList(ref string filn, ref string PartHdr, ref string Errors, string PartListFile, string ProjectName)
+		public bool SavePartsList(ref string filn, ref string PartHdr, ref string Errors, ref string PartListFile, string ProjectName)
 		{
 			int x;
 			StreamWriter obw;
@@ -549,11 +549,11 @@ namespace PADS_PCBF
 							Extend = true;
 							if (Strings.InStr(tl0, "2-3", CompareMethod.Binary) > 0)
 							{
-								DBA.SubInFileFormat = "2-3";
+								DBA.SubInFileFormat = "23";
 							}
 							if (Strings.InStr(tl0, "4-5", CompareMethod.Binary) > 0)
 							{
-								DBA.SubInFileFormat = "4-5";
+								DBA.SubInFileFormat = "45";
 							}
 						}
 
@@ -751,22 +751,22 @@ namespace PADS_PCBF
             else if (Expart1b)
             {
                 needs = WTF.ReplaceNull(needs, ",");
-                FileType = "2-3";
+                FileType = "23";
             }
             else if (Expart2b)
             {
                 needs = WTF.ReplaceNull(needs, ",");
-                FileType = "4-5";
+                FileType = "45";
             }
             else if (Extended)
             {
                 if (PL & NL & Expart1)
                 {
-                    FileType = "2-3";
+                    FileType = "23";
                 }
                 else if (PL & NL & SIG)
                 {
-                    FileType = "4-5";
+                    FileType = "45";
                 }
                 needs = WTF.ReplaceNull(needs, ",");
             }
@@ -781,12 +781,12 @@ namespace PADS_PCBF
             else if (PL & NL & Expart1 & !Items & !LK)
             {
                 needs = WTF.ReplaceNull(needs, ",");
-                FileType = "2-3";
+                FileType = "23";
             }
             else if (PL & NL & SIG & !Items & !LK)
             {
                 needs = WTF.ReplaceNull(needs, ",");
-                FileType = "4-5";
+                FileType = "45";
             }
             else if (NL & !PL & SIG & !Items & !LK)
             {

@@ -107,7 +107,6 @@ Public Class PCBEleganceF
         Dim cc As String = ""
         Dim p As String = ""
 
-        ReDim Preserve DBA.Nets(UBound(ARAN) + 1)
         Dim s As String = ""
 
         ' WriteNets also serves as a flag inside the loop: True while the current net was found

@@ -396,7 +396,6 @@ GoOn:
         Loop
         Ibrd.Close()
         Ibrd.Dispose()
-        HeaderErrors = ""
         PartErrors = PartErrors & ET
         If ET = "" Then
             GoodPart = True

@@ -61,6 +61,7 @@ Public Class ProCADF
             ' Ratsnest output has no banner or parts section; WriteRatsnestNets writes its own
             ' "$CON" line.
             Case "Ratsnest"
+                PartsOk = True
                 If DBA.DSO Then
                     NetsOKB = WriteRatsnestNets(Processing, templineno, NetErrors, DBA.SortedNets)
                 Else
@@ -81,7 +82,7 @@ Public Class ProCADF
         Processing.Dispose()
         NetErrors = NetErrors & xerr
         NetsOKB = WTF.ToBool(xerr)
-        DBA.SaveEnd(True, "", "", True, "", "", NetsOKB, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(PartsOk, PartHdr, PartErrors, True, "", "", NetsOKB, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
 
     Public Function WriteWirelistNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByVal ARAN() As DBA.Net) As Boolean

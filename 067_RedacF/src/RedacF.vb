@@ -322,6 +322,7 @@ Public Class RedacF
                 If front = ".REM" Then
                     Do While sr.Peek() <> -1
                         tl = WTF.ReadLine(sr, ln, True, False)
+                        WTF.SplitString(tl, " ")
                         If WTF.Aray(0) <> ".REM" Then
                             ' The component line splits into refdesx and refdes, which are passed
                             ' on as the component and the package.

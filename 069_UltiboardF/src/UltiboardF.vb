@@ -138,6 +138,7 @@ Public Class UltiboardF
             Dim j As Integer = i
             WTF.GetSplitVals(parts(j).Value, lc, lp, ":")
             If DBA.DSO = True Then
+                DBA.XPart = parts(j).Part
                 DBA.XPkg = parts(j).Package
             Else
                 DBA.GetXrefFromEDWin(parts(j).XRefID, parts(j).Value, parts(j).CompType)

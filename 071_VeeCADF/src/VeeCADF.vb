@@ -160,7 +160,7 @@ Public Class VeeCADF
 #Region "Load Wire List"
 
     Public Sub LoadWireList(filn As String, ByRef NetHdr As String, ByRef NetErrors As String,
-             ByRef WireListFile As String, ByRef ProjectName As String, Mode As String)
+             ByRef WireListFile As String, ByRef InputWireListPath As String, ByRef ProjectName As String)
         ' A missing file returns without calling LoadEnd.
         If Not File.Exists(filn) Then Exit Sub
         Dim ImportStarted = False

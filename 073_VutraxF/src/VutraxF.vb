@@ -317,7 +317,7 @@ Public Class VutraxF
                             ' ReadPinListParts leaves its last line in tl, which is endplace only
                             ' if the section was closed before end of file.
                             If UCase(tl) <> "ENDPLACE" Then DBA.AddToET("SMM", LineNo, True, "C", tl, "endplace", PartErrors, "E")
-                            goodNet = ReadPinListNets(obr, PartErrors, LineNo, tl)
+                            goodNet = ReadPinListNets(obr, NetErrors, LineNo, tl)
                             If UCase(tl) <> "ENDWIRES" Then DBA.AddToET("SMM", LineNo, True, "C", tl, "endwires", PartErrors, "E")
                         End If
                     End If
@@ -326,7 +326,7 @@ Public Class VutraxF
         End If
         obr.Close()                     'end of file no more data
         obr.Dispose()                 'so get rid of the object
-        DBA.LoadEnd(hasT, Header, HeaderErrors, True, "", "", True, "", "", goodNet, NetHdr, NetErrors, True, "", "", 0, "", 0, "",
+        DBA.LoadEnd(hasT, Header, HeaderErrors, goodPart, PartHdr, PartErrors, True, "", "", goodNet, NetHdr, NetErrors, True, "", "", 0, "", 0, "",
                     WireListFile, filn, True)
     End Sub
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
@@ -373,10 +373,10 @@ Public Class VutraxF
         ' Ratsnest is tested last, so a file with the keywords of both layouts is taken as
         ' Ratsnest. If neither set is complete the result is "".
         If hastitle And hasGlobal And hasEndheading And hasEndplace And hasName And hasEndwires Then
-            RetVal = "Pinlist"
+            RetVal = "PinList"
         End If
         If hastitle And hasGlobal And hasFresh And hasDevice Then
-            RetVal = "Ratsnest"
+            RetVal = "RatsNest"
         End If
         ' Without a punctuation error, ln is left as advanced by the reads.
         If Not errline = 0 Then

@@ -60,9 +60,10 @@ Public Class CSVInOut
         ADP = False
         AD = False
         UpdateDetect()
-        ' Closing is cancelled and the form hidden. The same instance and its setup are reused by
-        ' later ImportCSVFile and ExportCSVFile calls.
-        e.Cancel = True
+        ' The form is only hidden, so the same instance and its setup are reused by later
+        ' ImportCSVFile and ExportCSVFile calls. A modal close already hides it; cancelling that
+        ' close would leave the other windows disabled under Mono.
+        e.Cancel = Not Modal
         Me.Hide()
     End Sub
 
@@ -115,6 +116,7 @@ Public Class CSVInOut
         OBR = New System.IO.StreamReader(filn)
 
         DBA.SubInFileFormat = ""
+        DBA.HasPadName = False
         LineNo = 0
         tf = ReadCSVNets(OBR, NetErrors, LineNo, tl)
 
@@ -338,7 +340,7 @@ Public Class CSVInOut
                         Case 4
                             PinNm = ":" & WTF.Aray(Count)
                         Case 5
-                            PName = WTF.Aray(Count)
+                            PName = WTF.Aray(Count) : DBA.HasPadName = True
                     End Select
                 Next
 

@@ -582,6 +582,14 @@ Partial Public Class Config
         Dim Num As Integer
         Dim Txt As String = ""
         Dim Txt2 As String = ""
+        ' The lists take the panels' check boxes in caption order, each ending with its empty entry.
+        ReDim InConfigList(0) : ReDim OutConfigList(0)
+        For Each cb As CheckBox In InConfig.Controls.OfType(Of CheckBox).OrderBy(Function(c) c.Text)
+            InConfigList(UBound(InConfigList)).Chk = cb : ReDim Preserve InConfigList(UBound(InConfigList) + 1)
+        Next
+        For Each cb As CheckBox In OutConfig.Controls.OfType(Of CheckBox).OrderBy(Function(c) c.Text)
+            OutConfigList(UBound(OutConfigList)).Chk = cb : ReDim Preserve OutConfigList(UBound(OutConfigList) + 1)
+        Next
         Num = Math.Ceiling(UBound(InConfigList) / 20)
         Col = 0
         Row = 0

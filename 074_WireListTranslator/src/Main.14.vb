@@ -905,13 +905,14 @@ SkipType2:
                 If Not DBA.DCTI Then AGTxt = AGTxt & "@" & PL.Rows(Y).Cells(1).Value.ToString
                 If Not DBA.DEPI Then AGTxt = AGTxt & "@" & PL.Rows(Y).Cells(5).Value.ToString
             End If
-            ' In a single-line If, all colon-joined statements are conditional, so a row is both
-            ' selected and written only when its xref was empty.
-            If EXR = "" Then PL.Rows(Y).Cells(6).Selected = True : PL.Rows(Y).Cells(6).Value = AGTxt
+            ' In a single-line If, all colon-joined statements are conditional, so a row is made
+            ' current and written only when its xref was empty. Leaving the row then commits it
+            ' through PL_CellEndEdit.
+            If EXR = "" Then PL.CurrentCell = PL.Rows(Y).Cells(6) : PL.Rows(Y).Cells(6).Value = AGTxt : PL.RefreshEdit()
 
         Next
 
-        PL.Rows(0).Cells(6).Selected = True
+        PL.CurrentCell = PL.Rows(0).Cells(6)
 
     End Sub
 

@@ -114,11 +114,11 @@ Partial Public Class Main
 
             '-- If current row cell is empty
             If CellText = "" Then
-                Me.XL.Rows(j).Cells(i).Selected = True
-                Me.XL.Rows(j).Cells(i).Value = Cat & AutoName
+                Me.XL.CurrentCell = Me.XL.Rows(j).Cells(i)
+                Me.XL.Rows(j).Cells(i).Value = Cat & AutoName : Me.XL.RefreshEdit()
             End If
         Next
-        Me.XL.Rows(0).Cells(0).Selected = True
+        Me.XL.CurrentCell = Me.XL.Rows(0).Cells(0)
 
     End Sub
 
@@ -175,7 +175,7 @@ Partial Public Class Main
 
         ' Input "board.txt" gives "board_XTV_XRef.txt" in the same folder. An existing file of
         ' that name is overwritten.
-        XrefFile = FilePath & "\" & FileName & "_" & XrefType & "_XRef.txt"
+        XrefFile = Path.Combine(FilePath, FileName & "_" & XrefType & "_XRef.txt")
         sw = New StreamWriter(XrefFile)
 
         '-- Header

@@ -397,20 +397,20 @@ Partial Public Class Main
                                     ' user typed are kept.
                                     If CStr(Me.XL.Rows(irec).Cells(1).Value) = "" Then
                                         If vDosUpd = True Then
-                                            Me.XL.Rows(irec).Cells(1).Selected = True
-                                            Me.XL.Rows(irec).Cells(1).Value = vPart
+                                            Me.XL.CurrentCell = Me.XL.Rows(irec).Cells(1)
+                                            Me.XL.Rows(irec).Cells(1).Value = vPart : Me.XL.RefreshEdit()
                                         End If
                                     End If
                                     If CStr(Me.XL.Rows(irec).Cells(2).Value) = "" Then
                                         If vToUpd = True Then
-                                            Me.XL.Rows(irec).Cells(2).Selected = True
-                                            Me.XL.Rows(irec).Cells(2).Value = vPkg
+                                            Me.XL.CurrentCell = Me.XL.Rows(irec).Cells(2)
+                                            Me.XL.Rows(irec).Cells(2).Value = vPkg : Me.XL.RefreshEdit()
                                         End If
                                     End If
                                     If CStr(Me.XL.Rows(irec).Cells(3).Value) = "" Then
                                         If vRefDesUpd = True Then
-                                            Me.XL.Rows(irec).Cells(3).Selected = True
-                                            Me.XL.Rows(irec).Cells(3).Value = vLibr
+                                            Me.XL.CurrentCell = Me.XL.Rows(irec).Cells(3)
+                                            Me.XL.Rows(irec).Cells(3).Value = vLibr : Me.XL.RefreshEdit()
                                         End If
                                         ' The first XL row for this component whose column 3 is
                                         ' blank ends work on this file line. Any later rows for
@@ -437,8 +437,8 @@ Partial Public Class Main
                             If Me.NL.Rows(irec).Cells(2).Style.BackColor = Color.Tomato And CStr(Me.NL.Rows(irec).Cells(3).Value) = "" Then
                                 If ComponentIs(vPart, vPkg, vLibr, vcm) Then
                                     If CStr(Me.NL.Rows(irec).Cells(2).Value) = vTyp Then
-                                        Me.NL.Rows(irec).Cells(3).Selected = True
-                                        Me.NL.Rows(irec).Cells(3).Value = Lupd2Stng
+                                        Me.NL.CurrentCell = Me.NL.Rows(irec).Cells(3)
+                                        Me.NL.Rows(irec).Cells(3).Value = Lupd2Stng : Me.NL.RefreshEdit()
                                     End If
                                 End If
                             End If
@@ -447,8 +447,9 @@ Partial Public Class Main
                 Loop While Not INXR.Peek = -1
                 INXR.Close()
                 INXR.Dispose()
-                ' Moves the selection back to the first cell after the load.
-                Me.XL.Rows(0).Cells(0).Selected = True
+                ' Moves the selection back to the first cell after the load, which commits the last
+                ' filled cell.
+                Me.XL.CurrentCell = Me.XL.Rows(0).Cells(0)
             End With
         End With
     End Sub

@@ -175,7 +175,7 @@ Partial Public Class Main
                 If OutNet.Text = "" Then
                     Exit Sub
                 End If
-            Case 6
+            Case 5
                 If OutPart.Text = "" Then
                     Exit Sub
                 End If
@@ -208,22 +208,25 @@ Partial Public Class Main
                 PrintDGV(NL)
             Case 3
                 PrintDGV(XL)
-            Case 0, 4
+            Case 0
+                InNet.SaveFile(BasePath & "tmp.dat", RichTextBoxStreamType.PlainText)
+            Case 4
+                OutNet.SaveFile(BasePath & "tmp.dat", RichTextBoxStreamType.PlainText)
             Case 5
                 OutPart.SaveFile(BasePath & "tmp.dat", RichTextBoxStreamType.PlainText)
         End Select
-        ' tmp.dat is read on every tab, not only the one that rewrites it above. StreamReader
-        ' throws if the file does not exist.
-        st = New StreamReader(BasePath & "tmp.dat")
-        ' Aray grows one slot past each line read, so its last element is always empty. An empty
-        ' file leaves only that slot.
-        ReDim Vars.WTF.Aray(0)
-        Do Until st.Peek = -1
-            Vars.WTF.Aray(UBound(Vars.WTF.Aray)) = st.ReadLine
-            ReDim Preserve Vars.WTF.Aray(UBound(Vars.WTF.Aray) + 1)
-        Loop
-        st.Close()
-        st.Dispose()
+        ' The text tabs print their text, read back from tmp.dat. PDat grows one slot past each
+        ' line read, so its last element is always empty. An empty file leaves only that slot.
+        If SST.SelectedIndex = 0 Or SST.SelectedIndex >= 4 Then
+            st = New StreamReader(BasePath & "tmp.dat")
+            ReDim PDat(0)
+            Do Until st.Peek = -1
+                PDat(UBound(PDat)) = st.ReadLine
+                ReDim Preserve PDat(UBound(PDat) + 1)
+            Loop
+            st.Close()
+            st.Dispose()
+        End If
         ' Resets the page pointer so printing starts from the first PDat line.
         TmpsPtr = 0
     End Sub
@@ -250,9 +253,9 @@ Partial Public Class Main
             Case 1
                 PDat(UBound(PDat)) = InMode & " Parts List"
             Case 2
-                PDat(UBound(PDat)) = InMode & " Xref List"
-            Case 3
                 PDat(UBound(PDat)) = InMode & " Wire List"
+            Case 3
+                PDat(UBound(PDat)) = InMode & " Xref List"
         End Select
         ReDim Preserve PDat(UBound(PDat) + 1)
         PDat(UBound(PDat)) = ""
