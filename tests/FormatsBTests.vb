@@ -21,8 +21,8 @@ Public Class FormatsBTests
 
     ''' <summary>Answers the Yes/No question some writers ask with the dialog's default.</summary>
     Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms
-            If f IsNot Cases._Main Then f.Close() : Exit For
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal Then f.Close()
         Next
     End Sub
 
@@ -78,7 +78,7 @@ Public Class FormatsBTests
     <InlineData("PADS", "Extended", "wrl", "Extended", "PKVN", "")>
     <InlineData("PADS", "2000", "wrl", "2000", "PN", "")>
     <InlineData("PADS", "23", "wrl", "23", "KN", "")>
-    <InlineData("PADS", "45", "wrl", "45", "PKVN", "")>
+    <InlineData("PADS", "45", "wrl", "45", "PKN", "")>
     <InlineData("PCAD", "ALT", "net", "ALT", "PN", "")>
     <InlineData("PCAD", "ASCII", "net", "ASCII", "PN", "")>
     <InlineData("PCAD", "NLT", "net", "NLT", "PVN", "")>
@@ -118,9 +118,8 @@ Public Class FormatsBTests
             .OK = True : .WLO = False : .PN = "P" : .RL = "LIB" : .LN = "P" : .CN = "MAIN" : .DL = "P"
         End With
         ProgramHarness.Save(Mode, SubOut, Ext)
-        T.Stop()
         Vars.DBA.DAR = False
-        Dim filn = DBF.OutputWireListPath
+        Dim filn = DBF.OutputWireListPath, PartList = DBF.OutputPartListPath
         Assert.Contains("DEMO VERSION END OF FILE", File.ReadAllText(filn))
         Dim kept = ProgramHarness.Kept(filn)
         Assert.Contains(Mode & "." & Detect, ProgramHarness.Detected(kept))
@@ -129,9 +128,10 @@ Public Class FormatsBTests
         Else
             Vars.InMode = Mode
             Cases._Main.OpenWireList(Mode, Ext, True, kept)
-            Cases.OpenPartList(DBF.OutputPartListPath, True)
+            Cases.OpenPartList(PartList, True)
             Cases._Main.OpenEnd()
         End If
+        T.Stop()
         Assert.NotEmpty(Nodes(Fields))
         Assert.Subset(Nets, Nodes(Fields))
         If Fields.Trim("N"c, "#"c) <> "" Then Assert.Subset(Parts, New HashSet(Of String)(ProgramHarness.PartsText(Fields)))

@@ -33,6 +33,7 @@ Public Class JobsProjectXrefTests
     ''' <summary>The sample with its Xref IDs made by Part List > Auto Generate Xref using Pkg, output CIRCAD.</summary>
     Private Shared Sub SampleWithXref()
         ProgramHarness.LoadSample()
+        ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPin(0) : ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPinName(0)
         Vars.InMode = "Dash" : Vars.GenMode = "CIRCAD" : DBA.DEPI = False : DBA.DCTI = False
         M.SST.SelectedIndex = 1 : Application.DoEvents()
         Click("DoMenu3GenXrefPkg_Click")
@@ -149,16 +150,7 @@ Public Class JobsProjectXrefTests
         Click("DoXrefMenuPkg_Click")
         Dim Full = OutParts()
         DBF.InputWireListPath = Wd("board.net")
-        Dim bin = Directory.CreateDirectory(Wd("bin")).FullName
-        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
-        Dim PathVar = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & PathVar)
-        Try
-            Click("DoXrefCreateList_Click")
-        Finally
-            Environment.SetEnvironmentVariable("PATH", PathVar)
-        End Try
+        Click("DoXrefCreateList_Click")
         Assert.Contains("R0603@R@10K|R|10K=|PkgR_R0603_10K|", File.ReadAllLines(Wd("board_XTV_XRef.txt")))
         ReDim DBA.OutXref(0) : ReDim DBA.OutXref(0).AltPin(0) : ReDim DBA.OutXref(0).AltPinName(0)
         M.SeedOutXref(False, True)
@@ -166,6 +158,28 @@ Public Class JobsProjectXrefTests
         Answer(M.FOpen, Wd("board_XTV_XRef.txt"))
         Click("DoXrefMenuLoadList_Click")
         Assert.Equal(Full, OutParts())
+    End Sub
+
+    <Fact>
+    Public Sub Probe_AltPins()
+        ProgramHarness.LoadSample()
+        DBA.Nets(5).Pin = "B" : M.OpenEnd()
+        ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPin(0) : ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPinName(0)
+        Vars.InMode = "Dash" : Vars.GenMode = "CIRCAD" : DBA.DEPI = False : DBA.DCTI = False
+        M.SST.SelectedIndex = 1 : Application.DoEvents()
+        Click("DoMenu3GenXrefPkg_Click")
+        File.Copy(ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net")), "/tmp/pxw/alt.net", True)
+        Console.WriteLine("PRB shared=" & (M.NL(2, 0).Style Is M.NL(2, 5).Style) & " " & (M.NL(2, 0).Style Is M.NL.Columns(2).CellTemplate.Style) & " pl=" & (M.PL(6, 0).Style Is M.PL(6, 1).Style) & " xl=" & (M.XL(1, 0).Style Is M.XL(1, 1).Style))
+        Console.WriteLine("PRB after LoadNL c2=" & M.NL.Rows(5).Cells(2).Style.BackColor.Name & " " & M.NL(2, 5).Style.BackColor.Name & " rows=" & M.NL.RowCount)
+        Console.WriteLine("PRB nl5=" & CStr(M.NL.Rows(5).Cells(1).Value) & "." & CStr(M.NL.Rows(5).Cells(2).Value) & " c2=" & M.NL.Rows(5).Cells(2).Style.BackColor.Name & " c3=" & M.NL.Rows(5).Cells(3).Style.BackColor.Name)
+        File.WriteAllLines(Wd("ap_Xref.txt"), {"**Output Format: CIRCAD", "**Filtered by Xref Type Value", "**Alternate Pin List", "LM358|SO8||U|B=3"})
+        M.SST.SelectedIndex = 3 : Application.DoEvents()
+        Answer(M.FOpen, Wd("ap_Xref.txt"))
+        Click("DoXrefMenuLoadList_Click")
+        Console.WriteLine("PRB grid=" & CStr(M.NL.Rows(5).Cells(3).Value) & " db=" & DBA.Nets(5).AltPin & " inx=" & String.Join(";", DBA.InXref.Take(UBound(DBA.InXref)).Select(Function(x) x.XRefID & ":" & UBound(x.AltPin))))
+        M.SST.SelectedIndex = 2 : Application.DoEvents()
+        M.SST.SelectedIndex = 0 : Application.DoEvents()
+        Console.WriteLine("PRB grid=" & CStr(M.NL.Rows(5).Cells(3).Value) & " db=" & DBA.Nets(5).AltPin & " inx=" & String.Join(";", DBA.InXref.Take(UBound(DBA.InXref)).Select(Function(x) x.XRefID & ":" & UBound(x.AltPin))))
     End Sub
 
     <Fact>

@@ -21,9 +21,16 @@ Public Module ProgramHarness
         Application.DoEvents()
     End Sub
 
+    ''' <summary>No xref edits wait to be saved, so no test is asked about them.</summary>
+    Public Sub Saved()
+        DBF.InXrefChanged = False
+        DBF.OutXrefChanged = False
+    End Sub
+
     ''' <summary>Four parts and three nets, loaded as a reader loads them.</summary>
     Public Sub LoadSample()
         Start()
+        Saved()
         Cases._Main.ClearAll()
         Dim DBA = Vars.DBA
         Dim e As String = ""
@@ -72,6 +79,7 @@ Public Module ProgramHarness
 
     ''' <summary>Open in InMode, as the Auto-detect dialog does once the format is chosen.</summary>
     Public Sub Open(ByVal Mode As String, ByVal filn As String)
+        Saved()
         Vars.InMode = Mode
         Cases.DTOpen(filn)
     End Sub

@@ -430,9 +430,9 @@ PartsDone:
         se = 0
         sl = ""
 
-        Do While obr.Peek <> -1
+        Do While bn Or obr.Peek <> -1
             ' On the first pass the NET line passed in through tl is used instead of reading a new
-            ' line.
+            ' line, even when it is the last line of the file.
             If bn = True Then
                 bn = False
             Else

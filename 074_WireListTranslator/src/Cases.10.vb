@@ -131,13 +131,13 @@ Partial Module Cases
                                         Case Is = 0
                                         Case Is = 1
                                         Case Is = 2
-                                            _Main.XL.Columns(1).HeaderText = _CSVInOut.PLXOut(M - 1).Txt
+                                            _Main.XL.Columns(1).HeaderText = _CSVInOut.PLXOut(N).Txt
                                         Case Is = 3
-                                            _Main.XL.Columns(2).HeaderText = _CSVInOut.PLXOut(M - 1).Txt
+                                            _Main.XL.Columns(2).HeaderText = _CSVInOut.PLXOut(N).Txt
                                         Case Is = 4
-                                            _Main.XL.Columns(3).HeaderText = _CSVInOut.PLXOut(M - 1).Txt
+                                            _Main.XL.Columns(3).HeaderText = _CSVInOut.PLXOut(N).Txt
                                         Case Is = 5
-                                            _Main.XL.Columns(4).HeaderText = _CSVInOut.PLXOut(M - 1).Txt
+                                            _Main.XL.Columns(4).HeaderText = _CSVInOut.PLXOut(N).Txt
                                     End Select
                                 End If
                             End If

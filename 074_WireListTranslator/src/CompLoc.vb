@@ -1,8 +1,8 @@
 Public Class CompLoc
 
     Private Sub CompLoc_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ConfigTop = Me.Top
-        ConfigLeft = Me.Left
+        CompLocTop = Me.Top
+        CompLocLeft = Me.Left
     End Sub
 
     Private Sub CompLoc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -2,11 +2,12 @@ Public Class IC
 
     ''' <summary>
     ''' Closing is turned into Hide so the same instance, its settings and its position are reused
-    ''' next time.
+    ''' next time. A modal close already only hides it, and lets the main window back in.
     ''' </summary>
     Private Sub IC_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ICLeft = Left
         ICTop = Top
+        If Modal Then Exit Sub
         e.Cancel = True
         Hide()
     End Sub
@@ -183,6 +184,9 @@ Public Class IC
                     ' new names.
                     If NNS <> "" Then TNL = TNL & NNS & "  Replaced in " & NN & " with " & DBA.DRWITHNN & " -> " & DBA.Nets(N).Net & vbCrLf
                     NNS = ""
+                ElseIf N > 0 Then
+                    ' The later rows of a net take the new name of its first row.
+                    DBA.Nets(N).Net = DBA.Nets(N - 1).Net
                 End If
             Next
         End If
@@ -207,6 +211,10 @@ Public Class IC
                         End If
                     Next
                 End If
+                ' The net rows of a renamed part follow it, so its pins stay joined.
+                For N = 0 To UBound(DBA.Nets) - 1
+                    If CNS <> "" And DBA.Nets(N).Component = BCN Then DBA.Nets(N).Component = DBA.Parts(P).Component
+                Next
                 If CNS <> "" Then TCL = TCL & CNS & "  Replaced in " & BCN & " with " & DBA.DRWITHCN & " -> " & DBA.Parts(P).Component & vbCrLf
                 If VNS <> "" Then TVL = TVL & VNS & "  Replaced in " & BVN & " with " & DBA.DRWITHVN & " -> " & DBA.Parts(P).Value & vbCrLf
                 CNS = ""

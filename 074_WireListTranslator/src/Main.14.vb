@@ -884,6 +884,8 @@ SkipType2:
         End Select
 
         ' The whole xref column is cleared first, so existing xrefs are replaced rather than kept.
+        ' No cell stays current, so the first row written below is entered and edited as well.
+        PL.CurrentCell = Nothing
         For Y As Integer = 0 To PL.Rows.Count - 1
 
             PL.Rows(Y).Cells(6).Value = ""

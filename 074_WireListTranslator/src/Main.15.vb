@@ -83,7 +83,9 @@ Partial Public Class Main
                 i = 3
         End Select
 
-        '-- Clear out existing Cross Reference Name data
+        '-- Clear out existing Cross Reference Name data, with no cell current so that the first
+        '   row written below is entered and edited as well
+        Me.XL.CurrentCell = Nothing
         For j = 0 To Me.XL.Rows.Count - 1
             Me.XL.Rows(j).Cells(i).Value = ""
         Next
@@ -322,7 +324,9 @@ Partial Public Class Main
         sw.Close()
         sw.Dispose()
 
-        '-- Open the generated file
+        '-- Open the generated file. Where no program is associated with it (Mono throws), the
+        '   list stays written and the program goes on.
+        On Error Resume Next
         proc = New Process
         psi = New ProcessStartInfo(XrefFile)
         ' Shell execute opens the text file with its associated application rather than running

@@ -244,6 +244,7 @@ Partial Public Class Main
         With Me
 
             'setup default responses did not start as doing all changes so some things need default values
+            .XL.CurrentCell = Nothing
             For irec = 0 To .XL.RowCount - 1
                 .XL.Rows(irec).Cells(1).Value = ""
                 .XL.Rows(irec).Cells(2).Value = ""

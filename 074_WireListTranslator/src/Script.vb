@@ -332,7 +332,7 @@ Public Class Script
     End Sub
 
     ''' <summary>
-    ''' Loading sets tfn, the file ExecuteScript opens, and sets ScrPath, the folder where INCLUDE
+    ''' Loading sets tfn, the script's own file, and ScrPath, the folder where INCLUDE
     ''' looks.
     ''' </summary>
     Private Sub LoadBton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadBton.Click

@@ -694,7 +694,7 @@ Public Class SortTool
     ''' </summary>
     Private Sub RestoreDatabase()
         ReDim DBA.Nets(UBound(DBA.OrgNets))
-        ReDim DBA.Parts(UBound(DBA.Parts))
+        ReDim DBA.Parts(UBound(DBA.OrgParts))
         DBA.OrgParts.CopyTo(DBA.Parts, 0)
         DBA.OrgNets.CopyTo(DBA.Nets, 0)
         _Main.LoadPL()
