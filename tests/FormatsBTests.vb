@@ -5,7 +5,8 @@ Imports WireListTranslator
 ''' <summary>
 ''' Format modules 038-075 through the program: Generate / Save, then the kept part of the file
 ''' (demo cut) is named by Detect and read back. Fields: P K V part fields kept, N net names kept,
-''' # components renumbered. PL: the parts come back from the part list the program wrote.
+''' # components renumbered, T the cut drops an end marker the detector or reader needs, so the
+''' module's own uncut output is read back whole. PL: parts come from the part list written.
 ''' </summary>
 Public Class FormatsBTests
 
@@ -19,7 +20,7 @@ Public Class FormatsBTests
         Return r
     End Function
 
-    ''' <summary>Answers the Yes/No question some writers ask with the dialog's default.</summary>
+    ''' <summary>Says No to the questions the program asks (Ultiboard's Unicode, missing parts).</summary>
     Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal Then f.Close()
@@ -28,28 +29,28 @@ Public Class FormatsBTests
 
     <Theory>
     <InlineData("PCBArtist", "", "net", "Standard", "PKN", "")>
-    <InlineData("Allegro", "Long", "wrl", "Long", "PKVN", "")>
+    <InlineData("Allegro", "Long", "wrl", "Long", "PKVNT", "")>
     <InlineData("Allegro", "Short", "wrl", "Short", "KVN", "")>
     <InlineData("Altium", "", "net", "Standard", "PKN", "")>
     <InlineData("AutoTRAX", "NetOnly", "net", "NetOnly", "", "")>
     <InlineData("AutoTRAX", "NetOnlyColon", "net", "NetOnlyColon", "", "")>
-    <InlineData("AutoTRAX", "DEX", "net", "DEX", "KN", "")>
+    <InlineData("AutoTRAX", "DEX", "net", "DEX", "KNT", "")>
     <InlineData("AutoTRAX", "EDA", "xml", "EDA", "KV", "")>
-    <InlineData("BAE", "", "con", "Standard", "KN", "")>
+    <InlineData("BAE", "", "con", "Standard", "KNT", "")>
     <InlineData("CADint", "Part", "wrl", "Part", "PVN", "")>
     <InlineData("CADint", "Package", "wrl", "Package", "KVN", "")>
     <InlineData("Cadnetix", "Nets", "cad", "Nets", "PKN", "")>
     <InlineData("Cadnetix", "Nodes", "net", "Nodes", "PKN", "")>
-    <InlineData("CADSTAR", "CSP", "net", "CSP", "N", "")>
-    <InlineData("CADSTAR", "HEA", "frs", "HEA", "PN", "")>
-    <InlineData("CADSTAR", "HEAQ", "net", "HEAQ", "PN", "")>
+    <InlineData("CADSTAR", "CSP", "net", "CSP", "NT", "")>
+    <InlineData("CADSTAR", "HEA", "frs", "HEA", "PNT", "")>
+    <InlineData("CADSTAR", "HEAQ", "net", "HEAQ", "PNT", "")>
     <InlineData("Cadvance", "", "net", "Standard", "PVN", "")>
     <InlineData("Calay", "90", "net", "90", "PKN", "PL")>
     <InlineData("Calay", "NetName", "net", "NetName", "PKN", "PL")>
     <InlineData("Calay", "NetName#", "net", "NetName#", "#", "")>
     <InlineData("Calay", "NetNumber", "net", "NetNumber", "PK", "PL")>
-    <InlineData("CIRCAD", "Lay", "net", "Lay", "PKN", "")>
-    <InlineData("CIRCAD", "Sch", "net", "Sch", "PKN", "")>
+    <InlineData("CIRCAD", "Lay", "net", "Lay", "PKNT", "")>
+    <InlineData("CIRCAD", "Sch", "net", "Sch", "PKNT", "")>
     <InlineData("CR", "2000", "net", "2000", "N", "")>
     <InlineData("CR", "3000", "net", "3000/5000CCF/8000CCF", "KN", "")>
     <InlineData("CR", "5000BD", "net", "5000BD/8000NDF", "KVN", "")>
@@ -58,7 +59,7 @@ Public Class FormatsBTests
     <InlineData("CR", "8000CCF", "net", "3000/5000CCF/8000CCF", "KN", "")>
     <InlineData("CR", "8000NDF", "net", "5000BD/8000NDF", "KVN", "")>
     <InlineData("CSiEDA5", "", "net", "Standard", "PKN", "")>
-    <InlineData("Douglas", "", "net", "Standard", "PKVN", "")>
+    <InlineData("Douglas", "", "net", "Standard", "PKVNT", "")>
     <InlineData("Eagle", "Net", "net", "Net", "PKVN", "PL")>
     <InlineData("Eagle", "Wrl", "wrl", "Wrl", "KVN", "PL")>
     <InlineData("Eagle", "Script", "Scr", "Script", "N", "")>
@@ -86,54 +87,83 @@ Public Class FormatsBTests
     <InlineData("PCB123", "", "net", "Standard", "KN", "")>
     <InlineData("PCBElegance", "", "net", "Standard", "PKN", "")>
     <InlineData("PCBInvestigator", "CSV", "csv", "CSV", "KVN", "PL")>
-    <InlineData("PCBInvestigator", "IPC", "ipc", "IPC", "N", "")>
+    <InlineData("PCBInvestigator", "IPC", "ipc", "IPC", "NT", "")>
     <InlineData("ProCAD", "Generic", "net", "Generic", "PKN", "")>
     <InlineData("ProCAD", "Ratsnest", "net", "Ratsnest", "KN", "PL")>
     <InlineData("ProCAD", "Wirelist", "net", "Wirelist", "N", "")>
-    <InlineData("Protel", "Long", "net", "Long", "PKN", "")>
+    <InlineData("Protel", "Long", "net", "Long", "PKNT", "")>
     <InlineData("Protel", "Short", "net", "Short", "PKN", "")>
-    <InlineData("Redac", "HEA", "net", "HEA", "PN", "")>
-    <InlineData("Redac", "Recal", "net", "Recal", "PKN", "PL")>
-    <InlineData("TinyCAD", "", "net", "Standard", "PKN", "")>
+    <InlineData("Redac", "HEA", "net", "HEA", "PNT", "")>
+    <InlineData("Redac", "Recal", "net", "Recal", "PKNT", "PL")>
+    <InlineData("TinyCAD", "", "net", "Standard", "PKNT", "")>
     <InlineData("TinyCAD", "xml", "xml", "xml", "PKN", "")>
     <InlineData("Ultiboard", "5", "net", "5", "PKVN", "PL")>
-    <InlineData("Ultiboard", "6-10", "ewnet", "6-10", "PKVN", "")>
-    <InlineData("Ultiboard", "11-14", "ewnet", "11-14", "PKVN", "")>
-    <InlineData("Ultimate", "", "NET", "Standard", "KV", "PL")>
+    <InlineData("Ultiboard", "6-10", "ewnet", "6-10", "PKN", "")>
+    <InlineData("Ultiboard", "11-14", "ewnet", "11-14", "PKN", "")>
+    <InlineData("Ultimate", "", "NET", "Standard", "KVT", "PL")>
     <InlineData("VeeCAD", "CompPins", "net", "CompPins", "N", "")>
     <InlineData("VeeCAD", "Nodes", "net", "Nodes", "N", "")>
-    <InlineData("Visula", "", "net", "Standard", "PN", "")>
+    <InlineData("Visula", "", "net", "Standard", "PNT", "")>
     <InlineData("Vutrax", "PinList", "con", "PinList", "KN", "")>
     <InlineData("Vutrax", "RatsNest", "wir", "RatsNest", "KN", "")>
     <InlineData("Xpedition", "", "net", "Standard", "PN", "")>
     Public Sub WrittenFileIsDetectedAndReadBack(Mode As String, SubOut As String, Ext As String, Detect As String, Fields As String, PL As String)
         ProgramHarness.LoadSample()
         Dim Parts As New HashSet(Of String)(ProgramHarness.PartsText(Fields))
-        Dim Nets = Nodes(Fields)
+        Dim Nets = Nodes(Fields), n = UBound(Vars.DBA.Nets)
         Dim T As New Timer With {.Interval = 200}
         AddHandler T.Tick, AddressOf AnswerDialogs
         T.Start()
-        Vars.DBA.DAR = Mode = "EDIF200"
-        With Vars.EDIF200_F.par
-            .OK = True : .WLO = False : .PN = "P" : .RL = "LIB" : .LN = "P" : .CN = "MAIN" : .DL = "P"
-        End With
-        ProgramHarness.Save(Mode, SubOut, Ext)
-        Vars.DBA.DAR = False
-        Dim filn = DBF.OutputWireListPath, PartList = DBF.OutputPartListPath
-        Assert.Contains("DEMO VERSION END OF FILE", File.ReadAllText(filn))
-        Dim kept = ProgramHarness.Kept(filn)
-        Assert.Contains(Mode & "." & Detect, ProgramHarness.Detected(kept))
-        If PL = "" Then
-            ProgramHarness.Open(Mode, kept)
-        Else
-            Vars.InMode = Mode
-            Cases._Main.OpenWireList(Mode, Ext, True, kept)
-            Cases.OpenPartList(PartList, True)
-            Cases._Main.OpenEnd()
-        End If
-        T.Stop()
-        Assert.NotEmpty(Nodes(Fields))
-        Assert.Subset(Nets, Nodes(Fields))
-        If Fields.Trim("N"c, "#"c) <> "" Then Assert.Subset(Parts, New HashSet(Of String)(ProgramHarness.PartsText(Fields)))
+        Try
+            ' EDIF200 takes its names from its dialog, here as a user would fill it in.
+            Vars.DBA.DAR = Mode = "EDIF200"
+            If Vars.DBA.DAR Then
+                With Vars.EDIF200_F.par
+                    .OK = True : .WLO = False : .PN = "P" : .RL = "LIB" : .LN = "P" : .CN = "MAIN" : .DL = "P"
+                End With
+            End If
+            ProgramHarness.Save(Mode, SubOut, Ext)
+            Dim filn = DBF.OutputWireListPath, PartList = DBF.OutputPartListPath
+            Assert.Equal(n, UBound(Vars.DBA.Nets))
+            Assert.Equal(Path.GetFileName(filn), DBF.WireListFile)
+            If PL <> "" Then Assert.Equal(Path.GetFileName(PartList), DBF.PartListFile)
+            Assert.DoesNotMatch("L [-!] Line", Vars.PartErrors & Vars.NetErrors)
+            Dim kept = ProgramHarness.Kept(filn)
+            If Fields.Contains("T") Then
+                Dim m = GetType(Vars).GetField(If(Mode = "Douglas", "ALMETEC", UCase(Mode).Replace("LL", "L") & "_F")).GetValue(Nothing)
+                Dim a(m.GetType().GetMethod("SaveWireList").GetParameters().Length - 1) As Object
+                kept = filn & ".full" : a(0) = kept
+                For i = 1 To UBound(a) : a(i) = "" : Next
+                m.GetType().GetMethod("SaveWireList").Invoke(m, a)
+            End If
+            Assert.Contains(Mode & "." & Detect, ProgramHarness.Detected(kept))
+            If PL = "" Then
+                ProgramHarness.Open(Mode, kept)
+            Else
+                Vars.InMode = Mode
+                Cases._Main.OpenWireList(Mode, Ext, True, kept)
+                Cases.OpenPartList(PartList, True)
+                Cases._Main.OpenEnd()
+            End If
+        Finally
+            T.Stop() : Vars.DBA.DAR = False : Vars.DBA.ClearBoardDatum()
+        End Try
+        If Vars.DBA.SubInFileFormat <> "" Then Assert.Contains(Vars.DBA.SubInFileFormat, {Detect, Mode})
+        Dim GotNets = Nodes(Fields), GotParts As New HashSet(Of String)(ProgramHarness.PartsText(Fields))
+        Assert.NotEmpty(GotNets)
+        Assert.Subset(Nets, GotNets)
+        If Fields.Trim("N"c, "#"c, "T"c) <> "" Then Assert.Subset(Parts, GotParts)
+        If Not Fields.Contains("T") Then Return
+        Assert.Equal("", Vars.Header & Vars.PartHdr & Vars.NetHdr & Vars.EndHdr)
+        Assert.Subset(GotNets, Nets)
+        If Fields.Trim("N"c, "#"c, "T"c) <> "" Then Assert.Subset(GotParts, Parts)
+    End Sub
+
+    <Theory, InlineData("CADint", "Part", "Values"), InlineData("ProCAD", "Generic", "Components")>
+    Public Sub DefaultsTheWriterUsedAreReportedUnderTheirHeading(Mode As String, SubOut As String, Heading As String)
+        ProgramHarness.LoadSample()
+        Vars.DBA.Parts(0).Value = ""
+        ProgramHarness.Save(Mode, SubOut, "net")
+        Assert.Contains(Heading & " Errors", Vars.PartHdr & Vars.ValueHdr)
     End Sub
 End Class

@@ -33,6 +33,9 @@ Public Module ProgramHarness
         Saved()
         Cases._Main.ClearAll()
         Dim DBA = Vars.DBA
+        ' As Open does: no board outline or positions from an earlier file.
+        DBA.ClearBoardDatum()
+        ReDim DBA.CompPosition(0)
         Dim e As String = ""
         DBA.AddComponent("C1", False, "CAP", False, "C0805", False, "", False, "100N", 1, "", True, e)
         DBA.AddComponent("R1", False, "RES", False, "R0603", False, "", False, "10K", 2, "", True, e)

@@ -373,7 +373,7 @@ noPartData:
         Do While readLine.Peek <> -1
             lline = UCase(WTF.ReadLine(readLine, ln, False, False))
 
-            If lline = "" Then Continue Do
+            If Trim(lline) = "" Then Continue Do
 
             LineND = WTF.SplitString(lline, " ")
             ' A hyphen in the first token of any line stops the file from counting as Standard.

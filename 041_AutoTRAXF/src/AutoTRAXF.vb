@@ -309,7 +309,7 @@ SkipEmptyNet:
         For I As Integer = 0 To UBound(ARAN) - 1
             Component = ARAN(I).Component
             ' For example R1 pin 2 becomes "R1:?(2)". Any ":" makes GetFileType choose
-            ' NetOnlyColon and ReadNets set SubInFileFormat to "Colon".
+            ' NetOnlyColon and ReadNets set SubInFileFormat to "NetOnlyColon".
             If DBA.SubOutFileFormat = "NetOnlyColon" Then Component &= ":?"        ' Identify that this wire list has more to it than just nets
                                                                                     'pin always included in a net only wire list
             Pin = DBA.GetPin(I, ARAN)
@@ -838,8 +838,8 @@ EOFE:
 
     ''' <summary>
     ''' "*" lines are skipped. A token starting with "/" sets the current net name, and a line
-    ''' holding only that token records an empty net. SubInFileFormat becomes "Colon" if any line,
-    ''' including a "*" line, contains ":".
+    ''' holding only that token records an empty net. SubInFileFormat becomes "NetOnlyColon" if any
+    ''' line, including a "*" line, contains ":".
     ''' </summary>
     Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
         'obr is file beinig read, errs is the error(s) encountered, lines is the running line count
@@ -857,7 +857,7 @@ EOFE:
         While obr.Peek <> -1
             If Start Then Start = False Else tl = WTF.ReadLine(obr, LineNo, True, False)
             If tl = "" Then Continue While
-            If InStr(tl, ":") > 0 Then DBA.SubInFileFormat = "Colon"
+            If InStr(tl, ":") > 0 Then DBA.SubInFileFormat = "NetOnlyColon"
             With WTF
                 If .LeftStr(tl, 1) = "*" Then Continue While
                 .SplitString(tl, " ")

@@ -615,13 +615,15 @@ mx1:    If BadNets = 1 Then
                 Case "X"
                     ' X and Y are stored with four decimals, so 12.5 becomes 12.5000. x2 and y2
                     ' copy x1 and y1, and both pin fields are set to 1.
-                    If tl4 <> "" Then tmp3 = Format(CDbl(tl4), "0.0000") Else tmp3 = ""
+                    compos = Conversion.Val(tl4)
+                    tmp3 = Format(compos, "0.0000")
                     DBA.CompPosition(UBound(DBA.CompPosition)).x1 = tmp3
                     DBA.CompPosition(UBound(DBA.CompPosition)).x2 = tmp3
                     DBA.CompPosition(UBound(DBA.CompPosition)).pin1 = "1"
                     DBA.CompPosition(UBound(DBA.CompPosition)).pinlast = "1"
                 Case "Y"
-                    If tl4 <> "" Then tmp4 = Format(CDbl(tl4), "0.0000") Else tmp4 = ""
+                    compos2 = Conversion.Val(tl4)
+                    tmp4 = Format(compos2, "0.0000")
                     DBA.CompPosition(UBound(DBA.CompPosition)).y1 = tmp4
                     DBA.CompPosition(UBound(DBA.CompPosition)).y2 = tmp4
                     DBA.CompPosition(UBound(DBA.CompPosition)).pin1 = "1"

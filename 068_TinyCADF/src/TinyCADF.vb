@@ -161,9 +161,8 @@ Skipline:
                             tl = "NET  '" & NetName & "' =  "
                         End If
                         ' The first entry of an empty net adds no node, so its line stays as NET
-                        ' 'name' =  with nothing after it. The spare last slot only flushes the
-                        ' last net's line.
-                        If NetWasEmpty Or p = UBound(ARAN) Then
+                        ' 'name' =  with nothing after it.
+                        If NetWasEmpty Then
                             NetWasEmpty = False
                         Else
                             tl += "(" & .Component & "," & Pin & "),"

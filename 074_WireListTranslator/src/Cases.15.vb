@@ -231,7 +231,7 @@ Fail:
 	Public Sub DDOpenUltiboard(ByVal detected As Boolean, ByVal filn As String)
 		DBF.CheckForSave(False)
 		If _Main.OpenWireList("Ultiboard", "ewnet", detected, filn) = True Then
-			' Only sub-formats 5, 6-10 and 7-14 are checked. Any other value skips ChkPrtsNets and
+			' Only sub-formats 5, 6-10 and 11-14 are checked. Any other value skips ChkPrtsNets and
 			' the part list but still runs OpenEnd.
 			Select Case DBA.SubInFileFormat
 				Case "5"
@@ -245,7 +245,7 @@ Fail:
 						DBA.ClearBoardDatum()
 					End If
 				' These sub-formats get the check only, with no part-list or extraction step.
-				Case "6-10", "7-14"
+				Case "6-10", "11-14"
 					DBF.ChkPrtsNets()
 			End Select
 		End If
