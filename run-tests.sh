@@ -2,6 +2,9 @@
 # Builds every part and runs the tests under Mono (in Xvfb when there is no display).
 set -eo pipefail
 cd "$(dirname "$0")"
+# The stand-ins the tests of mail and printing use (stubs/; as root, after .ci/run's installs).
+bash stubs/mail-server.sh
+bash stubs/printer.sh
 dotnet build WireListTranslator.slnx -nologo -v q
 RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 RUN=(mono "$RUNNER" tests/bin/Debug/WireListTranslator.Tests.dll -xml tests/bin/TestResults.xml -parallel none)

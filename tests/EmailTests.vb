@@ -47,20 +47,24 @@ Public Class EmailTests
     ''' <summary>Help > Format request, with Act done in the open dialog before it is cancelled.</summary>
     Private Shared Sub InDialog(ByVal Act As Action)
         Failed = Nothing
+        Dim Ran As Boolean = False
         ProgramHarness.Start()
-        Later(Sub()
-                  Try
-                      Act()
-                  Finally
-                      Cases._Email.ECancel.PerformClick()
-                  End Try
-              End Sub)
-        Cases._Main.DoFieFormatRequest.PerformClick()
+        Using Later(Sub()
+                        Ran = True
+                        Try
+                            Act()
+                        Finally
+                            Cases._Email.ECancel.PerformClick()
+                        End Try
+                    End Sub)
+            Cases._Main.DoFieFormatRequest.PerformClick()
+        End Using
         ' Forms still owned (the file dialog's) would lay out the disposed dialog when finalized at unload.
         For Each F As Form In Cases._Email.OwnedForms
             F.Owner = Nothing
         Next
         If Failed IsNot Nothing Then Throw Failed
+        Assert.True(Ran, "The Format request dialog did not open.")
     End Sub
 
     <Fact>

@@ -334,8 +334,9 @@ Partial Public Class Main
             If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Return False
             Else
-                ' Opens the chosen file with whatever program Windows associates with it.
-                System.Diagnostics.Process.Start(.FileName)
+                ' Opens the chosen file with whatever program the system associates with it; Mono
+                ' does not hand a document to xdg-open by itself, so there it is asked directly.
+                If Type.GetType("Mono.Runtime") Is Nothing Then System.Diagnostics.Process.Start(.FileName) Else System.Diagnostics.Process.Start("xdg-open", Chr(34) & .FileName & Chr(34))
                 Return True
             End If
         End With
