@@ -36,6 +36,7 @@ Public Module ProgramHarness
         ' As Open does: no board outline or positions from an earlier file.
         DBA.ClearBoardDatum()
         ReDim DBA.CompPosition(0)
+        ReDim DBA.NotFound(0)
         Dim e As String = ""
         DBA.AddComponent("C1", False, "CAP", False, "C0805", False, "", False, "100N", 1, "", True, e)
         DBA.AddComponent("R1", False, "RES", False, "R0603", False, "", False, "10K", 2, "", True, e)

@@ -33,8 +33,8 @@ Partial Module Cases
                     End If
                 Case "OSMOND"
                     .OUMM.Enabled = True : .OUMil.Enabled = True
-                    ' Input units "I" or "MIL" select mil. Any other value selects millimetres.
-                    If UCase(DBA.InputUnits) = "I" Or UCase(DBA.InputUnits) = "MIL" Then
+                    ' Input units "Inch" or "Mil" select mil. Any other value selects millimetres.
+                    If UCase(DBA.InputUnits) = "INCH" Or UCase(DBA.InputUnits) = "MIL" Then
                         .OUMil.Checked = True
                     Else
                         .OUMM.Checked = True
@@ -42,7 +42,7 @@ Partial Module Cases
                 Case "PCB123"
                     .OUInch.Enabled = True : .OUMil.Enabled = True
                     .OUCM.Enabled = True : .OUMM.Enabled = True
-                    If UCase(DBA.InputUnits) = "I" Or UCase(DBA.InputUnits) = "MIL" Then
+                    If UCase(DBA.InputUnits) = "INCH" Or UCase(DBA.InputUnits) = "MIL" Then
                         .OUMil.Checked = True
                     Else
                         .OUMM.Checked = True
