@@ -211,7 +211,7 @@ Public Class JobsCompareSortTests
 
     ''' <summary>Osmond writes positions: Yes converts inches to mm, No or no board datum write the origin.</summary>
     <Theory>
-    <InlineData("I", True, "Loc { 38.1000mm 6.3500mm 90 front } }")>
+    <InlineData("I", True, "Loc { 1500 250 90 front } }")>
     <InlineData("I", False, "Loc { 0 0 0 front } }")>
     <InlineData("", False, "Loc { 0 0 0 front } }")>
     Public Sub CompLoc_ConvertUnits_OnSave(Datum As String, OK As Boolean, Expect As String)
@@ -224,7 +224,7 @@ Public Class JobsCompareSortTests
         Dim filn = "", Units = ""
         Try
             Assert.Equal(Datum <> "", Answer(Sub() filn = ProgramHarness.Save("Osmond", "", "net"), Sub()
-                Units = L.IU.Text & " " & L.OUMM.Checked & " " & L.VList.RowCount
+                Units = L.IU.Text & " " & L.OUMil.Checked & " " & L.VList.RowCount
                 L.Top = 77
                 If OK Then L.OKBton.PerformClick() Else L.CancelBton.PerformClick()
             End Sub))
