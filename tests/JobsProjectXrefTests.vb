@@ -5,19 +5,8 @@ Imports WireListTranslator
 
 ''' <summary>Project files and the cross-reference grids, run as their menu items run them.</summary>
 Public Class JobsProjectXrefTests
-    Private Shared ReadOnly Property M As Main
-        Get
-            Return Cases._Main
-        End Get
-    End Property
-    Private Shared ReadOnly Property DBA As DBArrays.DBArrays
-        Get
-            Return Vars.DBA
-        End Get
-    End Property
-
     Private Shared Function Run(ByVal name As String, ParamArray args() As Object) As Object
-        Dim r = GetType(Main).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(M, args)
+        Dim r = GetType(Main).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(_Main, args)
         Application.DoEvents()
         Return r
     End Function
@@ -35,7 +24,7 @@ Public Class JobsProjectXrefTests
         ProgramHarness.LoadSample()
         ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPin(0) : ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPinName(0)
         Vars.InMode = "Dash" : Vars.GenMode = "CIRCAD" : DBA.DEPI = False : DBA.DCTI = False
-        M.SST.SelectedIndex = 1 : Application.DoEvents()
+        _Main.SST.SelectedIndex = 1 : Application.DoEvents()
         Click("DoMenu3GenXrefPkg_Click")
     End Sub
 
@@ -45,13 +34,13 @@ Public Class JobsProjectXrefTests
 
     ''' <summary>Answers the next file dialog d with filn, as a user types a name and presses Open.</summary>
     Private Shared Sub Answer(ByVal d As FileDialog, ByVal filn As String)
+        Dim F = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               Dim fm As Form = GetType(FileDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
-                               If fm Is Nothing OrElse Not fm.Visible Then Exit Sub
+                               If F("form") Is Nothing OrElse Not CType(F("form"), Form).Visible Then Exit Sub
                                t.Stop()
-                               CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), ComboBox).Text = filn
-                               CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Button).PerformClick()
+                               CType(F("fileNameComboBox"), ComboBox).Text = filn
+                               CType(F("openSaveButton"), Button).PerformClick()
                            End Sub
         t.Start()
     End Sub
@@ -64,7 +53,7 @@ Public Class JobsProjectXrefTests
         DBA.Parts(1).Part = "EDITED"
         DBF.SaveProject(Wd("old.prj"))
         DBF.SaveProject(Wd("board.prj"))
-        M.ClearAll()
+        _Main.ClearAll()
         Assert.Empty(ProgramHarness.NetsText())
         Assert.Equal({"board", "old"}, {Vars.Projects(0).Name, Vars.Projects(1).Name})
         Click("DoProject1_Click")
@@ -83,12 +72,12 @@ Public Class JobsProjectXrefTests
         Click("DoLoadLast_Click")
         Assert.NotEqual(DLL, DBA.DLL)
         If Not DBA.DLL Then Click("DoLoadLast_Click")
-        M.SaveIni()
+        _Main.SaveIni()
         Vars.Projects(0).Path = "" : DBA.DLL = False
         Run("LoadIni")
         Assert.True(DBA.DLL)
         Assert.Equal(Wd("last.prj"), Vars.Projects(0).Path)
-        DBA.DLL = False : M.SaveIni()
+        DBA.DLL = False : _Main.SaveIni()
     End Sub
 
     <Theory>
@@ -101,7 +90,7 @@ Public Class JobsProjectXrefTests
         Click(handler)
         With DBA.Parts(1)
             Assert.Equal({value, part, pkg}, {.Value, .Part, .Package})
-            Assert.Equal(value, M.PL.Rows(1).Cells(5).Value)
+            Assert.Equal(value, _Main.PL.Rows(1).Cells(5).Value)
         End With
     End Sub
 
@@ -110,7 +99,7 @@ Public Class JobsProjectXrefTests
         SampleWithXref()
         Assert.Equal({"C0805@C@100N", "R0603@R@10K", "R0603@R@4K7", "SO8@U@LM358"}, DBA.Parts.Take(4).Select(Function(p) p.XRefID))
         Assert.Equal("R0603@R@10K", DBA.GetEDWinPartFormXref("R", "RES", "R0603", "10K", ""))
-        Assert.Equal(4, M.XL.RowCount)
+        Assert.Equal(4, _Main.XL.RowCount)
         Assert.True(DBF.InXrefChanged)
     End Sub
 
@@ -118,7 +107,7 @@ Public Class JobsProjectXrefTests
     Public Sub AutoGenerateXrefWithoutValueAndType_SharesOneIdPerPackage()
         ProgramHarness.LoadSample()
         Vars.InMode = "Dash" : Vars.GenMode = "CIRCAD" : DBA.DEPI = False : DBA.DCTI = False
-        M.SST.SelectedIndex = 1 : Application.DoEvents()
+        _Main.SST.SelectedIndex = 1 : Application.DoEvents()
         Run("DoDoEDWinPart") : Run("DoDoCompType")
         Try
             Assert.True(DBA.DEPI And DBA.DCTI)
@@ -134,7 +123,7 @@ Public Class JobsProjectXrefTests
     <Fact>
     Public Sub XrefAutoGenerate_FillsTheOutputXref()
         SampleWithXref()
-        M.SST.SelectedIndex = 3 : Application.DoEvents()
+        _Main.SST.SelectedIndex = 3 : Application.DoEvents()
         Click("DoXrefMenuPart_Click")
         Click("DoXrefMenuLib_Click")
         Assert.Contains("R0603@R@4K7=PartR_R0603_4K7||LibR_R0603_4K7", OutParts())
@@ -146,40 +135,18 @@ Public Class JobsProjectXrefTests
     <Fact>
     Public Sub XrefList_CreateThenLoad_RefillsTheOutputXref()
         SampleWithXref()
-        M.SST.SelectedIndex = 3 : Application.DoEvents()
+        _Main.SST.SelectedIndex = 3 : Application.DoEvents()
         Click("DoXrefMenuPkg_Click")
         Dim Full = OutParts()
         DBF.InputWireListPath = Wd("board.net")
         Click("DoXrefCreateList_Click")
         Assert.Contains("R0603@R@10K|R|10K=|PkgR_R0603_10K|", File.ReadAllLines(Wd("board_XTV_XRef.txt")))
         ReDim DBA.OutXref(0) : ReDim DBA.OutXref(0).AltPin(0) : ReDim DBA.OutXref(0).AltPinName(0)
-        M.SeedOutXref(False, True)
+        _Main.SeedOutXref(False, True)
         Assert.DoesNotContain("Pkg", OutParts())
-        Answer(M.FOpen, Wd("board_XTV_XRef.txt"))
+        Answer(_Main.FOpen, Wd("board_XTV_XRef.txt"))
         Click("DoXrefMenuLoadList_Click")
         Assert.Equal(Full, OutParts())
-    End Sub
-
-    <Fact>
-    Public Sub Probe_AltPins()
-        ProgramHarness.LoadSample()
-        DBA.Nets(5).Pin = "B" : M.OpenEnd()
-        ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPin(0) : ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPinName(0)
-        Vars.InMode = "Dash" : Vars.GenMode = "CIRCAD" : DBA.DEPI = False : DBA.DCTI = False
-        M.SST.SelectedIndex = 1 : Application.DoEvents()
-        Click("DoMenu3GenXrefPkg_Click")
-        File.Copy(ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net")), "/tmp/pxw/alt.net", True)
-        Console.WriteLine("PRB shared=" & (M.NL(2, 0).Style Is M.NL(2, 5).Style) & " " & (M.NL(2, 0).Style Is M.NL.Columns(2).CellTemplate.Style) & " pl=" & (M.PL(6, 0).Style Is M.PL(6, 1).Style) & " xl=" & (M.XL(1, 0).Style Is M.XL(1, 1).Style))
-        Console.WriteLine("PRB after LoadNL c2=" & M.NL.Rows(5).Cells(2).Style.BackColor.Name & " " & M.NL(2, 5).Style.BackColor.Name & " rows=" & M.NL.RowCount)
-        Console.WriteLine("PRB nl5=" & CStr(M.NL.Rows(5).Cells(1).Value) & "." & CStr(M.NL.Rows(5).Cells(2).Value) & " c2=" & M.NL.Rows(5).Cells(2).Style.BackColor.Name & " c3=" & M.NL.Rows(5).Cells(3).Style.BackColor.Name)
-        File.WriteAllLines(Wd("ap_Xref.txt"), {"**Output Format: CIRCAD", "**Filtered by Xref Type Value", "**Alternate Pin List", "LM358|SO8||U|B=3"})
-        M.SST.SelectedIndex = 3 : Application.DoEvents()
-        Answer(M.FOpen, Wd("ap_Xref.txt"))
-        Click("DoXrefMenuLoadList_Click")
-        Console.WriteLine("PRB grid=" & CStr(M.NL.Rows(5).Cells(3).Value) & " db=" & DBA.Nets(5).AltPin & " inx=" & String.Join(";", DBA.InXref.Take(UBound(DBA.InXref)).Select(Function(x) x.XRefID & ":" & UBound(x.AltPin))))
-        M.SST.SelectedIndex = 2 : Application.DoEvents()
-        M.SST.SelectedIndex = 0 : Application.DoEvents()
-        Console.WriteLine("PRB grid=" & CStr(M.NL.Rows(5).Cells(3).Value) & " db=" & DBA.Nets(5).AltPin & " inx=" & String.Join(";", DBA.InXref.Take(UBound(DBA.InXref)).Select(Function(x) x.XRefID & ":" & UBound(x.AltPin))))
     End Sub
 
     <Fact>
@@ -187,7 +154,7 @@ Public Class JobsProjectXrefTests
         SampleWithXref()
         DBA.DAS = True : DBA.DAR = False
         Try
-            M.OutFileChanged("Dash")
+            _Main.OutFileChanged("Dash")
         Finally
             DBA.DAS = False
         End Try

@@ -60,6 +60,7 @@ Public Module ProgramHarness
             End With
             ReDim Preserve DBA.OutXref(u + 1)
         Next
+        ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPin(0) : ReDim DBA.OutXref(UBound(DBA.OutXref)).AltPinName(0)
     End Sub
 
     ''' <summary>Generate / Save in GenMode and its sub-format, as the Save menu does.</summary>

@@ -12,5 +12,11 @@ Public Class WTFunctionsTests
         Assert.False(WTF.GetCRState())
         Filter.PreFilterMessage(Message.Create(IntPtr.Zero, &H101, New IntPtr(Keys.Tab), IntPtr.Zero))
         Assert.False(WTF.GetTabState())
+        ' Return pressed in a dialog that closes before the key comes up: the next window's
+        ' activation forgets it.
+        Filter.PreFilterMessage(Message.Create(IntPtr.Zero, &H100, New IntPtr(Keys.Return), IntPtr.Zero))
+        Assert.True(WTF.GetCRState())
+        Filter.PreFilterMessage(Message.Create(IntPtr.Zero, &H6, New IntPtr(1), IntPtr.Zero))
+        Assert.False(WTF.GetCRState())
     End Sub
 End Class

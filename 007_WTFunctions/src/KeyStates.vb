@@ -9,6 +9,7 @@ Public Class KeyStates
     Private Const WM_KEYUP As Integer = &H101
     Private Const WM_SYSKEYDOWN As Integer = &H104
     Private Const WM_SYSKEYUP As Integer = &H105
+    Private Const WM_ACTIVATE As Integer = &H6
     Private Shared Filter As KeyStates
     Private Shared ReadOnly Down As New HashSet(Of Integer)
 
@@ -31,6 +32,8 @@ Public Class KeyStates
             Select Case m.Msg
                 Case WM_KEYDOWN, WM_SYSKEYDOWN : Down.Add(Key)
                 Case WM_KEYUP, WM_SYSKEYUP : Down.Remove(Key)
+                ' A key released in another window (a closing dialog) is never seen to go up.
+                Case WM_ACTIVATE : Down.Clear()
             End Select
         End SyncLock
         Return False

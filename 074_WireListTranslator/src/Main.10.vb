@@ -600,7 +600,7 @@ NLWsDone:
             DoSaveWireList.Enabled = False
         Else
             DoSave.Enabled = True
-            DoSaveProject.Enabled = False
+            DoSaveProject.Enabled = ProjectLoaded
             DoSaveProjectAs.Enabled = True
             DoSaveWireList.Enabled = True
         End If

@@ -264,8 +264,8 @@ Partial Public Class Main
                 .AddExtension = True
                 .CheckFileExists = True
                 .DefaultExt = "txt"
-                .FileName = "*_Xref.txt"
-                .Filter = "Xref Files|*_Xref.txt|Xref Files|*.txt|All Files|*.*"
+                .FileName = "*_XRef.txt"
+                .Filter = "Xref Files|*_XRef.txt|Xref Files|*.txt|All Files|*.*"
 
                 If LastPath = "" Then
                     .InitialDirectory = BasePath & "Projects\"

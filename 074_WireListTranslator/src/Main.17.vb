@@ -162,6 +162,8 @@ Partial Public Class Main
     End Sub
 
     Private Sub Main_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Unsaved xref edits are offered for saving; Cancel keeps the program open.
+        If Not CheckForSave(True) Then e.Cancel = True : Exit Sub
         SaveIni()
         If DefaultsChanged Then SaveDefaults()
         If IsExe Then Splash.Close()

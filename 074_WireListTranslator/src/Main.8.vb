@@ -148,6 +148,9 @@ Partial Public Class Main
                 NL.Rows(i).Cells(5).Value = DBA.Nets(i).AltPinName
             End If
 
+            ' Each cell takes its own copy of the template's style (Mono's cells share the
+            ' template's one), so the marks below stay on their own row.
+            For c As Integer = 0 To NL.ColumnCount - 1 : NL(c, i).Style = New DataGridViewCellStyle(NL(c, i).Style) : Next
             ' A pin that is not numeric on a row with a component is marked in tomato.
             If Not IsNumeric(DBA.Nets(i).Pin) And Not DBA.Nets(i).Pin = "0" And Not DBA.Nets(i).Component = "" Then
                 NL(2, i).Style.BackColor = Color.Tomato
