@@ -104,7 +104,7 @@ Public Class FormatsBTests
     <InlineData("VeeCAD", "CompPins", "net", "CompPins", "N", "")>
     <InlineData("VeeCAD", "Nodes", "net", "Nodes", "N", "")>
     <InlineData("Visula", "", "net", "Standard", "PNT", "")>
-    <InlineData("Vutrax", "PinList", "con", "PinList", "KN", "")>
+    <InlineData("Vutrax", "PinList", "con", "PinList", "KNT", "")>
     <InlineData("Vutrax", "RatsNest", "wir", "RatsNest", "KN", "")>
     <InlineData("Xpedition", "", "net", "Standard", "PN", "")>
     Public Sub WrittenFileIsDetectedAndReadBack(Mode As String, SubOut As String, Ext As String, Detect As String, Fields As String, PL As String)
