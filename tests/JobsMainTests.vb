@@ -60,3 +60,31 @@ Public Class JobsMainTests
         Assert.Equal({"NET A", "R1 1"}, Cases._Main.InNet.Lines)
     End Sub
 End Class
+
+Public Class JobsMainDisplayTests
+    <Fact>
+    Public Sub ErrorDisplay_SwitchesBetweenDetailsAndCodes()
+        ProgramHarness.LoadSample()
+        Dim kept As String = ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net"))
+        ProgramHarness.Open("Dash", kept)
+        Dim Txt = Function() CType(GetType(LongMessage.MsgMain).GetProperty("MsgTxt", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Cases._LM), RichTextBox).Text
+        Cases._Main.GotoLineNumber.Text = "DETAIL"
+        Assert.Contains("FBM File brackets mismatched", Txt())
+        Cases._Main.GotoLineNumber.Text = "CODE"
+        Assert.Contains("WL - Line 0 FBM", Txt())
+        Assert.DoesNotContain("File brackets mismatched", Txt())
+        Cases._Main.GotoLineNumber.Text = "DETAIL"
+        Cases._LM.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub OptionToggle_FlipsTheSettingAndItsMenuCheck()
+        ProgramHarness.Start()
+        Dim Was As Boolean = Vars.DBA.DDEN
+        GetType(Main).GetMethod("DoEmptyNets_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Cases._Main, {Nothing, EventArgs.Empty})
+        Assert.Equal(Not Was, Vars.DBA.DDEN)
+        Assert.Equal(Vars.DBA.DDEN, Cases._Main.DoEmptyNets.Checked)
+        Vars.DBA.DDEN = Was
+        Cases._Main.UpdateOptions()
+    End Sub
+End Class
