@@ -324,11 +324,11 @@ Partial Public Class Main
         sw.Close()
         sw.Dispose()
 
-        '-- Open the generated file. Where no program is associated with it (Mono throws), the
-        '   list stays written and the program goes on.
+        '-- Open the generated file (under Mono through xdg-open, which it does not call by
+        '   itself). Where nothing can open it, the list stays written and the program goes on.
         On Error Resume Next
         proc = New Process
-        psi = New ProcessStartInfo(XrefFile)
+        psi = If(Type.GetType("Mono.Runtime") Is Nothing, New ProcessStartInfo(XrefFile), New ProcessStartInfo("xdg-open", Chr(34) & XrefFile & Chr(34)))
         ' Shell execute opens the text file with its associated application rather than running
         ' it.
         psi.UseShellExecute = True
