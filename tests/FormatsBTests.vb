@@ -5,8 +5,8 @@ Imports WireListTranslator
 ''' <summary>
 ''' Format modules 038-075 through the program: Generate / Save, then the kept part of the file
 ''' (demo cut) is named by Detect and read back. Fields: P K V part fields kept, N net names kept,
-''' # components renumbered, T the cut drops an end marker the detector or reader needs, so the
-''' module's own uncut output is read back whole. PL: parts come from the part list written.
+''' # components renumbered, T the cut drops an end marker or the nets the detector or reader needs,
+''' so the module's own uncut output is read back whole. PL: parts come from the part list written.
 ''' </summary>
 Public Class FormatsBTests
 
@@ -85,12 +85,12 @@ Public Class FormatsBTests
     <InlineData("PCAD", "NLT", "net", "NLT", "PVN", "")>
     <InlineData("PCAD", "WRL", "net", "WRL", "N", "")>
     <InlineData("PCB123", "", "net", "Standard", "KN", "")>
-    <InlineData("PCBElegance", "", "net", "Standard", "PKN", "")>
+    <InlineData("PCBElegance", "", "net", "Standard", "PKNT", "")>
     <InlineData("PCBInvestigator", "CSV", "csv", "CSV", "KVN", "PL")>
     <InlineData("PCBInvestigator", "IPC", "ipc", "IPC", "NT", "")>
     <InlineData("ProCAD", "Generic", "net", "Generic", "PKN", "")>
     <InlineData("ProCAD", "Ratsnest", "net", "Ratsnest", "KN", "PL")>
-    <InlineData("ProCAD", "Wirelist", "net", "Wirelist", "N", "")>
+    <InlineData("ProCAD", "Wirelist", "net", "Wirelist", "NT", "")>
     <InlineData("Protel", "Long", "net", "Long", "PKNT", "")>
     <InlineData("Protel", "Short", "net", "Short", "PKN", "")>
     <InlineData("Redac", "HEA", "net", "HEA", "PNT", "")>
@@ -165,5 +165,44 @@ Public Class FormatsBTests
         Vars.DBA.Parts(0).Value = ""
         ProgramHarness.Save(Mode, SubOut, "net")
         Assert.Contains(Heading & " Errors", Vars.PartHdr & Vars.ValueHdr)
+    End Sub
+
+    ''' <summary>Altium's many short lines: the demo cut counts like for like and still cuts.</summary>
+    <Fact>
+    Public Sub DemoCut_CutsAFileOfShortLines()
+        ProgramHarness.LoadSample()
+        ProgramHarness.Save("Altium", "", "net")
+        Dim Lines = File.ReadAllLines(DBF.OutputWireListPath)
+        Assert.Equal("DEMO VERSION END OF FILE", Lines(Lines.Length - 2))
+    End Sub
+
+    ''' <summary>Calay NetNumber renames the nets for its own file only.</summary>
+    <Fact>
+    Public Sub Calay_NetNumber_LeavesTheLoadedNetNames()
+        ProgramHarness.LoadSample()
+        Dim Nets = ProgramHarness.NetsText()
+        Vars.DBA.DSO = True
+        Try
+            ProgramHarness.Save("Calay", "NetNumber", "net")
+        Finally
+            Vars.DBA.DSO = False
+        End Try
+        Assert.Equal(Nets, ProgramHarness.NetsText())
+    End Sub
+
+    ''' <summary>Without xrefs every part takes the default part name, so one cell stands for them all.</summary>
+    <Fact>
+    Public Sub EDIF200_OneCellForTheDefaultPart_AndTheScaleWrittenAlike()
+        ProgramHarness.LoadSample()
+        ReDim Vars.DBA.OutXref(0) : ReDim Vars.DBA.OutXref(0).AltPin(0) : ReDim Vars.DBA.OutXref(0).AltPinName(0)
+        With Vars.EDIF200_F.par
+            .OK = True : .WLO = False : .PN = "P" : .RL = "LIB" : .LN = "P" : .CN = "MAIN" : .DL = "P" : .DefaultMode = "Default"
+        End With
+        Dim filn = Path.Combine(ProgramHarness.WorkDir, "cells.edf"), x = ""
+        Vars.EDIF200_F.SaveWireList(filn, "1", False, True, x, x, x, x, x, x)
+        Dim Lines = File.ReadAllLines(filn)
+        Dim Def = Vars.DBA.GetDefault("EDIF200", "Part")
+        Assert.Single(Lines, Function(l) l = "   (rename " & Def & " """ & Def & """)")
+        Assert.Equal(2, Lines.Count(Function(l) l = "    (scale 1 (e 1 -8) (unit DISTANCE))"))
     End Sub
 End Class

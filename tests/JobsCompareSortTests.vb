@@ -113,13 +113,16 @@ Public Class JobsCompareSortTests
         Return Cases._Sort
     End Function
 
+    ''' <summary>With no output xref set, the input sorts by the parts' own fields and keeps them.</summary>
     <Fact>
     Public Sub Sort_ByPartAndComponent_ThenResetRestoreClear()
         ProgramHarness.LoadSample()
+        ReDim Vars.DBA.OutXref(0) : ReDim Vars.DBA.OutXref(0).AltPin(0) : ReDim Vars.DBA.OutXref(0).AltPinName(0)
         Dim Parts = ProgramHarness.PartsText(), Nets = ProgramHarness.NetsText()
         Dim S = OpenSort()
         Clk(S.Part1) : Clk(S.NetComp1) : Clk(S.SortBton)
         Assert.Equal({"C1", "U1", "R1", "R2"}, Vars.DBA.Parts.Take(4).Select(Function(p) p.Component))
+        Assert.Equal("U1 LM358 SO8 LM358", ProgramHarness.PartsText()(1))
         Assert.Equal("VCC", Cases._Main.NL.Rows(0).Cells(0).Value)
         Assert.True(S.ResetBton.Enabled And S.RestoreBton.Enabled)
         Clk(S.ResetBton)

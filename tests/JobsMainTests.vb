@@ -59,6 +59,86 @@ Public Class JobsMainTests
         Cases._Main.RemoveLineNumbers()
         Assert.Equal({"NET A", "R1 1"}, Cases._Main.InNet.Lines)
     End Sub
+
+    ''' <summary>Open (its ClearAll leaves no tab selected), then a first click on a tab shows that page alone.</summary>
+    <Fact>
+    Public Sub Tabs_AfterClearAll_AFirstClickShowsOnlyThatPage()
+        ProgramHarness.Start()
+        Cases._Main.SST.SelectedIndex = 0
+        ProgramHarness.LoadSample()
+        Cases._Main.SST.SelectedIndex = 2 : Application.DoEvents()
+        Dim SST = Cases._Main.SST
+        Assert.Equal({2}, Enumerable.Range(0, SST.TabCount).Where(Function(i) SST.TabPages(i).Visible))
+    End Sub
+
+    ''' <summary>The input text menu with nothing on the clipboard (the only test that copies), then Copy and Paste.</summary>
+    <Fact>
+    Public Sub InputTextMenu_OpensWithAnEmptyClipboard_ThenPastesWhatWasCopied()
+        ProgramHarness.LoadSample()
+        Dim M = Cases._Main
+        M.InNet.Text = "NET A"
+        Run("InNetMenu_Opening", M.InNetMenu, New ComponentModel.CancelEventArgs())
+        Assert.False(M.DoPasteTxt.Enabled)
+        M.InNet.Select(0, 3)
+        Run("DoCopyTxt_Click", M, EventArgs.Empty)
+        M.InNet.Select(M.InNet.TextLength, 0)
+        Run("InNetMenu_Opening", M.InNetMenu, New ComponentModel.CancelEventArgs())
+        Assert.True(M.DoPasteTxt.Enabled)
+        Run("DoPasteTxt_Click", M, EventArgs.Empty)
+        Assert.Equal("NET ANET", M.InNet.Text)
+    End Sub
+
+    ''' <summary>Input Wire List: type, Save, type again, Save: each Save writes the wire list file.</summary>
+    <Fact>
+    Public Sub InputTextSave_WritesTheWireListEachTime()
+        ProgramHarness.LoadSample()
+        Dim filn As String = ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net"))
+        ProgramHarness.Open("Dash", filn)
+        For Each t In {"NETLIST,1", "NETLIST,2"}
+            Cases._Main.InNet.Text = t
+            Run("DoSaveInNet_Click", Cases._Main, EventArgs.Empty)
+            Assert.Equal(t, File.ReadAllText(filn).Trim())
+        Next
+        Cases._LM.Hide()
+    End Sub
+
+    ''' <summary>The arrays' spare slot is not counted off again: 9 nodes, 1 unused part.</summary>
+    <Fact>
+    Public Sub Statistics_CountEveryNodeAndUnusedPart()
+        ProgramHarness.LoadSample()
+        Vars.DBA.AddComponent("R9", False, "RES", False, "R0603", False, "", False, "1K", 5, "", True, "")
+        Cases._Main.CheckUnusedParts()
+        Cases._Main.DoDoStats()
+        Cases._Main.SST.SelectedIndex = 2 : Cases._Main.UpdateStats()
+        Assert.EndsWith("Nodes = 9", Cases._Main.Stats.Items(0).Text)
+        Dim Txt = CType(GetType(LongMessage.MsgMain).GetProperty("MsgTxt", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Cases._LM), RichTextBox).Text
+        Assert.Contains("Total Unused Parts = 1" & vbLf, Txt.Replace(vbCr, ""))
+        Cases._LM.Hide()
+    End Sub
+
+    ''' <summary>Generate recounts the empty nets, so Tools > Remove Empty Nets stays offered.</summary>
+    <Fact>
+    Public Sub RemoveEmptyNets_StaysOfferedAfterGenerate()
+        ProgramHarness.LoadSample()
+        Dim e As String = ""
+        Vars.DBA.AddNet("SPARE", "", "", 9, 9, "SPARE", "SPARE", True, e)
+        Cases._Main.OpenEnd()
+        ProgramHarness.Save("Dash", "", "net")
+        Cases._Main.UpdateEnables()
+        Assert.True(Cases._Main.DoToolRemoveEmptyNets.Enabled)
+        Cases._LM.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarOptions_HideAndShowTheSortOutputButtonWithTheOthers()
+        ProgramHarness.Start()
+        Dim M = Cases._Main, Was = Vars.DBA.DVTBO
+        Vars.DBA.DVTB = True : Vars.DBA.DVTBO = False : M.UpdateOptions()
+        Assert.False(M.TBSortOutput.Visible Or M.TBDisplayErrors.Visible)
+        Vars.DBA.DVTBO = True : M.UpdateOptions()
+        Assert.True(M.TBSortOutput.Visible And M.TBDisplayErrors.Visible)
+        Vars.DBA.DVTBO = Was : M.UpdateOptions()
+    End Sub
 End Class
 
 Public Class JobsMainDisplayTests

@@ -51,15 +51,18 @@ Public Class JobsProjectXrefTests
         ProgramHarness.Open("Dash", ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net")))
         Dim Nets = ProgramHarness.NetsText()
         DBA.Parts(1).Part = "EDITED"
+        Vars.GenMode = "Protel" : DBA.SubOutFileFormat = "Long"
         DBF.SaveProject(Wd("old.prj"))
         DBF.SaveProject(Wd("board.prj"))
         _Main.ClearAll()
+        Vars.GenMode = "Algorex" : DBA.SubOutFileFormat = ""
         Assert.Empty(ProgramHarness.NetsText())
         Assert.Equal({"board", "old"}, {Vars.Projects(0).Name, Vars.Projects(1).Name})
         Click("DoProject1_Click")
         Assert.Equal(Nets, ProgramHarness.NetsText())
         Assert.Equal("R1 EDITED R0603 ", ProgramHarness.PartsText()(1))
         Assert.Equal("Dash", Vars.InMode)
+        Assert.Equal({"Protel", "Long"}, {Vars.GenMode, DBA.SubOutFileFormat})
         DBF.LoadProject(Wd("missing.prj"))
         Assert.Equal(Nets, ProgramHarness.NetsText())
     End Sub
@@ -147,6 +150,35 @@ Public Class JobsProjectXrefTests
         Answer(_Main.FOpen, Wd("board_XTV_XRef.txt"))
         Click("DoXrefMenuLoadList_Click")
         Assert.Equal(Full, OutParts())
+    End Sub
+
+    ''' <summary>
+    ''' A BGA's Alt Pad, edited after the xrefs were saved, goes into Create XrefList file; opened
+    ''' again with the saved xrefs, Load AltPins file brings it back to the grid and the output.
+    ''' </summary>
+    <Fact>
+    Public Sub AltPins_CreatedListLoadsBackIntoTheGridAndTheOutput()
+        ProgramHarness.Start()
+        Dim filn = Wd("bga.net"), list = Wd("bga_XTV_XRef.txt")
+        File.WriteAllLines(filn, {"*TITLE bga", "*PARTS", "", "BGA4 BGA BGA4 U1", "RES R0603 10K R1", "", "*NETS", "", "GND U1-A1 R1-1", "VCC U1-B1 R1-2"})
+        ProgramHarness.Open("GenericPCB", filn)
+        DBA.DEPI = False : DBA.DCTI = False
+        _Main.SST.SelectedIndex = 1 : Application.DoEvents()
+        Click("DoMenu3GenXrefPkg_Click")
+        Assert.True(DBF.SaveXref("GenericPCB", True))
+        Run("UpdateNetList", "U1", "A1", "5", "")
+        _Main.SST.SelectedIndex = 3 : Application.DoEvents()
+        Click("DoXrefCreateList_Click")
+        Assert.Contains("BGA4|BGA||U|A1=5", File.ReadAllLines(list))
+        ProgramHarness.Open("GenericPCB", filn)
+        Assert.Equal("", _Main.NL.Rows(0).Cells(3).Value)
+        _Main.SST.SelectedIndex = 3 : Application.DoEvents()
+        Answer(_Main.FOpen, list)
+        _Main.DoLoadAltPinFile.PerformClick() : Application.DoEvents()
+        Assert.Equal("5", _Main.NL.Rows(0).Cells(3).Value)
+        Assert.False(DBA.DEPI Or DBA.DCTI)
+        Assert.Contains("U1-5", File.ReadAllText(ProgramHarness.Save("GenericPCB", "", "net")))
+        ProgramHarness.Saved()
     End Sub
 
     <Fact>

@@ -162,6 +162,19 @@ Public Class JobsScriptCsvConfigTests
     End Sub
 
     ''' <summary>Uncheck All / Check All on both lists and OK: which formats the menus show, and what a restart reads back.</summary>
+    ''' <summary>Shift and Ctrl+A in the Number of Fields boxes are refused as non-digits (Mono's KeyValue carries the modifiers).</summary>
+    <Fact>
+    Public Sub Csv_FieldCountBoxes_RefuseModifierKeys()
+        ProgramHarness.Start()
+        For Each k In {"PLFields_KeyDown", "NLFields_KeyDown"}
+            For Each key In {Keys.ShiftKey Or Keys.Shift, Keys.A Or Keys.Control}
+                Dim e As New KeyEventArgs(key)
+                GetType(CSVInOut).GetMethod(k, NP).Invoke(Cases._CSVInOut, {Nothing, e})
+                Assert.True(e.SuppressKeyPress)
+            Next
+        Next
+    End Sub
+
     <Fact>
     Public Sub FormatList_OK_SetsTheMenus_AndSurvivesARestart()
         ProgramHarness.Start()

@@ -267,7 +267,7 @@ Public Class EDIF200F
             ' A part name already in pl jumps straight to the next x, so each distinct part
             ' gets only one cell however many instances use it.
             For y = 0 To UBound(pl) - 1
-                If DBA.XPart = pl(y).prt Then GoTo 120
+                If DBA.XPart = pl(y).Xprt Then GoTo 120
             Next y
             pl(UBound(pl)).Xprt = DBA.XPart
             pl(UBound(pl)).Xpkg = DBA.XPkg
@@ -390,7 +390,7 @@ Public Class EDIF200F
         Line = "   (numberDefinition"
         Call WTF.WriteLine(obw, LineNo, Line)
         If par.DefaultMode = "Default" Then
-            Line = "    (scale 1 (1 e -8) (unit DISTANCE))"
+            Line = "    (scale 1 (e 1 -8) (unit DISTANCE))"
         Else
             Line = "    (scale 1 1 (unit DISTANCE))"
         End If

@@ -634,7 +634,7 @@ Over:
             PLHeader.Select()
         ElseIf ChkKeyCode(e) = True Then
 
-        ElseIf IsNumeric(Chr(e.KeyValue)) = False Then
+        ElseIf IsNumeric(Chr(e.KeyCode)) = False Then
             e.SuppressKeyPress = True
         End If
     End Sub
@@ -673,7 +673,7 @@ Over:
             NLHeader.Select()
         ElseIf ChkKeyCode(e) = True Then
 
-        ElseIf IsNumeric(Chr(e.KeyValue)) = False Then
+        ElseIf IsNumeric(Chr(e.KeyCode)) = False Then
             e.SuppressKeyPress = True
         End If
     End Sub

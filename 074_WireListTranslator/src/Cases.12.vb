@@ -201,6 +201,8 @@ Partial Module Cases
                 OutputWireListPath = filn
                 CADVANCE_F.SaveWireList(filn, PartHdr, PartErrors, NetHdr, NetErrors, WireListFile, ProjectName)
             Case "Calay"
+                ' The nets are renamed below for this file only; TmpNets keeps them as loaded.
+                ReDim DBA.TmpNets(UBound(DBA.Nets)) : DBA.Nets.CopyTo(DBA.TmpNets, 0)
                 If DBA.DSO Then
                     DBA.SortParts("Part, Pkg, Comp", False)
                     ' For "NetNumber", every net name loses its first character, is padded to 8 by
@@ -223,8 +225,8 @@ Partial Module Cases
                     DBA.SortNets("Net, Comp, Pin", DBA.Nets)
                     For i = 0 To UBound(DBA.Nets) - 1
                         ' Spaces are stripped in both DBA.Nets and DBA.SortedNets after sorting,
-                        ' so the order set by the padded names is kept. These renames are not
-                        ' undone at the end; only the parts are restored.
+                        ' so the order set by the padded names is kept. The nets are put back
+                        ' once the files are written.
                         DBA.Nets(i).Net = DBA.Nets(i).Net.Replace(" ", "")
                         DBA.SortedNets(i).Net = DBA.SortedNets(i).Net.Replace(" ", "")
                     Next
@@ -236,6 +238,7 @@ Partial Module Cases
                 filn = Root & "(" & Token & ").prt"
                 OutputPartListPath = filn
                 CALAY_F.SavePartsList(filn, PartHdr, PartErrors, PartListFile, ProjectName)
+                DBA.Nets = DBA.TmpNets : ReDim DBA.TmpNets(0)
             Case "Case"
                 If DBA.DSO Then
                     DBA.SortParts("Pkg, Comp", False)
@@ -913,15 +916,15 @@ Partial Module Cases
 ' Every branch ends here, including the Eagle "Script" jump.
 Eject:
         ' The demo edition keeps whole lines until the running character count passes 80% of the
-        ' file's byte length, then appends a notice. For a 10,000-byte file the mark is 8,000, and
-        ' copying stops after the line that pushes the count past it. An empty file gives a mark
-        ' of 0 and is rewritten empty with no notice.
+        ' file's characters, line breaks left out of both, then appends a notice. For 10,000
+        ' characters the mark is 8,000, and copying stops after the line that pushes the count past
+        ' it. An empty file gives a mark of 0 and is rewritten empty with no notice.
         If EnableMode = "DEMO" Then
             If IO.File.Exists(OutputWireListPath) = True Then
                 InFileName = OutputWireListPath
                 fi = New System.IO.FileInfo(InFileName)
 
-                PartsLen = fi.Length
+                PartsLen = Len(IO.File.ReadAllText(InFileName).Replace(vbCr, "").Replace(vbLf, ""))
                 sr = New StreamReader(OutputWireListPath)
                 TmpFilename = "C:\DalvoLia\AsPacker\WirelistTranslator\Projects\Tmp.dat"
                 If XACT Then TmpFilename = "C:\Fenraren\X-ACT\WirelistTranslator\Projects\Tmp.dat"
@@ -935,9 +938,6 @@ Eject:
                 Do While sr.Peek <> -1
                     Stuff = sr.ReadLine()
                     sw.WriteLine(Stuff)
-                    ' Line breaks are not counted and PartsLen counts bytes, not characters. With
-                    ' many short lines or multi-byte characters the count may never pass the mark,
-                    ' and then the whole file is copied without the notice.
                     FileLen += Len(Stuff)
                     If FileLen > mb Then
                         sw.WriteLine()
@@ -971,7 +971,9 @@ Eject:
         DBA.Parts = DBA.TmpParts2
         ReDim DBA.TmpParts2(0)
 
-        ' Statistics are updated after the restore, so they reflect the original part order.
+        ' Statistics are counted again (ClearErrors zeroed the net totals) and updated after the
+        ' restore, so they reflect the original part order.
+        DBF.GetStats()
         _Main.UpdateStats()
 
     End Function

@@ -605,6 +605,7 @@ NextPart:
         tw.WriteLine("ProjectName=" & ProjectName)
         tw.WriteLine("InMode=" & InMode)
         tw.WriteLine("GenMode=" & GenMode)
+        tw.WriteLine("SubGenMode=" & DBA.SubOutFileFormat)
         tw.WriteLine("InputWireListPath=" & InputWireListPath)
         tw.WriteLine("InputPartListPath=" & InputPartListPath)
         S = ""
@@ -882,6 +883,8 @@ NextPart:
                 ElseIf S1 = UCase("GenMode") Then
                     GenMode = WTF.Aray(1)
                     LoadXref(GenMode, False)
+                ElseIf S1 = UCase("SubGenMode") Then
+                    DBA.SubOutFileFormat = WTF.Aray(1)
                 ElseIf S1 = UCase("InputWireListPath") Then
                     InputWireListPath = WTF.Aray(1)
                     If InputWireListPath <> "" Then
@@ -1019,7 +1022,7 @@ NextPart:
         Dim Stp As Integer
 
         ReDim TotalNets(0)
-        TotalNodes = UBound(DBA.Nets) - 1
+        TotalNodes = UBound(DBA.Nets)
         ReDim TotalParts(0)
         TotalTypeLen = 0
         TotalNetsLen = 0

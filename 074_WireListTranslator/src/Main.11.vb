@@ -552,7 +552,7 @@ L0:
         Next
         MsgStats = MsgStats & vbCrLf
         If TotalPartsRemoved > 0 Then
-            MsgStats = MsgStats & "Total Unused Parts = " & Format(UBound(DBA.PartsNotUsed) - 1, "") & vbCrLf
+            MsgStats = MsgStats & "Total Unused Parts = " & Format(UBound(DBA.PartsNotUsed), "") & vbCrLf
             If DBA.DRUP Then
                 MsgStats = MsgStats & "    Unused Parts Removed:" & vbCrLf
             End If

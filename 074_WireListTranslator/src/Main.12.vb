@@ -184,7 +184,7 @@ SkipNet:
         ' ReOpenInNet puts the numbers back when they were shown before the save.
         ReOpenInNet(HasNumbers)
 
-        DBA.InFilnIsNetLoaded = False
+        DBA.InFilnIsNetLoaded = True
         DBA.InFilnIsNet = True
 
         ' Clearing first makes the next assignment raise TextChanged even when the text is the
@@ -210,7 +210,7 @@ SkipNet:
 
         ReOpenInNet(HasNumbers)
 
-        DBA.InFilnIsNetLoaded = True
+        DBA.InFilnIsNetLoaded = False
         DBA.InFilnIsNet = False
 
         GotoLineNumber.Text = ""
@@ -610,7 +610,7 @@ SkipNet:
 
         Dim iData As IDataObject = Clipboard.GetDataObject()
 
-        If iData.GetDataPresent(DataFormats.Text) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             DoPasteTxt.Enabled = True
         Else
             DoPasteTxt.Enabled = False
@@ -717,7 +717,7 @@ ErrFint:
     Private Sub PasteTxt()
 
         Dim iData As IDataObject = Clipboard.GetDataObject()
-        If iData.GetDataPresent(DataFormats.Text) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             ' Replaces the selection, or inserts at the caret when nothing is selected.
             InNet.SelectedText = CType(iData.GetData(DataFormats.Text), String)
         End If

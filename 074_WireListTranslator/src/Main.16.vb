@@ -215,7 +215,7 @@ Partial Public Class Main
 
     '= Input from here - Output to a file created by this same utility =========================
 
-    Private Sub DoXrefMenuLoadList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DoXrefMenuLoadList.Click
+    Private Sub DoXrefMenuLoadList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DoXrefMenuLoadList.Click, DoLoadAltPinFile.Click
         ' Loads a cross-reference file and fills the blank part, package, library and alternate
         ' pin cells in the grids.
         Dim tmp As String = ""
@@ -297,8 +297,9 @@ Partial Public Class Main
                         End If
                     End If
 
-                    'Get filters and update output screens
-                    If UCase(tmp).Contains("**FILTERED") Then
+                    'Get filters and update output screens (the alternate pin list's own filter line
+                    ' names its layout, not the Xref filter)
+                    If UCase(tmp).Contains("**FILTERED") And Not vPreProc Then
                         ' "XREF TYPE VALUE" must be tested before "XREF TYPE" because the shorter
                         ' text is contained in the longer one. Reversing the order would read
                         ' every XTV file as XT.

@@ -9,7 +9,8 @@ Partial Public Class Main
     Public XXX As Boolean = False
 
     ''' <summary>
-    ''' Reads the alternate-pin file that GenAltPinList writes beside the Xref list.
+    ''' Reads the alternate pin list that GenAltPinList writes into the Xref list, through the Xref
+    ''' list loader.
     ''' </summary>
     Friend WithEvents DoLoadAltPinFile As New ToolStripMenuItem("Load AltPins file ...")
 

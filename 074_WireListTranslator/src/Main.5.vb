@@ -409,7 +409,9 @@ Partial Public Class Main
         T.Select()
 
         NL.RowCount = 0
-        ' Leaves no tab selected until a list is loaded.
+        ' Leaves no tab selected until a list is loaded. The page shown is hidden first, as Mono's
+        ' TabControl leaves it on top when nothing is selected.
+        If SST.SelectedIndex > -1 Then SST.SelectedTab.Hide()
         SST.SelectedIndex = -1
     End Sub
 

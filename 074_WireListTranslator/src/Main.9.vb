@@ -463,6 +463,7 @@ Partial Public Class Main
             TBRemoveParts.Visible = True
             TBEmptyNets.Visible = True
             TBCheckFileFormatPunctuation.Visible = True
+            TBSortOutput.Visible = True
             TBDisplayErrors.Visible = True
             TBOptSeperator.Visible = True
         Else
@@ -476,6 +477,7 @@ Partial Public Class Main
             TBRemoveParts.Visible = False
             TBEmptyNets.Visible = False
             TBCheckFileFormatPunctuation.Visible = False
+            TBSortOutput.Visible = False
             TBDisplayErrors.Visible = False
             TBOptSeperator.Visible = False
         End If

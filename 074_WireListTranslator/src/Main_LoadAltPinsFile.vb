@@ -17,7 +17,7 @@ Partial Public Class Main
     ''' Reads an alternate-pin file. Lines starting with ** set the output format and filter level.
     ''' Other name=value lines fill column 3 of the net-list grid.
     ''' </summary>
-    Private Sub DoLoadAltPinFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoLoadAltPinFile.Click
+    Private Sub DoLoadAltPinFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Inp As String = ""
         Dim Item(0) As String
         Dim ATyp As String = ""

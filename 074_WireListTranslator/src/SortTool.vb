@@ -606,7 +606,7 @@ Public Class SortTool
         If PartSort <> "" Then
             ' Drops the final ", " so "Part, Val, " becomes "Part, Val".
             PartSort = WTF.LeftStr(PartSort, Len(PartSort) - 2)
-            DBA.SortParts(PartSort, False)
+            DBA.SortParts(PartSort, True)
             ' The sorted result overwrites DBA.Parts in place and the parts list is reloaded from
             ' it. From here on the original order exists only in DBA.OrgParts.
             DBA.SortedParts.CopyTo(DBA.Parts, 0)
