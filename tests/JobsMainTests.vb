@@ -111,8 +111,7 @@ Public Class JobsMainTests
         Cases._Main.DoDoStats()
         Cases._Main.SST.SelectedIndex = 2 : Cases._Main.UpdateStats()
         Assert.EndsWith("Nodes = 9", Cases._Main.Stats.Items(0).Text)
-        Dim Txt = CType(GetType(LongMessage.MsgMain).GetProperty("MsgTxt", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Cases._LM), RichTextBox).Text
-        Assert.Contains("Total Unused Parts = 1" & vbLf, Txt.Replace(vbCr, ""))
+        Assert.Contains("Total Unused Parts = 1" & vbLf, JobsMainDisplayTests.MessageText().Replace(vbCr, ""))
         Cases._LM.Hide()
     End Sub
 
@@ -142,17 +141,21 @@ Public Class JobsMainTests
 End Class
 
 Public Class JobsMainDisplayTests
+    ''' <summary>The text the message window shows.</summary>
+    Friend Shared Function MessageText() As String
+        Return CType(GetType(LongMessage.MsgMain).GetProperty("MsgTxt", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Cases._LM), RichTextBox).Text
+    End Function
+
     <Fact>
     Public Sub ErrorDisplay_SwitchesBetweenDetailsAndCodes()
         ProgramHarness.LoadSample()
         Dim kept As String = ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net"))
         ProgramHarness.Open("Dash", kept)
-        Dim Txt = Function() CType(GetType(LongMessage.MsgMain).GetProperty("MsgTxt", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Cases._LM), RichTextBox).Text
         Cases._Main.GotoLineNumber.Text = "DETAIL"
-        Assert.Contains("FBM File brackets mismatched", Txt())
+        Assert.Contains("FBM File brackets mismatched", MessageText())
         Cases._Main.GotoLineNumber.Text = "CODE"
-        Assert.Contains("WL - Line 0 FBM", Txt())
-        Assert.DoesNotContain("File brackets mismatched", Txt())
+        Assert.Contains("WL - Line 0 FBM", MessageText())
+        Assert.DoesNotContain("File brackets mismatched", MessageText())
         Cases._Main.GotoLineNumber.Text = "DETAIL"
         Cases._LM.Hide()
     End Sub

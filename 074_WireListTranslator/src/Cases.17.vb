@@ -18,7 +18,7 @@ Partial Module Cases
                 ' not reset, so it keeps whatever text an earlier call or the designer gave it.
                 Select Case TTips(i).Key
                     Case "TT_ACCEL"
-                        ' The text comes from field b of the entry. Key only selects which menu
+                        ' The text comes from field TT of the entry. Key only selects which menu
                         ' entry receives it.
                         DoOpenAccel.ToolTipText = TTips(i).TT
                     Case "TT_ALGOREX"
