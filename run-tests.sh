@@ -9,7 +9,9 @@ dotnet build WireListTranslator.slnx -nologo -v q
 RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 RUN=(mono "$RUNNER" tests/bin/Debug/WireListTranslator.Tests.dll -xml tests/bin/TestResults.xml -parallel none)
 set +e
-if [ -z "$DISPLAY" ]; then timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" "${RUN[@]}"; else timeout 1800 "${RUN[@]}"; fi
+# A session of its own, with no terminal: an editor that a test's xdg-open starts in the caller's
+# terminal would stop the whole run there.
+if [ -z "$DISPLAY" ]; then setsid -w timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" "${RUN[@]}" </dev/null; else setsid -w timeout 1800 "${RUN[@]}" </dev/null; fi
 rc=$?
 set -e
 python3 - <<'PY'

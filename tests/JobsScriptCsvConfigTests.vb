@@ -161,7 +161,6 @@ Public Class JobsScriptCsvConfigTests
         Assert.Equal(3, got)
     End Sub
 
-    ''' <summary>Uncheck All / Check All on both lists and OK: which formats the menus show, and what a restart reads back.</summary>
     ''' <summary>Shift and Ctrl+A in the Number of Fields boxes are refused as non-digits (Mono's KeyValue carries the modifiers).</summary>
     <Fact>
     Public Sub Csv_FieldCountBoxes_RefuseModifierKeys()
@@ -175,6 +174,7 @@ Public Class JobsScriptCsvConfigTests
         Next
     End Sub
 
+    ''' <summary>Uncheck All / Check All on both lists and OK: which formats the menus show, and what a restart reads back.</summary>
     <Fact>
     Public Sub FormatList_OK_SetsTheMenus_AndSurvivesARestart()
         ProgramHarness.Start()
