@@ -91,9 +91,7 @@ Public Class JobsMainTests
     ''' <summary>Input Wire List: type, Save, type again, Save: each Save writes the wire list file.</summary>
     <Fact>
     Public Sub InputTextSave_WritesTheWireListEachTime()
-        ProgramHarness.LoadSample()
-        Dim filn As String = ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net"))
-        ProgramHarness.Open("Dash", filn)
+        Dim filn As String = ProgramHarness.OpenSavedSample()
         For Each t In {"NETLIST,1", "NETLIST,2"}
             Cases._Main.InNet.Text = t
             Run("DoSaveInNet_Click", Cases._Main, EventArgs.Empty)
@@ -148,9 +146,7 @@ Public Class JobsMainDisplayTests
 
     <Fact>
     Public Sub ErrorDisplay_SwitchesBetweenDetailsAndCodes()
-        ProgramHarness.LoadSample()
-        Dim kept As String = ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net"))
-        ProgramHarness.Open("Dash", kept)
+        ProgramHarness.OpenSavedSample()
         Cases._Main.GotoLineNumber.Text = "DETAIL"
         Assert.Contains("FBM File brackets mismatched", MessageText())
         Cases._Main.GotoLineNumber.Text = "CODE"

@@ -47,8 +47,7 @@ Public Class JobsProjectXrefTests
 
     <Fact>
     Public Sub Project_SaveAsNewThenRecent_RestoresPartsAndNets()
-        ProgramHarness.LoadSample()
-        ProgramHarness.Open("Dash", ProgramHarness.Kept(ProgramHarness.Save("Dash", "", "net")))
+        ProgramHarness.OpenSavedSample()
         Dim Nets = ProgramHarness.NetsText()
         DBA.Parts(1).Part = "EDITED"
         Vars.GenMode = "Protel" : DBA.SubOutFileFormat = "Long"

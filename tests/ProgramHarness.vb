@@ -82,6 +82,14 @@ Public Module ProgramHarness
         Return k
     End Function
 
+    ''' <summary>The sample saved as Dash (the lines the demo cut kept) and opened from that file.</summary>
+    Public Function OpenSavedSample() As String
+        LoadSample()
+        Dim filn As String = Kept(Save("Dash", "", "net"))
+        Open("Dash", filn)
+        Return filn
+    End Function
+
     ''' <summary>Open in InMode, as the Auto-detect dialog does once the format is chosen.</summary>
     Public Sub Open(ByVal Mode As String, ByVal filn As String)
         Saved()
