@@ -7,6 +7,10 @@ bash stubs/mail-server.sh
 bash stubs/printer.sh
 dotnet build WireListTranslator.slnx -nologo -v q
 RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# A home of its own, so that nothing kept from an earlier run is read: Mono's file dialog goes back
+# to its last folder, and where that run's folder is gone it stops on a message box.
+export HOME=$(mktemp -d)
+trap 'rm -rf "$HOME"' EXIT
 RUN=(mono "$RUNNER" tests/bin/Debug/WireListTranslator.Tests.dll -xml tests/bin/TestResults.xml -parallel none)
 set +e
 # A session of its own, with no terminal: an editor that a test's xdg-open starts in the caller's
