@@ -152,8 +152,9 @@ Public Class JobsProjectXrefTests
     End Sub
 
     ''' <summary>
-    ''' A BGA's Alt Pad, edited after the xrefs were saved, goes into Create XrefList file; opened
-    ''' again with the saved xrefs, Load AltPins file brings it back to the grid and the output.
+    ''' A BGA's Alt Pad, edited after Auto Generate Xref, goes into Create XrefList file; opened
+    ''' again, unsaved, and given its Xref IDs again, Load AltPins file brings it back to the grid
+    ''' and the output.
     ''' </summary>
     <Fact>
     Public Sub AltPins_CreatedListLoadsBackIntoTheGridAndTheOutput()
@@ -164,13 +165,14 @@ Public Class JobsProjectXrefTests
         DBA.DEPI = False : DBA.DCTI = False
         _Main.SST.SelectedIndex = 1 : Application.DoEvents()
         Click("DoMenu3GenXrefPkg_Click")
-        Assert.True(DBF.SaveXref("GenericPCB", True))
         Run("UpdateNetList", "U1", "A1", "5", "")
         _Main.SST.SelectedIndex = 3 : Application.DoEvents()
         Click("DoXrefCreateList_Click")
         Assert.Contains("BGA4|BGA||U|A1=5", File.ReadAllLines(list))
         ProgramHarness.Open("GenericPCB", filn)
         Assert.Equal("", _Main.NL.Rows(0).Cells(3).Value)
+        _Main.SST.SelectedIndex = 1 : Application.DoEvents()
+        Click("DoMenu3GenXrefPkg_Click")
         _Main.SST.SelectedIndex = 3 : Application.DoEvents()
         Answer(_Main.FOpen, list)
         _Main.DoLoadAltPinFile.PerformClick() : Application.DoEvents()

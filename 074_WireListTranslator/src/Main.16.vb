@@ -441,6 +441,10 @@ Partial Public Class Main
                                     If CStr(Me.NL.Rows(irec).Cells(2).Value) = vTyp Then
                                         Me.NL.CurrentCell = Me.NL.Rows(irec).Cells(3)
                                         Me.NL.Rows(irec).Cells(3).Value = Lupd2Stng : Me.NL.RefreshEdit()
+                                        ' CellEnter starts no edit on a cell that is already current or
+                                        ' not yet white, and the last cell is never left, so the value
+                                        ' goes to the data here, as CellEndEdit sends a typed one.
+                                        UpdateNetList(CStr(Me.NL.Rows(irec).Cells(1).Value), vTyp, Lupd2Stng, CStr(If(Me.NL.ColumnCount = 6, Me.NL.Rows(irec).Cells(5).Value, ""))) : DBF.InXrefChanged = True
                                     End If
                                 End If
                             End If
@@ -450,7 +454,7 @@ Partial Public Class Main
                 INXR.Close()
                 INXR.Dispose()
                 ' Moves the selection back to the first cell after the load, which commits the last
-                ' filled cell.
+                ' filled XL cell.
                 Me.XL.CurrentCell = Me.XL.Rows(0).Cells(0)
             End With
         End With
