@@ -159,6 +159,16 @@ Public Class FormatsBTests
         If Fields.Trim("N"c, "#"c, "T"c) <> "" Then Assert.Subset(GotParts, Parts)
     End Sub
 
+    ''' <summary>PADS 4/5 parts: a line without "@" names its own package, whatever the line before.</summary>
+    <Fact>
+    Public Sub PADS_PartLineWithoutAt_IsAPackageOnly()
+        ProgramHarness.LoadSample()
+        Dim filn = ProgramHarness.Kept(ProgramHarness.Save("PADS", "45", "wrl"))
+        File.WriteAllText(filn, File.ReadAllText(filn).Replace("R2 RES@R0603", "R2 R0402"))
+        ProgramHarness.Open("PADS", filn)
+        Assert.Contains("R2  R0402 ", ProgramHarness.PartsText())
+    End Sub
+
     <Theory, InlineData("CADint", "Part", "Values"), InlineData("ProCAD", "Generic", "Components")>
     Public Sub DefaultsTheWriterUsedAreReportedUnderTheirHeading(Mode As String, SubOut As String, Heading As String)
         ProgramHarness.LoadSample()

@@ -849,6 +849,7 @@ namespace PADS_PCBF
 						continue;
 					}
 					PartValue = "";
+					AtFound = false;
 					pos = Strings.InStr(tl, "@", CompareMethod.Binary);
 					if (pos > 0)
 					{
