@@ -1,5 +1,5 @@
 #!/bin/bash
-# Stand-in printer for File > Print (Main.9.vb; Mono prints through CUPS): Debian's cupsd with the
+# Stand-in printer for File > Print (Main.SavePrintAndOptions.vb; Mono prints through CUPS): Debian's cupsd with the
 # cups-pdf queue "PDF" as the default printer, writing each job as a PDF to /var/lib/pdf-printer.
 # Run as root; does nothing that is already done.
 set -e

@@ -2,10 +2,10 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' The eight format modules of issue 7: through the program's Generate and Open as a user uses
+''' Format modules 076-083: through the program's Generate and Open as a user uses
 ''' them, and called directly for the branches and error paths the program's sample does not reach.
 ''' </summary>
-Public Class FormatsNewTests
+Public Class FormatsCTests
 
     ' Fields: what PartsText compares of a part the format carries (P part, K package, V value).
     <Theory>
@@ -97,7 +97,7 @@ Public Class FormatsNewTests
         Dim filn As String = Path.GetTempFileName()
         Dim s(5) As String
         D.SubOutFileFormat = SubOut
-        ' Sorted as Cases.12.vb sorts for these modes, with the parts' own values.
+        ' Sorted as Cases.RegenOutNet.vb sorts for these modes, with the parts' own values.
         D.SortParts("Pkg, Part, Comp", True)
         D.SortNets("Net, Comp, Pin", D.Nets)
         Dim M = Make(Fmt, D)
