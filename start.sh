@@ -3,7 +3,7 @@
 # (the program's Windows paths, as plain file names) land in the folder it is started from.
 set -e
 ROOT="$(cd "$(dirname "$0")" && pwd)"
-EXE="$ROOT/074_WireListTranslator/src/bin/Debug/WireListTranslator.exe"
+EXE="$ROOT/WireListTranslator/src/bin/Debug/WireListTranslator.exe"
 [ -f "$EXE" ] || dotnet build "$ROOT/WireListTranslator.slnx" -nologo -v q
 if [ -z "$DISPLAY" ]; then
     exec xvfb-run -a -s "-screen 0 1280x1024x24" mono "$EXE"
