@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' Format modules 001-037: through the program's Generate, Detect and Open as a user uses them,
+''' Format modules CirCADianDesignerF to GenericPCBF: through the program's Generate, Detect and Open as a user uses them,
 ''' and called directly for the whole of what each writer writes before the demo cut.
 ''' </summary>
 Public Class FormatsATests

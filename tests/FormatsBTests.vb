@@ -3,7 +3,7 @@ Imports System.IO
 Imports WireListTranslator
 
 ''' <summary>
-''' Format modules 038-075 through the program: Generate / Save, then the kept part of the file
+''' Format modules PCBArtistF to XpeditionF through the program: Generate / Save, then the kept part of the file
 ''' (demo cut) is named by Detect and read back. Fields: P K V part fields kept, N net names kept,
 ''' # components renumbered, T the cut drops an end marker or the nets the detector or reader needs,
 ''' so the module's own uncut output is read back whole. PL: parts come from the part list written.

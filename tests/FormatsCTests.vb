@@ -2,7 +2,7 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' Format modules 076-083: through the program's Generate and Open as a user uses
+''' The eight format modules CadlusF to WorkviewF: through the program's Generate and Open as a user uses
 ''' them, and called directly for the branches and error paths the program's sample does not reach.
 ''' </summary>
 Public Class FormatsCTests
