@@ -231,9 +231,9 @@ Partial Public Class Main
         Dim FileLine As String = ""
         Dim Rec2 As String = ""
         Dim vFromUpd As String = ""
-        Dim vDosUpd As Boolean = False
-        Dim vToUpd As Boolean = False
-        Dim vRefDesUpd As Boolean = False
+        Dim vPartUpd As Boolean = False
+        Dim vPkgUpd As Boolean = False
+        Dim vLibrUpd As Boolean = False
         Dim vPart As String = ""
         Dim vPkg As String = ""
         Dim vLibr As String = ""
@@ -255,9 +255,9 @@ Partial Public Class Main
             Next
             ' A white row 0 cell marks that column as editable. Any other colour leaves that
             ' column untouched for the whole load.
-            If .XL.Rows(0).Cells(1).Style.BackColor = Color.White Then vDosUpd = True
-            If .XL.Rows(0).Cells(2).Style.BackColor = Color.White Then vToUpd = True
-            If .XL.Rows(0).Cells(3).Style.BackColor = Color.White Then vRefDesUpd = True
+            If .XL.Rows(0).Cells(1).Style.BackColor = Color.White Then vPartUpd = True
+            If .XL.Rows(0).Cells(2).Style.BackColor = Color.White Then vPkgUpd = True
+            If .XL.Rows(0).Cells(3).Style.BackColor = Color.White Then vLibrUpd = True
 
             'Do stuff
             With .FOpen
@@ -398,19 +398,19 @@ Partial Public Class Main
                                     ' Only blank cells in enabled columns are filled. Values the
                                     ' user typed are kept.
                                     If CStr(Me.XL.Rows(irec).Cells(1).Value) = "" Then
-                                        If vDosUpd = True Then
+                                        If vPartUpd = True Then
                                             Me.XL.CurrentCell = Me.XL.Rows(irec).Cells(1)
                                             Me.XL.Rows(irec).Cells(1).Value = vPart : Me.XL.RefreshEdit()
                                         End If
                                     End If
                                     If CStr(Me.XL.Rows(irec).Cells(2).Value) = "" Then
-                                        If vToUpd = True Then
+                                        If vPkgUpd = True Then
                                             Me.XL.CurrentCell = Me.XL.Rows(irec).Cells(2)
                                             Me.XL.Rows(irec).Cells(2).Value = vPkg : Me.XL.RefreshEdit()
                                         End If
                                     End If
                                     If CStr(Me.XL.Rows(irec).Cells(3).Value) = "" Then
-                                        If vRefDesUpd = True Then
+                                        If vLibrUpd = True Then
                                             Me.XL.CurrentCell = Me.XL.Rows(irec).Cells(3)
                                             Me.XL.Rows(irec).Cells(3).Value = vLibr : Me.XL.RefreshEdit()
                                         End If

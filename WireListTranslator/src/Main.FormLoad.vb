@@ -137,7 +137,7 @@ Partial Public Class Main
         End If
 
         CheckDirectories()
-        If XXX = False Then
+        If StartArraysMade = False Then
             _LM.SetCMD(CMDtxt)
             ReDim DBA.CTyp(0)
             ReDim DBA.CTyp1(0)

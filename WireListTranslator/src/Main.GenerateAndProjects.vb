@@ -128,17 +128,17 @@ NXL2:
         If UpdateCompare Then
             UpdateCompare = False
             NoTic = True
-            Dim Ans As MsgBoxStyle = MsgBoxStyle.YesNo Or MsgBoxStyle.Question
+            Dim Style As MsgBoxStyle = MsgBoxStyle.YesNo Or MsgBoxStyle.Question
             Dim Tit As String = "Compare Load"
             Dim Msg As String
             If UBound(DBA.CNets1) = 0 Then
                 Msg = "Assign to Compare List 1."
-                Dim MR As MsgBoxResult = MsgBox(Msg, Ans, Tit)
+                Dim MR As MsgBoxResult = MsgBox(Msg, Style, Tit)
                 If MR = MsgBoxResult.Yes Then
                     _Main.DoDoNetlist1()
                 Else
                     Msg = "Assign to Compare List 2."
-                    MR = MsgBox(Msg, Ans, Tit)
+                    MR = MsgBox(Msg, Style, Tit)
                     If MR = MsgBoxResult.Yes Then
                         _Main.DoDoNetlist2()
                     Else
@@ -146,12 +146,12 @@ NXL2:
                 End If
             Else
                 Msg = "Assign to Compare List 2."
-                Dim MR As MsgBoxResult = MsgBox(Msg, Ans, Tit)
+                Dim MR As MsgBoxResult = MsgBox(Msg, Style, Tit)
                 If MR = MsgBoxResult.Yes Then
                     _Main.DoDoNetlist2()
                 Else
                     Msg = "Assign to Compare List 1."
-                    MR = MsgBox(Msg, Ans, Tit)
+                    MR = MsgBox(Msg, Style, Tit)
                     If MR = MsgBoxResult.Yes Then
                         _Main.DoDoNetlist1()
                     Else
@@ -176,7 +176,7 @@ NXL2:
             Dim Ans As String = S
             Dim Ttl As String = "Missing Components"
             _MB.Text = Ttl
-            _MB.MBtxt.Text = Ans
+            _MB.MBtxt.Text = S
 
             Dim ATL As Long = _MB.ShowDialog()
             ' 1 is DialogResult.OK. Accepting adds every missing name to the part list; any other
@@ -226,7 +226,7 @@ NXIt:
 
             Dim Ttl As String = "Database Error"
             ' DefaultButton2 makes No the default, so pressing Enter stops generation.
-            Dim Ans As MsgBoxStyle = MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2
+            Dim Style As MsgBoxStyle = MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2
             Dim Msg As String = ""
 
             If _LM.Visible Then _LM.Close()
@@ -236,7 +236,7 @@ NXIt:
             If PXrefCnt > 0 Or XrefCnt > 0 Then
                 Msg = Msg & "If you continue the output Wire List might not be valid." & vbCrLf & vbCrLf & "Do you want to continue?"
 
-                Dim CheckUNParts As MsgBoxResult = MsgBox(Msg, Ans, Ttl)
+                Dim CheckUNParts As MsgBoxResult = MsgBox(Msg, Style, Ttl)
                 If CheckUNParts = MsgBoxResult.No Then
                     RV = False
                     ' On No, part Xref gaps take priority: tab 1 if any part lacks an Xref ID,

@@ -82,7 +82,7 @@ Next200:
 	''' added to PostCheckHdr and PostCheckErrors rather than replacing them.
 	''' </summary>
 	Public Sub CheckComponents() 'check for components missing from parts list
-		Dim bnencnt As Boolean = False
+		Dim AnyMissing As Boolean = False
 		Dim i As Integer = 0
 		Dim j As Integer = 0
 		Dim k As Integer = 0
@@ -94,7 +94,7 @@ Next200:
 				If UCase(DBA.Nets(i).Component) = UCase(DBA.Parts(j).Component) Then GoTo Next100
 			Next j
 			'Parts entry not found
-			bnencnt = True
+			AnyMissing = True
 			' A component used in several nets reaches this call once for each unmatched net
 			' entry.
 			DBA.AddNotFound(DBA.Nets(i).Component)
@@ -102,7 +102,7 @@ Next100:
 		Next i
 
 		' The header is written only when at least one component was missing.
-		If bnencnt = True Then
+		If AnyMissing = True Then
 			PostCheckHdr &= "Post process component check errors - Missing Components" & vbCrLf
 			For k = 0 To UBound(DBA.NotFound) - 1
 				PostCheckErrors &= DBA.NotFound(k) & vbCrLf

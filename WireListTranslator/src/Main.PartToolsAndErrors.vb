@@ -79,18 +79,18 @@ Partial Public Class Main
         response = MsgBox(msg, style, title)
         If response = MsgBoxResult.No Then Exit Sub
         Dim pi, pn As Integer
-        Dim rxp As Boolean
+        Dim Listed As Boolean
         ' Collect each distinct CompType once, in first-seen order. compt always keeps one empty
         ' slot at the top, so UBound(compt) is the number of types found.
         For pi = 0 To UBound(DBA.Parts) - 1
-            rxp = False
+            Listed = False
             For pn = 0 To UBound(compt) - 1
                 If DBA.Parts(pi).CompType = compt(pn) Then
-                    rxp = True
+                    Listed = True
                     Exit For
                 End If
             Next
-            If rxp = False Then
+            If Listed = False Then
                 compt(UBound(compt)) = DBA.Parts(pi).CompType
                 ReDim Preserve compt(UBound(compt) + 1)
             End If

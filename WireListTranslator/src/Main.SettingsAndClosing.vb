@@ -4,9 +4,10 @@ Partial Public Class Main
     Inherits Form
 
     ''' <summary>
-    ''' Set once the start-up arrays are made, so a second load of the form keeps them.
+    ''' Says the start-up arrays are made, so a second load of the form would keep them. Nothing
+    ''' sets it, so each load makes them.
     ''' </summary>
-    Public XXX As Boolean = False
+    Public StartArraysMade As Boolean = False
 
     ''' <summary>
     ''' Reads the alternate pin list that GenAltPinList writes into the Xref list, through the Xref

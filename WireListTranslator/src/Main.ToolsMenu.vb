@@ -316,7 +316,7 @@ Partial Public Class Main
 
         Dim PRT As String = ""
         Dim SUF As String = ""
-        Dim ChkIsNum As Boolean = False
+        Dim HasNonNumericPin As Boolean = False
         Dim [CType] As String = ""
         Dim TP As String = ""
         Dim CPT As String = ""
@@ -340,7 +340,7 @@ Partial Public Class Main
                 WTF.GetSplitVals(ARA(p).Pin, PRT, SUF, ":")
                 If Not IsNumeric(PRT) Then
 
-                    ChkIsNum = True
+                    HasNonNumericPin = True
 
                 End If
 
@@ -498,7 +498,7 @@ SkipType2:
 
         CompareNetlists()
 
-        If ChkIsNum Then
+        If HasNonNumericPin Then
 
             Dim BTT As String = "Some Pins are not numeric and the compare may fail."
             Dim BTT2 As String = "Compare Warning"

@@ -482,8 +482,8 @@ Public Class Script
         Dim ibr As StreamReader = StreamReader.Null
         Dim obw As StreamWriter = StreamWriter.Null
 
-        Dim Pause As Integer = 0 : Dim Msg As String = ""
-        Dim Title As MsgBoxStyle = vbCritical
+        Dim LineNo As Integer = 0 : Dim Msg As String = ""
+        Dim Style As MsgBoxStyle = vbCritical
         Dim OnLineFiln As Boolean = False
         Dim AIndx As Integer = 0
         Dim I As Integer = 0
@@ -647,7 +647,7 @@ Public Class Script
                 Case "CLOSEWRITE"
                     ScrCloseWrite(obw)
 
-                Case "READLINE" : If ScrReadLine(cmd, ibr, Pause) = False Then GoTo L
+                Case "READLINE" : If ScrReadLine(cmd, ibr, LineNo) = False Then GoTo L
                 Case "IFIS" : If UCase(cmd) <> UCase(param) Then GoToEndIf(I)
                 Case "WRITELINE" : If ScrWriteLine(cmd, obw, param) = False Then GoTo L
                 Case "WRITELINEIFNOTEMPTY"
@@ -693,17 +693,17 @@ Public Class Script
 
                 ' When the section marker is not found before the input ends, execution simply
                 ' moves on to the next script line.
-                Case "BEGINPARTSECTION" : If ScrBeginPartSection(param, cmd, I, Pause, ibr) = False Then GoTo L0
+                Case "BEGINPARTSECTION" : If ScrBeginPartSection(param, cmd, I, LineNo, ibr) = False Then GoTo L0
                 ' When BEGINPART finds no marker before the input runs out, the jump to EPS - 1
                 ' lands on ENDPARTSECTION.
-                Case "BEGINPART" : If ScrBeginPart(param, cmd, I, Pause, ibr) = False Then I = EPS - 1
-                Case "NEXTPART" : If ScrNextPart(param, cmd, I, Pause, ibr) = True Then I = BPart - 1
-                Case "NEXTPARTUNTIL" : If ScrNextPartUntil(param, cmd, I, Pause, ibr) = True Then I = BPart - 1
+                Case "BEGINPART" : If ScrBeginPart(param, cmd, I, LineNo, ibr) = False Then I = EPS - 1
+                Case "NEXTPART" : If ScrNextPart(param, cmd, I, LineNo, ibr) = True Then I = BPart - 1
+                Case "NEXTPARTUNTIL" : If ScrNextPartUntil(param, cmd, I, LineNo, ibr) = True Then I = BPart - 1
                 Case "PART" : ScrPart(param, I, cmd)
                 Case "PACKAGE" : ScrPackage(param, I, cmd)
                 Case "LIBRARY" : ScrLibrary(param, I, cmd)
                 Case "VALUE" : ScrValue(param, I, cmd)
-                Case "SAVEPART" : ScrSavePart(Pause, cmd, PartErrors)
+                Case "SAVEPART" : ScrSavePart(LineNo, cmd, PartErrors)
                 Case "IF" : ScrIf(I, param, cmd)
                 Case "IFARRAY" : ScrIfArray(I, param)
                 Case "IFEOF"
@@ -713,21 +713,21 @@ Public Class Script
                 Case "IFENDOFPART" : If ScrIfEndOfPart(param) = False Then GoToEndIf(I)
                 ' An ENDPARTSECTION not matched on this line or the next sends the loop back to
                 ' BEGINPART.
-                Case "ENDPARTSECTION" : If ScrEndPartSection(param, cmd, I, Pause, ibr) = False Then I = BPart - 1
+                Case "ENDPARTSECTION" : If ScrEndPartSection(param, cmd, I, LineNo, ibr) = False Then I = BPart - 1
 
-                Case "BEGINNETSECTION" : If ScrBeginNetSection(param, cmd, I, Pause, ibr) = False Then GoTo L0
-                Case "BEGINNET" : If ScrBeginNet(param, cmd, I, Pause, ibr) = False Then GoTo L0
-                Case "BEGINNODE" : If ScrBeginNode(param, cmd, I, Pause, ibr) = False Then GoTo L0
+                Case "BEGINNETSECTION" : If ScrBeginNetSection(param, cmd, I, LineNo, ibr) = False Then GoTo L0
+                Case "BEGINNET" : If ScrBeginNet(param, cmd, I, LineNo, ibr) = False Then GoTo L0
+                Case "BEGINNODE" : If ScrBeginNode(param, cmd, I, LineNo, ibr) = False Then GoTo L0
 
                 ' In write mode, a NEXTNODE that still finds a row goes back to BEGINNODE while
                 ' that row belongs to LastNet. Otherwise it goes to BEGINNET, which records the
                 ' new net in LastNet. In read mode it always goes back to BEGINNODE.
-                Case "NEXTNODE" : If ScrNextNode(param, cmd, I, Pause, ibr) = True Then If RW = True Then I = BNodes - 1 Else If DBA.Nets(NIndx).Net = LastNet Then I = BNodes - 1 Else I = BNets - 1
-                Case "NEXTNET" : If ScrNextNet(param, cmd, I, Pause, ibr) Then I = BNets - 1
+                Case "NEXTNODE" : If ScrNextNode(param, cmd, I, LineNo, ibr) = True Then If RW = True Then I = BNodes - 1 Else If DBA.Nets(NIndx).Net = LastNet Then I = BNodes - 1 Else I = BNets - 1
+                Case "NEXTNET" : If ScrNextNet(param, cmd, I, LineNo, ibr) Then I = BNets - 1
                 Case "IFNOTEMPTYNET" : ScrIfNotEmptyNet(I, NIndx)
                 Case "IFEMPTYNET" : ScrIfEmptyNet(I, NIndx)
 
-                Case "ENDNETSECTION" : If ScrEndNetSection(param, cmd, I, Pause, ibr) = False Then GoTo L0
+                Case "ENDNETSECTION" : If ScrEndNetSection(param, cmd, I, LineNo, ibr) = False Then GoTo L0
 
                 Case "TRIM" : ScrTrim(cmd, param)
                 Case "TRIMSTART" : ScrTrimStart(cmd, param)
@@ -739,7 +739,7 @@ Public Class Script
                 Case "NET" : ScrNet(param, I, cmd)
                 Case "COMPONENT" : ScrComponent(param, cmd)
                 Case "PIN" : ScrPin(param, cmd)
-                Case "SAVENODE" : ScrSaveNode(Pause, cmd, NetErrors)
+                Case "SAVENODE" : ScrSaveNode(LineNo, cmd, NetErrors)
                 Case "FOREACH" : ScrForEach(I, cmd)
                 Case "NEXTEACH" : ScrNextEach(I, cmd)
                 Case "EOF" : If ScrEOF(cmd, param) = True Then GoTo L1
@@ -765,8 +765,8 @@ L:
         _Main.Cursor = Cursors.Default : SCR.Cursor = Cursors.Default
         Me.Cursor = Cursors.Default
         Msg = "Script Aborted on line " + Format(I + 1, "")
-        Title = MsgBoxStyle.Critical
-        MsgBox(Msg, Title, "Scripting Error")
+        Style = MsgBoxStyle.Critical
+        MsgBox(Msg, Style, "Scripting Error")
         If RW = True Then
             ibr.Close()
             ibr.Dispose()
