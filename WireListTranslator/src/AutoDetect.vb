@@ -52,31 +52,30 @@ Public Class AutoDetect
             Label1.Text = ""
             ' Only indices 0 to 7 have a radio button; any entries past the eighth are not shown.
             For i As Integer = 0 To UBound(Cases.DTList) - 1
-                Dim ind As Integer = i
                 Select Case i
                     Case 0
-                        Fmat0.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat0.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat0.Enabled = True
                     Case 1
-                        Fmat1.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat1.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat1.Enabled = True
                     Case 2
-                        Fmat2.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat2.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat2.Enabled = True
                     Case 3
-                        Fmat3.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat3.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat3.Enabled = True
                     Case 4
-                        Fmat4.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat4.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat4.Enabled = True
                     Case 5
-                        Fmat5.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat5.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat5.Enabled = True
                     Case 6
-                        Fmat6.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat6.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat6.Enabled = True
                     Case 7
-                        Fmat7.Text = Cases.DTList(ind).fmat & " (" & Cases.DTList(ind).subfmat & ")"
+                        Fmat7.Text = Cases.DTList(i).fmat & " (" & Cases.DTList(i).subfmat & ")"
                         Fmat7.Enabled = True
                 End Select
             Next
@@ -95,10 +94,8 @@ Public Class AutoDetect
         Dim pl As New Point
         ' Centres the cursor on the default button. For OK at (209,133), size 98x23, this gives
         ' (258,144).
-        Dim py = b.Top + (b.Height / 2)
-        pl.Y = CInt(py)
-        Dim px = b.Left + (b.Width / 2)
-        pl.X = CInt(px)
+        pl.Y = CInt(b.Top + (b.Height / 2))
+        pl.X = CInt(b.Left + (b.Width / 2))
         Cursor.Position = PointToScreen(pl)
         b.Select()
 

@@ -463,7 +463,7 @@ Over:
     ''' </summary>
     Private Sub Build(ByVal LastControl As String)
         ' Val gives 0 for empty or non-numeric text, so such a count leaves the panel untouched.
-        If CDbl(Val(PLFields.Text)) > 0 And (LastControl = "" Or LastControl = "PLFields") Then
+        If Val(PLFields.Text) > 0 And (LastControl = "" Or LastControl = "PLFields") Then
             ReDim PL(0)
             ReDim PH(0)
             ReDim PT(0)
@@ -524,7 +524,7 @@ Over:
             Next
         End If
 
-        If CDbl(Val(NLFields.Text)) > 0 And (LastControl = "" Or LastControl = "NLFields") Then
+        If Val(NLFields.Text) > 0 And (LastControl = "" Or LastControl = "NLFields") Then
             ReDim NL(0)
             ReDim NH(0)
             ReDim NT(0)

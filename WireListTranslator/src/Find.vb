@@ -81,9 +81,9 @@ Public Class Find
         Dim bit As String = ""
         If MatchCase.Checked = False Then fi = UCase(fi)
         For x = x To Lst.Lines.Count - 1
-            If Lst.Lines(x).ToString Is Nothing Then Continue For
+            If Lst.Lines(x) Is Nothing Then Continue For
 
-            bit = Lst.Lines(x).ToString
+            bit = Lst.Lines(x)
             If MatchCase.Checked = False Then bit = UCase(bit)
             If ((WholeWord.Checked = True) And (bit = fi)) Or ((WholeWord.Checked = False) And (bit.Contains(fi))) Then
                 pos = Lst.GetFirstCharIndexFromLine(x)

@@ -173,15 +173,12 @@ NXL2:
                 S = S & DBA.NotFound(I) & vbCrLf
             Next
 
-            Dim Ans As String = S
             Dim Ttl As String = "Missing Components"
             _MB.Text = Ttl
             _MB.MBtxt.Text = S
 
-            Dim ATL As Long = _MB.ShowDialog()
-            ' 1 is DialogResult.OK. Accepting adds every missing name to the part list; any other
-            ' result clears NotFound.
-            If ATL = 1 Then
+            ' Accepting adds every missing name to the part list; any other result clears NotFound.
+            If _MB.ShowDialog() = DialogResult.OK Then
                 For I As Integer = 0 To UBound(DBA.NotFound) - 1
                     DBA.AddComponent(DBA.NotFound(I), False, "", False, "", False, "", False, "", -1, "", True, "")
                 Next
@@ -236,8 +233,7 @@ NXIt:
             If PXrefCnt > 0 Or XrefCnt > 0 Then
                 Msg = Msg & "If you continue the output Wire List might not be valid." & vbCrLf & vbCrLf & "Do you want to continue?"
 
-                Dim CheckUNParts As MsgBoxResult = MsgBox(Msg, Style, Ttl)
-                If CheckUNParts = MsgBoxResult.No Then
+                If MsgBox(Msg, Style, Ttl) = MsgBoxResult.No Then
                     RV = False
                     ' On No, part Xref gaps take priority: tab 1 if any part lacks an Xref ID,
                     ' else tab 3.

@@ -59,10 +59,7 @@ Partial Public Class Main
         ' A UBound of 0 means only the spare slot exists, so no short was added.
         If UBound(DBA.ShortList) = 0 Then
 
-            Dim MS As String = "There were no shorts found."
-            Dim MST As String = "Short Circuit Locator"
-            Dim MSS As MsgBoxStyle = MsgBoxStyle.Information
-            Dim MSR As MsgBoxResult = MsgBox(MS, MSS, MST)
+            MsgBox("There were no shorts found.", MsgBoxStyle.Information, "Short Circuit Locator")
             Return ST
         End If
 
@@ -500,10 +497,7 @@ SkipType2:
 
         If HasNonNumericPin Then
 
-            Dim BTT As String = "Some Pins are not numeric and the compare may fail."
-            Dim BTT2 As String = "Compare Warning"
-            Dim BTT3 As MsgBoxStyle = MsgBoxStyle.Information
-            Dim BTT4 As MsgBoxResult = MsgBox(BTT, BTT3, BTT2)
+            MsgBox("Some Pins are not numeric and the compare may fail.", MsgBoxStyle.Information, "Compare Warning")
 
         End If
 
@@ -604,10 +598,7 @@ SkipType2:
             DBA.ChangeHasPinName(False, False)
             Cases._Main.OutFileChanged("CSV")
 
-            Dim BTT As String = "Check Xref values and Export again."
-            Dim BTT2 As String = "CSV Export Format Selected"
-            Dim BTT3 As MsgBoxStyle = MsgBoxStyle.Information
-            MsgBox(BTT, BTT3, BTT2)
+            MsgBox("Check Xref values and Export again.", MsgBoxStyle.Information, "CSV Export Format Selected")
             Exit Sub
 
         End If

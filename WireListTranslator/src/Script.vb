@@ -601,8 +601,7 @@ Public Class Script
                 Case "OPENREAD"
                     ' A cancelled file dialog aborts the script with a message naming the line.
                     If ScrOpenRead(param) = False Then GoTo L
-                    Dim rdr = New StreamReader(param)
-                    ibr = rdr : Nfiln = param : InputWireListPath = Nfiln
+                    ibr = New StreamReader(param) : Nfiln = param : InputWireListPath = Nfiln
                     OnLineFiln = True
                     _Main.OpenWireList(Nfiln, True, True)
                     DBA.InFilnIsNet = True : DBA.InFilnPath = Nfiln : DBA.InPartPath = ""
@@ -611,8 +610,7 @@ Public Class Script
 
                 Case "OPENREADNETS"
                     If ScrOpenRead(param) = False Then GoTo L
-                    Dim ron = New StreamReader(param)
-                    ibr = ron : Nfiln = param : InputWireListPath = Nfiln
+                    ibr = New StreamReader(param) : Nfiln = param : InputWireListPath = Nfiln
                     OnLineFiln = True
                     _Main.OpenWireList(Nfiln, True, True)
                     DBA.InFilnIsNet = True : DBA.InFilnPath = Nfiln : DBA.InPartPath = PFiln
@@ -621,8 +619,7 @@ Public Class Script
 
                 Case "OPENREADPARTS"
                     If ScrOpenRead(param) = False Then GoTo L
-                    Dim rop = New StreamReader(param)
-                    ibr = rop : PFiln = param : InputPartListPath = PFiln
+                    ibr = New StreamReader(param) : PFiln = param : InputPartListPath = PFiln
                     OnLineFiln = True
                     _Main.OpenWireList(PFiln, True, True)
                     DBA.InFilnIsNet = False : DBA.InFilnPath = Nfiln : DBA.InPartPath = PFiln : InputPartListPath = PFiln
@@ -634,15 +631,13 @@ Public Class Script
 
                 Case "OPENWRITE", "OPENWRITENETS"
                     If ScrOpenWrite(param) = False Then GoTo L
-                    Dim wn = New StreamWriter(param)
                     ' Opening an output restarts both the part index and the net index at the
                     ' first row.
-                    obw = wn : Nfiln = param : PIndx = 0 : NIndx = 0
+                    obw = New StreamWriter(param) : Nfiln = param : PIndx = 0 : NIndx = 0
 
                 Case "OPENWRITEPARTS"
                     If ScrOpenWrite(param) = False Then GoTo L
-                    Dim wp = New StreamWriter(param)
-                    obw = wp : PFiln = param : PIndx = 0 : NIndx = 0
+                    obw = New StreamWriter(param) : PFiln = param : PIndx = 0 : NIndx = 0
 
                 Case "CLOSEWRITE"
                     ScrCloseWrite(obw)
