@@ -23,28 +23,28 @@ Public Class BSchF
     ''' </summary>
     Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         Dim LineNo As Integer = 1
-        Dim NetError As Boolean
+        Dim NetOK As Boolean
 
-        Dim PartError As Boolean
+        Dim PartOK As Boolean
 
         Dim tl As String = ""
-        PartError = False
-        NetError = False
+        PartOK = False
+        NetOK = False
         Dim obw As New StreamWriter(filn)
 
         If DBA.DSO = True Then
-            PartError = WriteComponents(obw, LineNo, PartErrors, DBA.SortedParts)
-            NetError = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
+            PartOK = WriteComponents(obw, LineNo, PartErrors, DBA.SortedParts)
+            NetOK = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
 
         Else
-            PartError = WriteComponents(obw, LineNo, PartErrors, DBA.Parts)
-            NetError = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
+            PartOK = WriteComponents(obw, LineNo, PartErrors, DBA.Parts)
+            NetOK = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
         End If
         tl = "$END"
         WTF.WriteLine(obw, LineNo, tl)
         obw.Close()
         obw.Dispose()
-        DBA.SaveEnd(PartError, PartHdr, PartErrors, True, "", "", NetError, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(PartOK, PartHdr, PartErrors, True, "", "", NetOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
 
 

@@ -21,8 +21,8 @@ Public Class CIRCADF
     Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         Dim tl As String = ""
         Dim LineNo As Integer = 1
-        Dim NetsWriteErrors As Boolean = False
-        Dim PartsWriteErrors As Boolean = False
+        Dim NetsOK As Boolean = False
+        Dim PartsOK As Boolean = False
         Dim obw As New StreamWriter(filn)
         If DBA.SubOutFileFormat = "Sch" Then tl = "Contents: Schematic Net List" Else tl = "Contents: Layout Net List"
         WTF.WriteLine(obw, LineNo, tl)
@@ -33,16 +33,16 @@ Public Class CIRCADF
         tl = ""
         WTF.WriteLine(obw, LineNo, tl)
         If DBA.DSO = True Then
-            PartsWriteErrors = WriteComponents(obw, LineNo, PartErrors, DBA.SortedParts)
+            PartsOK = WriteComponents(obw, LineNo, PartErrors, DBA.SortedParts)
         Else
-            PartsWriteErrors = WriteComponents(obw, LineNo, PartErrors, DBA.Parts)
+            PartsOK = WriteComponents(obw, LineNo, PartErrors, DBA.Parts)
         End If
         tl = ""
         WTF.WriteLine(obw, LineNo, tl)
         If DBA.DSO = True Then
-            NetsWriteErrors = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
+            NetsOK = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
         Else
-            NetsWriteErrors = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
+            NetsOK = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
         End If
         tl = ""
         WTF.WriteLine(obw, LineNo, tl)
@@ -50,7 +50,7 @@ Public Class CIRCADF
         WTF.WriteLine(obw, LineNo, tl)
         obw.Close()
         obw.Dispose()
-        DBA.SaveEnd(PartsWriteErrors, PartHdr, PartErrors, True, "", "", NetsWriteErrors, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(PartsOK, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef PartErrors As String, ByRef ARAP() As DBArrays.DBArrays.Part) As Boolean
         Dim tl As String = "", Herrors As String = "", pkgval As String = "", PartVal As String = "", LibVal As String = "", ModVal As String = "", PartNumVal As String = "", conName As String = "", colname As String = ""
@@ -176,7 +176,7 @@ SkipIt1:
             Exit Sub
         Else : Err = False
         End If
-        Dim LineNo As Integer = 0, SchSection As Boolean = False, PartsError As Boolean = False, NetsError As Boolean = False, EndofFile As Boolean = False
+        Dim LineNo As Integer = 0, SchSection As Boolean = False, PartsOK As Boolean = False, NetsOK As Boolean = False, EndofFile As Boolean = False
         Dim LineCount As Integer = 0
         Dim ibr As New StreamReader(filn)
         ' GetFileType scans the whole file with its own reader and advances LineNo, so LineNo is
@@ -210,8 +210,8 @@ SkipIt1:
                 ' ReadParts reads up to the signal header and leaves it in tl, so the next test
                 ' starts ReadNets in the same pass. ReadNets in turn leaves "END OF FILE" in tl
                 ' for the test after it.
-                If UCase(WTF.Aray(1)) = "REF ID" Then PartsError = ReadParts(ibr, PartErrors, LineNo, tl, FileType)
-                If UCase(tl) = "|SIGNAL|NODES" Then NetsError = ReadNets(ibr, NetErrors, LineNo, tl)
+                If UCase(WTF.Aray(1)) = "REF ID" Then PartsOK = ReadParts(ibr, PartErrors, LineNo, tl, FileType)
+                If UCase(tl) = "|SIGNAL|NODES" Then NetsOK = ReadNets(ibr, NetErrors, LineNo, tl)
                 If UCase(tl) = "END OF FILE" Then EndofFile = True
 SkipLine:
             End While
@@ -220,7 +220,7 @@ SkipIt:
         If EndofFile = False Then DBA.AddToET("EOFM", LineNo, True, "E", tl, "END OF FILE", EndErrors, "E")
         ibr.Close()
         ibr.Dispose()
-        DBA.LoadEnd(SchSection, Header, HeaderErrors, PartsError, PartHdr, PartErrors, True, "", "", NetsError, NetHdr, NetErrors, EndofFile, EndHeader, EndErrors, 0, "()", 0, "", WireListFile, filn, True)
+        DBA.LoadEnd(SchSection, Header, HeaderErrors, PartsOK, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, EndofFile, EndHeader, EndErrors, 0, "()", 0, "", WireListFile, filn, True)
     End Sub
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         Dim tl As String = "", FileType As String = "", SchSection As Boolean = False, LaySection As Boolean = False, banFound As Boolean = False, noN As Boolean = False, REFID As Boolean = False, EndofFile As Boolean = False

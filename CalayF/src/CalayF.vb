@@ -145,34 +145,34 @@ Public Class CalayF
     Public Sub SaveWireList(ByVal filn As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         Dim ET As String = ""
         Dim LineNo As Integer = 1
-        Dim Deleted As Boolean = False
+        Dim NetsOK As Boolean = False
         Dim obw As StreamWriter = New StreamWriter(filn)
 
         ' sub net names
         Select Case DBA.SubOutFileFormat
             Case "NetName", "NetName#"
                 If DBA.DSO Then
-                    Deleted = WriteNetsName(obw, LineNo, NetErrors, DBA.SortedParts, DBA.SortedNets)
+                    NetsOK = WriteNetsName(obw, LineNo, NetErrors, DBA.SortedParts, DBA.SortedNets)
                 Else
-                    Deleted = WriteNetsName(obw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
+                    NetsOK = WriteNetsName(obw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
                 End If
             Case "NetNumber"
                 If DBA.DSO Then
-                    Deleted = WriteNetsNumber(obw, LineNo, NetErrors, DBA.SortedNets)
+                    NetsOK = WriteNetsNumber(obw, LineNo, NetErrors, DBA.SortedNets)
                 Else
-                    Deleted = WriteNetsNumber(obw, LineNo, NetErrors, DBA.Nets)
+                    NetsOK = WriteNetsNumber(obw, LineNo, NetErrors, DBA.Nets)
                 End If
             Case "90"
                 If DBA.DSO Then
-                    Deleted = WriteNets90(obw, LineNo, NetErrors, DBA.SortedNets)
+                    NetsOK = WriteNets90(obw, LineNo, NetErrors, DBA.SortedNets)
                 Else
-                    Deleted = WriteNets90(obw, LineNo, NetErrors, DBA.Nets)
+                    NetsOK = WriteNets90(obw, LineNo, NetErrors, DBA.Nets)
                 End If
         End Select
 
         obw.Close()
         obw.Dispose()
-        DBA.SaveEnd(True, "", "", True, "", "", Deleted, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(True, "", "", True, "", "", NetsOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     ''' <summary>
     ''' Writes one line per net, "/name" in NetName or "/N:n" in NetName#, followed by its pin
@@ -402,7 +402,7 @@ Public Class CalayF
         Dim NetText As String = ""
         Dim xtry As Integer = 0
         Dim LineNum As Integer = 0
-        Dim deleted As Boolean = False
+        Dim NetsOK As Boolean = False
         ' This reader is opened before GetFileType but not read until afterwards, so the Read
         ' functions start at the first line. GetFileType uses its own reader on the same file.
         Dim obr As StreamReader = New StreamReader(filn)
@@ -422,17 +422,17 @@ Public Class CalayF
             DBA.SubInFileFormat = tlx
             Select Case tlx
                 Case "NetName", "NetName#" ' read substituted net name
-                    deleted = ReadNetsNet(obr, NetErrors, LineNum, NetText)
+                    NetsOK = ReadNetsNet(obr, NetErrors, LineNum, NetText)
                 Case "NetNumber"
-                    deleted = ReadNetsNumber(obr, NetErrors, LineNum, NetText)
+                    NetsOK = ReadNetsNumber(obr, NetErrors, LineNum, NetText)
                 Case "90"
-                    deleted = ReadNets90(obr, NetErrors, LineNum, NetText)
+                    NetsOK = ReadNets90(obr, NetErrors, LineNum, NetText)
                 Case Else '  No File Format found
             End Select
         End If
         obr.Close()
         obr.Dispose()
-        DBA.LoadEnd(True, "", "", True, "", "", True, "", "", deleted, NetHdr, NetErrors, True, "", "", 0, "", 0, "", WireListFile, filn, True)
+        DBA.LoadEnd(True, "", "", True, "", "", True, "", "", NetsOK, NetHdr, NetErrors, True, "", "", 0, "", 0, "", WireListFile, filn, True)
     End Sub
     ''' <summary>
     ''' Scans the whole file to pick the net list format and check punctuation. It returns "" when

@@ -30,7 +30,7 @@ Public Class CaseF
         Dim errmess As String = ""
         Dim pkgid As String = ""
         Dim DefaultPkg As String = ""
-        Dim ErrorFound As Boolean = False
+        Dim NetOK As Boolean = False
 
         ' When DSO is set, the sorted arrays are used and the package comes from the Part.
         ' Otherwise the package is looked up through GetXrefFromEDWin, which sets DBA.XPkg.
@@ -90,8 +90,8 @@ Public Class CaseF
         wsr.Dispose()
 
         NetErrors = NetErrors & errmess
-        ErrorFound = WTF.ToBool(errmess)
-        DBA.SaveEnd(True, "", "", True, "", "", ErrorFound, NetHdr, NetErrors, WireListFile, filn)
+        NetOK = WTF.ToBool(errmess)
+        DBA.SaveEnd(True, "", "", True, "", "", NetOK, NetHdr, NetErrors, WireListFile, filn)
 
     End Sub
 

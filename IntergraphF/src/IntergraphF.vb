@@ -21,8 +21,8 @@ Public Class IntergraphF
     Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String,
                             ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         Dim s As String = ""
-        Dim ComErr As Boolean = False
-        Dim NetEr As Boolean = False
+        Dim PartOK As Boolean = False
+        Dim NetOK As Boolean = False
         Dim ln As Integer = 1 'Totally new file the file is always 1 line long when starting.
         ' StreamWriter replaces any existing file at this path.
         Dim objw As New Global.System.IO.StreamWriter(filn)
@@ -35,18 +35,18 @@ Public Class IntergraphF
         Call WTF.WriteLine(objw, ln, s)
 
         If DBA.DSO Then
-            ComErr = WriteComponents(objw, ln, PartErrors, DBA.SortedParts)
+            PartOK = WriteComponents(objw, ln, PartErrors, DBA.SortedParts)
         Else
-            ComErr = WriteComponents(objw, ln, PartErrors, DBA.Parts)
+            PartOK = WriteComponents(objw, ln, PartErrors, DBA.Parts)
         End If
 
         s = "%NET"
         Call WTF.WriteLine(objw, ln, s)
 
         If DBA.DSO Then
-            NetEr = WriteNets(objw, ln, NetErrors, DBA.SortedNets)
+            NetOK = WriteNets(objw, ln, NetErrors, DBA.SortedNets)
         Else
-            NetEr = WriteNets(objw, ln, NetErrors, DBA.Nets)
+            NetOK = WriteNets(objw, ln, NetErrors, DBA.Nets)
         End If
 
         s = "$"
@@ -54,7 +54,7 @@ Public Class IntergraphF
         ' The writer is closed before SaveEnd receives the path, so all lines are flushed by then.
         objw.Close()
         objw.Dispose()
-        Call DBA.SaveEnd(ComErr, PartHdr, PartErrors, True, ProjectNum, ProjectMod, NetEr, NetHdr, NetErrors, WireListFile, filn, True)
+        Call DBA.SaveEnd(PartOK, PartHdr, PartErrors, True, ProjectNum, ProjectMod, NetOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef PartErrors As String, ByRef ARAP() As DBArrays.DBArrays.Part) As Boolean
         Dim s As String = "" 'For storing a component string.

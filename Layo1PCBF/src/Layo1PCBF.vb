@@ -35,7 +35,7 @@ Public Class Layo1PCBF
         Dim sw As IO.StreamWriter
         Dim fh As Integer = 1
         Dim PartErr As String = ""
-        Dim AnyError As Boolean = False
+        Dim PartOK As Boolean = False
         Dim LoopXfer As Integer
 
         If DBA.DSO Then
@@ -85,8 +85,8 @@ Public Class Layo1PCBF
         sw.Close()
         sw.Dispose()
         PartErrors &= PartErr
-        AnyError = WTF.ToBool(PartErr)
-        DBA.SaveEnd(AnyError, PartHdr, PartErrors, True, _
+        PartOK = WTF.ToBool(PartErr)
+        DBA.SaveEnd(PartOK, PartHdr, PartErrors, True, _
             "", "", True, "", "", WireListFile, filn, True)
 
     End Sub
@@ -101,7 +101,7 @@ Public Class Layo1PCBF
         Dim linepl As Integer
         Dim fh As Integer
         Dim NetErr As String
-        Dim AnyError As Boolean
+        Dim NetOK As Boolean
         Dim ETup As Boolean
 
         If DBA.DSO Then
@@ -115,7 +115,7 @@ Public Class Layo1PCBF
         linepl = 0
         PinNbr = ""
         fh = 1
-        AnyError = False
+        NetOK = False
         NetErr = ""
         ETup = True
 
@@ -179,8 +179,8 @@ iterateloop:
         sw.Dispose()
 
         NetErrors = NetErrors & NetErr
-        AnyError = WTF.ToBool(NetErr)
-        DBA.SaveEnd(True, "", "", True, "", "", AnyError, _
+        NetOK = WTF.ToBool(NetErr)
+        DBA.SaveEnd(True, "", "", True, "", "", NetOK, _
                     NetHdr, NetErrors, WireListFile, filn, True)
 
     End Sub

@@ -37,7 +37,7 @@ Public Class McCADF
             ByRef WireListFile As String, ByRef ProjectName As String)
         Dim IOStream As System.IO.StreamWriter
         'Field information
-        Dim Errflg As Boolean
+        Dim NetOK As Boolean
         Dim ln As Integer
         Dim ThisR As Integer
         Dim Net2 As DBArrays.DBArrays.Net()
@@ -58,7 +58,7 @@ Public Class McCADF
         Dim NetIDX As Integer
         IOStream = New System.IO.StreamWriter(filn)
         NType = ""
-        Errflg = False
+        NetOK = False
         NetError = ""
         ln = 1
         'create the Net Name
@@ -120,8 +120,8 @@ Public Class McCADF
         IOStream.Close()
         IOStream.Dispose()
         NetErrors = NetErrors & NetError
-        Errflg = WTF.ToBool(NetError)
-        DBA.SaveEnd(True, "", "", True, "", "", Errflg, NetHdr, NetErrors, WireListFile, filn, True)
+        NetOK = WTF.ToBool(NetError)
+        DBA.SaveEnd(True, "", "", True, "", "", NetOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     Public Sub SavePartsList(ByVal filn As String, ByRef PartHdr As String,
         ByRef PartErrors As String, ByRef PartListFile As String, ByRef ProjectName As String)
@@ -137,7 +137,7 @@ Public Class McCADF
         End If
         Dim ln As Integer = 0
         Dim t1 As Integer = 1
-        Dim Errflg As Boolean = False
+        Dim PartOK As Boolean = False
         Dim CompError As String = ""
         Dim part As String = ""
         Dim pkg As String = ""
@@ -178,8 +178,8 @@ Public Class McCADF
         IOStream.Close()
         IOStream.Dispose()
         PartErrors = PartErrors & CompError
-        Errflg = WTF.ToBool(CompError)
-        DBA.SaveEnd(Errflg, PartHdr, PartErrors, True, "", "", True, "", "", PartListFile, filn, True)
+        PartOK = WTF.ToBool(CompError)
+        DBA.SaveEnd(PartOK, PartHdr, PartErrors, True, "", "", True, "", "", PartListFile, filn, True)
     End Sub
     Public Sub LoadPartList(ByVal filn As String, ByRef Header As String, ByRef HeaderErrors As String,
         ByRef PartHdr As String, ByRef PartErrors As String, ByRef PartListFile As String)

@@ -22,19 +22,19 @@ Public Class Pad2PadF
                             , ByRef NetErrors As String, ByRef WireListFile As String _
                             , ByRef ProjectName As String)
 
-        Dim WireErrors As Boolean = False
+        Dim NetOK As Boolean = False
         Dim LineNo As Integer = 1
         Dim obw As New StreamWriter(filn)
         Dim NA() As Net
         Dim Header As String = ""
 
         If DBA.DSO Then NA = DBA.SortedNets Else NA = DBA.Nets
-        WireErrors = WriteNets(obw, LineNo, NetErrors, NA)
+        NetOK = WriteNets(obw, LineNo, NetErrors, NA)
 
         ' The writer is closed before SaveEnd, so the file is complete when SaveEnd runs.
         obw.Close()
         obw.Dispose()
-        DBA.SaveEnd(True, "", "", True, "", "", WireErrors, NetHdr, NetErrors _
+        DBA.SaveEnd(True, "", "", True, "", "", NetOK, NetHdr, NetErrors _
                                , WireListFile, filn, True)
     End Sub
 

@@ -42,7 +42,7 @@ Public Class UnknownF
         Dim ln As Integer
         Dim Errors, LstNet As String
         Dim numno As Integer
-        Dim OneValEr As Boolean
+        Dim NetOK As Boolean
         Dim fils As IO.StreamWriter
         Dim RcdStart, temp1 As String
         Dim i, j, k As Integer
@@ -61,7 +61,7 @@ Public Class UnknownF
         Errors = ""
         RcdStart = ""
         LstNet = ""
-        OneValEr = False
+        NetOK = False
         numno = 0
 
         'Make sure that file is created empty
@@ -109,9 +109,9 @@ Public Class UnknownF
         fils.Dispose()
         ' Errors are appended, so earlier NetErrors content is kept.
         NetErrors = NetErrors & Errors
-        OneValEr = WTF.ToBool(Errors)
+        NetOK = WTF.ToBool(Errors)
 
-        DBA.SaveEnd(True, "", "", True, "", "", OneValEr, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(True, "", "", True, "", "", NetOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
 
     ''' <summary>

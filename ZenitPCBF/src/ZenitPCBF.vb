@@ -31,10 +31,10 @@ Public Class ZenitPCBF
         Dim ln As Integer
         Dim pe As Boolean
         Dim obw As StreamWriter
-        Dim Err As Boolean
+        Dim PartOK As Boolean
 
         Dim tl As String = ""
-        Err = False
+        PartOK = False
         pe = False
 
         ' LineNo is passed ByRef through both writers, so error entries point at the output line
@@ -46,10 +46,10 @@ Public Class ZenitPCBF
         WTF.WriteLine(obw, ln, tl)
 
         If DBA.DSO = True Then
-            Err = WriteComponents(obw, ln, PartErrors, DBA.SortedParts)
+            PartOK = WriteComponents(obw, ln, PartErrors, DBA.SortedParts)
             pe = WriteNets(obw, ln, NetErrors, DBA.SortedNets)
         Else
-            Err = WriteComponents(obw, ln, PartErrors, DBA.Parts)
+            PartOK = WriteComponents(obw, ln, PartErrors, DBA.Parts)
             pe = WriteNets(obw, ln, NetErrors, DBA.Nets)
         End If
         ' Written with Write rather than WriteLine, so the file ends without a trailing line
@@ -59,7 +59,7 @@ Public Class ZenitPCBF
         obw.Close()
         obw.Dispose()
 
-        DBA.SaveEnd(Err, PartHdr, PartErrors, True, "", "", pe, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(PartOK, PartHdr, PartErrors, True, "", "", pe, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     Private Function WriteNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ARAN() As DBArrays.DBArrays.Net) As Boolean
         Dim NODEX As Integer
