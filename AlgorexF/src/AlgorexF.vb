@@ -199,15 +199,15 @@ EndLoadWirelist:
                                 ByRef LineNo As Integer, _
                                 ByRef tl As String) As Boolean
 
-        Dim b, le, ppin, crp, lc, ppt As String
+        Dim b, le, NetName, crp, lc, ppt As String
         Dim hld, st As String
-        Dim k, pn, snanValues, sn As String
+        Dim k, pn, PinText, sn As String
         Dim Erepl As Boolean
         Erepl = False
-        b = "" : le = "" : ppin = ""
+        b = "" : le = "" : NetName = ""
         crp = "" : lc = "" : ppt = ""
         hld = "" : st = "" : k = ""
-        pn = "" : snanValues = "" : sn = ""
+        pn = "" : PinText = "" : sn = ""
         Dim l As Integer = 0
         Dim LineNumber As Integer = 0
         Dim hmv As Boolean = False
@@ -225,13 +225,13 @@ EndLoadWirelist:
                 If hmv Then
                     If DBA.DDEN Then
                     Else
-                        DBA.AddEmptyNet(ppin, LineNumber, hld, b)
+                        DBA.AddEmptyNet(NetName, LineNumber, hld, b)
                     End If
                 End If
                 ' U counts pins in the current net; exactly one pin is reported as a single-node
                 ' net.
                 If U = 1 Then DBA.AddToET("SNN", LineNumber, True, "N", hld, "", b, "I")
-                ppin = WTF.Aray(0)
+                NetName = WTF.Aray(0)
                 hld = tl
                 LineNumber = LineNo
                 hmv = True
@@ -240,7 +240,7 @@ EndLoadWirelist:
 
                 k = WTF.Aray(0)
                 ' A part name without ")" is logged and the line is not added.
-                If Not WTF.GetSplitVals(WTF.Aray(1), pn, snanValues, ")") Then
+                If Not WTF.GetSplitVals(WTF.Aray(1), pn, PinText, ")") Then
                     DBA.AddToET("NETMM", LineNo, True, "N", tl, ")", b, "C")
                 Else
                     If Not (WTF.LeftStr(pn, 1) = "(") Then
@@ -248,10 +248,10 @@ EndLoadWirelist:
                     End If
                     crp = WTF.TrimIt(pn, "(")
                     ' From "-3," this leaves pin "3".
-                    lc = WTF.TrimIt(snanValues, ",")
+                    lc = WTF.TrimIt(PinText, ",")
                     lc = WTF.TrimIt(lc, "-")
                     DBA.UpdateComponent(k, True, crp, False, "", False, "", False, "", LineNo, tl, True, b)
-                    DBA.AddNet(ppin, k, lc, LineNo, LineNumber, tl, hld, hmv, b)
+                    DBA.AddNet(NetName, k, lc, LineNo, LineNumber, tl, hld, hmv, b)
                     hmv = False
                     U = U + 1
                 End If
@@ -263,7 +263,7 @@ GetNextline:
         If hmv Then
             If DBA.DDEN Then
             Else
-                DBA.AddEmptyNet(ppin, LineNumber, hld, b)
+                DBA.AddEmptyNet(NetName, LineNumber, hld, b)
             End If
         End If
         NetErrors = NetErrors & b

@@ -590,7 +590,7 @@ ExitFunction:
                                  ByRef LineNo As Integer, ByRef tl As String) As Boolean
 
 
-        ' Skips the title record, then splits each line into the net name (PinNo),
+        ' Skips the title record, then splits each line into the net name (NetName),
         ' the RefDes and the pin (A). Component holds the net being read, LastComponent
         ' and B the RefDes and pin of its first line. NodeCount counts the nodes of
         ' the net so that single node nets can be logged.
@@ -604,7 +604,7 @@ ExitFunction:
         Dim TextLineHold As String = ""
         Dim ErrorText As String = ""
         Dim LastComponent As String = ""
-        Dim PinNo As String = ""
+        Dim NetName As String = ""
         Dim OtherStart As String = ""
         Dim B As String = ""
         Dim SplitBCount As Integer = 0
@@ -640,9 +640,9 @@ ExitFunction:
                 SplitBCount = WTF.RedimIt(WTF.Aray, 3)
             End If
 
-            ' Columns are Net Name, Designator, Pin Number, the order WriteCSVNets writes. PinNo
-            ' holds the net name here and A the pin.
-            PinNo = WTF.Aray(0)
+            ' Columns are Net Name, Designator, Pin Number, the order WriteCSVNets writes. A
+            ' holds the pin.
+            NetName = WTF.Aray(0)
             RefDes = WTF.Aray(1)
             A = WTF.Aray(2)
 
@@ -653,11 +653,11 @@ ExitFunction:
                 If DBA.DDEN Then
                     Continue Do
                 End If
-                DBA.AddEmptyNet(PinNo, LineNo, tl, ErrorText)
+                DBA.AddEmptyNet(NetName, LineNo, tl, ErrorText)
                 EmptyNet = True
             Else
                 EmptyNet = False
-                DBA.AddNet(PinNo, RefDes, A, LineNo, OtherCount, tl, OtherStart, StartFound, ErrorText)
+                DBA.AddNet(NetName, RefDes, A, LineNo, OtherCount, tl, OtherStart, StartFound, ErrorText)
             End If
 
             If LineNo = 2 Then
@@ -673,11 +673,11 @@ ExitFunction:
             Else
                 ' Nets are grouped by consecutive rows with the same name. A name that reappears
                 ' after another net starts a new group, counted on its own.
-                If Not Component = PinNo Then
+                If Not Component = NetName Then
                     If NodeCount = 1 And Not NetSaved Then
                         DBA.AddToET("SNN", StartCount, True, "N", TextLineHold, "", ErrorText, "I")
                     End If
-                    Component = PinNo
+                    Component = NetName
                     LastComponent = RefDes
                     B = A
                     TextLineHold = tl

@@ -571,7 +571,7 @@ SkipEmptyNet:
         Return WTF.ToBool(Errs)
     End Function
     ''' <summary>
-    ''' Lines are matched by their leading tag. NoErrors is True between &lt;PART&gt; and
+    ''' Lines are matched by their leading tag. InPart is True between &lt;PART&gt; and
     ''' &lt;/PART&gt;, so a repeated &lt;PART&gt; reports a missing &lt;/PART&gt; and a stray
     ''' &lt;/PART&gt; reports a missing &lt;PART&gt;. The first pass uses the tl passed in.
     ''' </summary>
@@ -586,27 +586,27 @@ SkipEmptyNet:
         'otherwise lines in error are returned in tl
         Dim Errs As String = ""
         Dim Start As Boolean = True
-        Dim NoErrors As Boolean = True
+        Dim InPart As Boolean = True
         Dim NodePtNo As Integer = 0
         Dim Component As String = "", Pkg As String = "", [Lib] As String = "", Val As String = "", LastLn As String = ""
 
         While obr.Peek <> -1
             If Start Then
                 Start = False
-                NoErrors = False
+                InPart = False
             Else
                 tl = WTF.ReadLine(obr, LineNo, True, False)
                 LastLn = tl
             End If
             If tl = "" Then GoTo Lineagain
             If UCase(tl) = "</PART>" Then
-                If Not NoErrors Then DBA.AddToET("PRTBM", LineNo, True, "C", tl, "<PART>", Errs, "E")    'Bad Partlist Format Part: Missing <Part> stmt at beginning of part
-                NoErrors = False         'Missing </Part> at end of part
+                If Not InPart Then DBA.AddToET("PRTBM", LineNo, True, "C", tl, "<PART>", Errs, "E")    'Bad Partlist Format Part: Missing <Part> stmt at beginning of part
+                InPart = False         'Missing </Part> at end of part
             End If
             If UCase(tl) = "<NODES>" Then Exit While
             If UCase(tl) = "<PART>" Then
-                If NoErrors Then DBA.AddToET("PRTBM", LineNo, True, "C", tl, "</PART>", Errs, "E")  'Bad Partlist Format Part: Missing <Part> stmt at beginning of part
-                NoErrors = True
+                If InPart Then DBA.AddToET("PRTBM", LineNo, True, "C", tl, "</PART>", Errs, "E")  'Bad Partlist Format Part: Missing <Part> stmt at beginning of part
+                InPart = True
             End If
             'check for Begin Component
             If UCase(WTF.LeftStr(tl, 4)) = "<ID>" Then      'get the component number

@@ -636,12 +636,12 @@ EndNets:
 
     Private Function ReadNets(ByVal obr As IO.StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
         ' reads the nets from the end of a CADSTAR full wirelist file .HEA
-        Dim Last As String = ""
+        Dim ErrText As String = ""
         Dim GoodNet As Boolean = False
         Dim GoodLine As Boolean = False
-        Dim LastNet As String = ""
-        Dim LastComp As String = ""
         Dim LastPin As String = ""
+        Dim LastComp As String = ""
+        Dim LastNet As String = ""
         Dim readline As Boolean = True
         Dim NumOfQuotes As Integer = 0
         Dim GoodPrev As Boolean = False
@@ -670,78 +670,76 @@ EndNets:
             ' resized to 4.
             If NetLn <> 4 Then
                 NetLn = WTF.RedimIt(WTF.Aray, 4)
-                DBA.AddToET("PCE", LineNo, True, "N", tl, "", Last, "E")
+                DBA.AddToET("PCE", LineNo, True, "N", tl, "", ErrText, "E")
             End If
             If UCase(WTF.Aray(0)) = ".ADD_TER" Then
                 If temp = 1 Then
-                    DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", Last, "I")
+                    DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", ErrText, "I")
                 End If
                 temp = 0
                 PrevLn = tl
                 PrevLl = LineNo
-                ' On .ADD_TER the fields are component, pin, net. So LastNet receives the pin and
-                ' LastPin the net name, and AddNet below is given them in net, component, pin
-                ' order.
+                ' On .ADD_TER the fields are component, pin, net.
                 LastComp = WTF.Aray(1)
-                LastNet = WTF.Aray(2)
-                LastPin = WTF.Aray(3)
+                LastPin = WTF.Aray(2)
+                LastNet = WTF.Aray(3)
                 GoodPrev = True
                 ' An .ADD_TER with empty component and pin records the net as empty, and it is not
                 ' counted as a pin.
-                If LastComp = "" And LastNet = "" Then
-                    DBA.AddEmptyNet(LastPin, PrevLl, PrevLn, Last)
+                If LastComp = "" And LastPin = "" Then
+                    DBA.AddEmptyNet(LastNet, PrevLl, PrevLn, ErrText)
                     Continue Do
                 End If
             Else
                 ' Member lines take component and pin from fields 2 and 3. The net name carries
-                ' over in LastPin from the last .ADD_TER.
+                ' over in LastNet from the last .ADD_TER.
                 LastComp = WTF.Aray(2)
-                LastNet = WTF.Aray(3)
+                LastPin = WTF.Aray(3)
             End If
             If hasRiders = True Then ' has riders
                 NumOfQuotes = LastComp.Split(WTF.Quote).Length - 1
                 If NumOfQuotes <> 2 Then
-                    DBA.AddToET("CBM", LineNo, True, "N", tl, """", Last, "E")
+                    DBA.AddToET("CBM", LineNo, True, "N", tl, """", ErrText, "E")
                 End If
                 LastComp = WTF.TrimIt(LastComp, """")
-                NumOfQuotes = LastNet.Split(WTF.Quote).Length - 1
+                NumOfQuotes = LastPin.Split(WTF.Quote).Length - 1
                 If NumOfQuotes <> 2 Then
-                    DBA.AddToET("PINBM", LineNo, True, "N", tl, """", Last, "E")
+                    DBA.AddToET("PINBM", LineNo, True, "N", tl, """", ErrText, "E")
                 End If
-                LastNet = WTF.TrimIt(LastNet, """")
+                LastPin = WTF.TrimIt(LastPin, """")
                 ' The net name is quote-checked only on the .ADD_TER line, the only line that sets
                 ' GoodPrev.
                 If GoodPrev = True Then
-                    NumOfQuotes = LastPin.Split(WTF.Quote).Length - 1
+                    NumOfQuotes = LastNet.Split(WTF.Quote).Length - 1
                     If NumOfQuotes <> 2 Then
-                        DBA.AddToET("NETBM", LineNo, True, "N", tl, """", Last, "E")
+                        DBA.AddToET("NETBM", LineNo, True, "N", tl, """", ErrText, "E")
                     End If
-                    LastPin = WTF.TrimIt(LastPin, """")
+                    LastNet = WTF.TrimIt(LastNet, """")
                 End If
             End If
-            DBA.AddNet(LastPin, LastComp, LastNet, LineNo, PrevLl, tl, PrevLn, GoodPrev, Last)
+            DBA.AddNet(LastNet, LastComp, LastPin, LineNo, PrevLl, tl, PrevLn, GoodPrev, ErrText)
             ' GoodPrev is True only for the AddNet of the .ADD_TER line itself.
             GoodPrev = False
             temp = temp + 1
         Loop
-        DBA.AddToET("EOFE", LineNo, True, "E", tl, "", Last, "E")
+        DBA.AddToET("EOFE", LineNo, True, "E", tl, "", ErrText, "E")
 EndNets:
         ' temp counts pins added since the last .ADD_TER, so exactly one marks a single-node net.
         If temp = 1 Then
-            DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", Last, "I")
+            DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", ErrText, "I")
         End If
-        NetErrors = NetErrors & Last
-        Return WTF.ToBool(Last)
+        NetErrors = NetErrors & ErrText
+        Return WTF.ToBool(ErrText)
     End Function
 
     Private Function ReadQNets(ByVal obr As IO.StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
         ' reads the nets from the end of a CADSTAR full wirelist file .HEA with quoted values
-        Dim Last As String = ""
+        Dim ErrText As String = ""
         Dim GoodNet As Boolean = False
         Dim GoodLine As Boolean = False
-        Dim LastNet As String = ""
-        Dim LastComp As String = ""
         Dim LastPin As String = ""
+        Dim LastComp As String = ""
+        Dim LastNet As String = ""
         Dim readline As Boolean = True
         Dim NumOfQuotes As Integer = 0
         Dim ptr As Integer = 0
@@ -763,10 +761,10 @@ EndNets:
             ' member line.
             If ptr = 4 And UCase(WTF.Aray(0)) = ".ADD_TER" Then
                 LastComp = WTF.Aray(1)
-                LastNet = WTF.Aray(2)
-                LastPin = WTF.Aray(3)
+                LastPin = WTF.Aray(2)
+                LastNet = WTF.Aray(3)
                 If PtrMt = 1 Then
-                    DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", Last, "I")
+                    DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", ErrText, "I")
                 End If
                 PrevLn = tl
                 PrevLl = LineNo
@@ -774,48 +772,48 @@ EndNets:
                 PtrMt = 0
             ElseIf ptr = 3 And UCase(WTF.Aray(0)) = ".TER" Then
                 LastComp = WTF.Aray(1)
-                LastNet = WTF.Aray(2)
+                LastPin = WTF.Aray(2)
             ElseIf ptr = 2 Then
                 LastComp = WTF.Aray(0)
-                LastNet = WTF.Aray(1)
+                LastPin = WTF.Aray(1)
             Else
-                DBA.AddToET("PCE", LineNo, True, "N", tl, "", Last, "E")
+                DBA.AddToET("PCE", LineNo, True, "N", tl, "", ErrText, "E")
             End If
             If UCase(WTF.Aray(0)) = ".ADD_TER" Then
-                NumOfQuotes = LastPin.Split(WTF.Quote).Length - 1
+                NumOfQuotes = LastNet.Split(WTF.Quote).Length - 1
                 If NumOfQuotes <> 2 Then
-                    DBA.AddToET("NETBM", LineNo, True, "N", tl, """", Last, "E")
+                    DBA.AddToET("NETBM", LineNo, True, "N", tl, """", ErrText, "E")
                 End If
-                LastPin = WTF.TrimIt(LastPin, """")
+                LastNet = WTF.TrimIt(LastNet, """")
             End If
             ' In the quoted layout every component and pin must be wrapped in exactly two quotes,
             ' so this check runs on every line.
             NumOfQuotes = LastComp.Split(WTF.Quote).Length - 1
             If NumOfQuotes <> 2 Then
-                DBA.AddToET("CBM", LineNo, True, "N", tl, """", Last, "E")
+                DBA.AddToET("CBM", LineNo, True, "N", tl, """", ErrText, "E")
             End If
             LastComp = WTF.TrimIt(LastComp, """")
-            NumOfQuotes = LastNet.Split(WTF.Quote).Length - 1
+            NumOfQuotes = LastPin.Split(WTF.Quote).Length - 1
             If NumOfQuotes <> 2 Then
-                DBA.AddToET("PINBM", LineNo, True, "N", tl, """", Last, "E")
+                DBA.AddToET("PINBM", LineNo, True, "N", tl, """", ErrText, "E")
             End If
-            LastNet = WTF.TrimIt(LastNet, """")
+            LastPin = WTF.TrimIt(LastPin, """")
             ' Both empty marks an empty net, which is not counted for the single-node check.
-            If LastComp = "" And LastNet = "" Then
-                DBA.AddEmptyNet(LastPin, PrevLl, PrevLn, Last)
+            If LastComp = "" And LastPin = "" Then
+                DBA.AddEmptyNet(LastNet, PrevLl, PrevLn, ErrText)
             Else
-                DBA.AddNet(LastPin, LastComp, LastNet, LineNo, PrevLl, tl, PrevLn, GoodPrev, Last)
+                DBA.AddNet(LastNet, LastComp, LastPin, LineNo, PrevLl, tl, PrevLn, GoodPrev, ErrText)
                 GoodPrev = False
                 PtrMt = PtrMt + 1
             End If
         Loop
-        DBA.AddToET("EOFE", LineNo, True, "N", tl, "", Last, "E")
+        DBA.AddToET("EOFE", LineNo, True, "N", tl, "", ErrText, "E")
 EndNets:
         If PtrMt = 1 Then
-            DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", Last, "I")
+            DBA.AddToET("SNN", PrevLl, True, "N", PrevLn, "", ErrText, "I")
         End If
-        NetErrors = NetErrors & Last
-        Return WTF.ToBool(Last)
+        NetErrors = NetErrors & ErrText
+        Return WTF.ToBool(ErrText)
     End Function
 
     Private Function ReadComponents(ByVal obr As IO.StreamReader, ByRef PartErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean

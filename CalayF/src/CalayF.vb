@@ -554,7 +554,7 @@ Public Class CalayF
     Private Function ReadNetsNet(ByVal obr As StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
         'read substituted net name
         Dim temp As String = ""
-        Dim pin As String = ""
+        Dim Comp As String = ""
         Dim FirstTime As Boolean = True
         Dim Tester As String = ""
         Dim PrevLine As String = ""
@@ -566,7 +566,7 @@ Public Class CalayF
         Dim PrevNotLast As Boolean = False
         Dim xTtl As Integer = 0
 
-        Dim xcp As String = ""
+        Dim Pin As String = ""
         Dim xpp As String = ""
 
         Dim xtry As Integer = 0
@@ -625,15 +625,15 @@ Public Class CalayF
             For xFor = 0 To xTtl - 1
                 ' Entries are expected as component(pin). A missing bracket is logged, but the
                 ' entry is still added.
-                If Not WTF.GetSplitVals(WTF.Aray(xFor), pin, xcp, "(") Then
+                If Not WTF.GetSplitVals(WTF.Aray(xFor), Comp, Pin, "(") Then
                     DBA.AddToET("PINBM", LineNo, True, "N", WTF.Aray(xFor), "(", ET, "E")
                 End If
                 If WTF.RightStr(WTF.Aray(xFor), 1) <> ")" Then
                     DBA.AddToET("PINBM", LineNo, True, "N", WTF.Aray(xFor), ")", ET, "E")
                 End If
-                xcp = WTF.TrimIt(xcp, ")")
+                Pin = WTF.TrimIt(Pin, ")")
                 ' cont is True only for the first entry after a header.
-                DBA.AddNet(temp, pin, xcp, LineNo, PrevLineNumber, WTF.Aray(xFor), PrevLine, cont, ET)
+                DBA.AddNet(temp, Comp, Pin, LineNo, PrevLineNumber, WTF.Aray(xFor), PrevLine, cont, ET)
                 cont = False
                 xtry = xtry + 1  ' net is not empty
             Next xFor

@@ -304,9 +304,9 @@ PartsDone:
         Return WTF.ToBool(PartErr)
     End Function
     Private Function ReadNets(ByVal obr As System.IO.StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
-        Dim NewComp As String = ""
-        Dim CurrentPin As String = ""
-        Dim CurrentNet As String = ""
+        Dim NetName As String = ""
+        Dim Comp As String = ""
+        Dim Pin As String = ""
         Dim IsFirst As Boolean = True
         Dim NetErr As String = ""
         Dim Did As Integer = 0
@@ -326,19 +326,19 @@ PartsDone:
                 Else
                     ' A numeric net name is zero padded to four digits so it sorts, e.g. "7" gives
                     ' "NET0007", while "12345" keeps only its last four digits, "NET2345".
-                    If WTF.Aray(1) = "" Then NewComp = "NET" & WTF.Aray(0) Else If IsNumeric(WTF.Aray(1)) Then NewComp = "NET" & WTF.RightStr("0000" & WTF.Aray(1), 4) Else NewComp = WTF.Aray(1) 'Name component numbers large enough to be sorted decently
+                    If WTF.Aray(1) = "" Then NetName = "NET" & WTF.Aray(0) Else If IsNumeric(WTF.Aray(1)) Then NetName = "NET" & WTF.RightStr("0000" & WTF.Aray(1), 4) Else NetName = WTF.Aray(1) 'Name component numbers large enough to be sorted decently
                     If Did = 2 Then 'An empty net add a component with name and 0-value for spice and no dataline for emptywrite
                         If DBA.DDEN = True Then GoTo Nextone
-                        DBA.AddEmptyNet(NewComp, LineNo, tl, NetErr)
+                        DBA.AddEmptyNet(NetName, LineNo, tl, NetErr)
                     End If
                     If Did = 4 Then
                         ' Four fields is a net with a single pin.
                         If DBA.DSNN = True Then DBA.AddToET("SNN", LineNo, True, "N", tl, "", NetErr, "I")
                     End If
                     For p = 2 To Did - 1 Step 2
-                        CurrentPin = WTF.Aray(p) : CurrentNet = WTF.Aray(p + 1)
+                        Comp = WTF.Aray(p) : Pin = WTF.Aray(p + 1)
                         ' IsFirst is True only for the first pin of the whole net section.
-                        DBA.AddNet(NewComp, CurrentPin, CurrentNet, LineNo, LineNo, tl, tl, IsFirst, NetErr)
+                        DBA.AddNet(NetName, Comp, Pin, LineNo, LineNo, tl, tl, IsFirst, NetErr)
                         IsFirst = False
                     Next
                 End If

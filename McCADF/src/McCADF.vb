@@ -345,16 +345,16 @@ Public Class McCADF
         Dim NetName As String = ""
         Dim CompVal As String
         Dim Component As String = ""
+        Dim Net As String = ""
         Dim Comp As String = ""
         Dim Pin As String = ""
-        Dim buffer As String = ""
-        Dim ErrorFldr As String = ""
+        Dim ErrText As String = ""
         Dim s1 As Integer = 0
         Dim s2 As Integer
         Dim Colon As Integer
-        Dim errorLine As String = ""
-        Dim ErrLn As Integer = 0
-        Dim ErrFound As Boolean = False
+        Dim NetLine As String = ""
+        Dim NetLineNo As Integer = 0
+        Dim FirstPin As Boolean = False
         Dim PinCtr As Integer = 0
         Dim s As String
         DBA.SubInFileFormat = "Name"
@@ -371,47 +371,47 @@ Public Class McCADF
                 If WTF.Aray(0) <> "" Then
                     ' PinCtr = 1 means the previous net had exactly one pin. The error is reported
                     ' at that net's header line, not the current line.
-                    If PinCtr = 1 Then DBA.AddToET("SNN", ErrLn, True, "N", errorLine, "", ErrorFldr, "I")
+                    If PinCtr = 1 Then DBA.AddToET("SNN", NetLineNo, True, "N", NetLine, "", ErrText, "I")
                     PinCtr = 0
-                    ErrFound = True
+                    FirstPin = True
                     NetName = WTF.Aray(0)
-                    errorLine = tl
-                    ErrLn = LineNo
+                    NetLine = tl
+                    NetLineNo = LineNo
                     Colon = InStr(NetName, ":")
                     If Colon > 0 Then
                         DBA.SubInFileFormat = "Number"
-                        WTF.GetSplitVals(WTF.Aray(0), Component, Comp, ":")
+                        WTF.GetSplitVals(WTF.Aray(0), Component, Net, ":")
                     Else
-                        Comp = WTF.Aray(0)
+                        Net = WTF.Aray(0)
                     End If
                     ' A purely numeric net name such as 3 becomes NET3.
-                    If IsNumeric(Comp) Then Comp = "NET" & Comp
+                    If IsNumeric(Net) Then Net = "NET" & Net
                 End If
                 ' And binds tighter than Or, so this matches a row holding only a net name, or a
                 ' component and pin row whose component is #0 or empty.
                 If s1 = 1 And WTF.Aray(0) <> "" Or s1 = 2 And (WTF.Aray(1) = "#0" Or WTF.Aray(1) = "") Then
                     If DBA.DDEN Then
                     Else
-                        DBA.AddEmptyNet(Comp, LineNo, tl, ErrorFldr)
+                        DBA.AddEmptyNet(Net, LineNo, tl, ErrText)
                     End If
                 Else
                     ' Pads the row to three fields so the pin and value indexes exist on short
                     ' rows.
                     s1 = WTF.RedimIt(WTF.Aray, 3)
-                    Pin = WTF.Aray(1)
-                    buffer = Trim(WTF.Aray(2))
-                    DBA.AddNet(Comp, Pin, buffer, LineNo, ErrLn, tl, errorLine, ErrFound, ErrorFldr)
-                    ' ErrFound is True only for the first pin row after a header, so AddNet can
+                    Comp = WTF.Aray(1)
+                    Pin = Trim(WTF.Aray(2))
+                    DBA.AddNet(Net, Comp, Pin, LineNo, NetLineNo, tl, NetLine, FirstPin, ErrText)
+                    ' FirstPin is True only for the first pin row after a header, so AddNet can
                     ' tell it apart from continuation rows.
-                    ErrFound = False
+                    FirstPin = False
                     PinCtr = PinCtr + 1
                 End If
             End If
         Loop
         ' This checks the last net when the file ends. The /END. jump goes past this line.
-        If PinCtr = 1 Then DBA.AddToET("SNN", ErrLn, True, "N", errorLine, "", ErrorFldr, "I")
+        If PinCtr = 1 Then DBA.AddToET("SNN", NetLineNo, True, "N", NetLine, "", ErrText, "I")
 skipout:
-        NetErrors = NetErrors & ErrorFldr
-        Return WTF.ToBool(ErrorFldr)
+        NetErrors = NetErrors & ErrText
+        Return WTF.ToBool(ErrText)
     End Function
 End Class

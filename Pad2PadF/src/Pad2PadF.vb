@@ -225,15 +225,15 @@ Public Class Pad2PadF
                             , ByRef LineNo As Integer, ByRef NetList() As String, ByRef MissingNets() As String) As Boolean
 
         Dim lini As String = ""
-        Dim Pcomp As String = ""
+        Dim NetName As String = ""
         Dim pntPos As Integer = 0
-        Dim NtCnct As String = ""
-        Dim cmp As String = ""
+        Dim Comp As String = ""
+        Dim Pin As String = ""
         Dim NtCnt As Integer = 0
         Dim ET As String = ""
         Dim Net As String = ""
         Dim LinN As Integer = 0
-        Dim Valid As Boolean = False
+        Dim FirstPin As Boolean = False
         Dim Pno As Integer = 0
         Dim PINCNT As Integer = 0
         ' Hole counters restart on every load, so suffixes are numbered per file.
@@ -255,12 +255,12 @@ Public Class Pad2PadF
                 ' loop for the last net.
                 If PINCNT = 1 Then DBA.AddToET("SNN", LinN, 1, "N", Net, "", ET, "I")
 
-                Pcomp = lini
+                NetName = lini
                 Net = lini
                 LinN = LineNo
                 PINCNT = 0
                 For i = 0 To UBound(NetList) - 1
-                    If Pcomp = NetList(i) Then
+                    If NetName = NetList(i) Then
                         NetList(i) = ""
                         Exit For
                     End If
@@ -271,7 +271,7 @@ Public Class Pad2PadF
                 If i > UBound(NetList) - 1 Then
                     ' MissingNets keeps a spare empty last slot, which is why its report loop
                     ' stops at UBound - 1.
-                    MissingNets(UBound(MissingNets)) = Pcomp
+                    MissingNets(UBound(MissingNets)) = NetName
                     ReDim Preserve MissingNets(UBound(MissingNets) + 1)
                 End If
 
@@ -280,11 +280,11 @@ Public Class Pad2PadF
                     lini = WTF.ReadLine(obr, LineNo, True, False)
                     Pno = WTF.SplitString(lini, ";")
                     If Pno = 0 Then
-                        DBA.AddEmptyNet(Pcomp, LinN, Net, ET)
+                        DBA.AddEmptyNet(NetName, LinN, Net, ET)
 
                     Else
-                        ' Valid is True only for the first pin passed to AddNet in each net.
-                        Valid = True
+                        ' FirstPin is True only for the first pin passed to AddNet in each net.
+                        FirstPin = True
 
                         For p = 0 To Pno - 1
                             With WTF
@@ -293,18 +293,18 @@ Public Class Pad2PadF
                                 ' through CheckHoles and given pin "1". "U1.3" splits into "U1"
                                 ' and "3".
                                 If pntPos = 0 Then
-                                    cmp = CheckHoles(.Aray(p))
-                                    If Not IsNumeric(.Aray(p)) Then NtCnct = cmp Else NtCnct = "Hole_" & cmp
-                                    cmp = "1"
+                                    Pin = CheckHoles(.Aray(p))
+                                    If Not IsNumeric(.Aray(p)) Then Comp = Pin Else Comp = "Hole_" & Pin
+                                    Pin = "1"
                                 Else
-                                    NtCnct = .LeftStr(.Aray(p), pntPos - 1)
-                                    cmp = .RightStr(.Aray(p), Len(.Aray(p)) - pntPos)
+                                    Comp = .LeftStr(.Aray(p), pntPos - 1)
+                                    Pin = .RightStr(.Aray(p), Len(.Aray(p)) - pntPos)
                                 End If
 
 
-                                DBA.AddNet(Pcomp, NtCnct, cmp, LineNo, LinN, WTF.Aray(p), Net, Valid, _
+                                DBA.AddNet(NetName, Comp, Pin, LineNo, LinN, WTF.Aray(p), Net, FirstPin, _
                                            ET)
-                                Valid = False
+                                FirstPin = False
                                 PINCNT = PINCNT + 1
                             End With
                         Next
@@ -316,7 +316,7 @@ Public Class Pad2PadF
         Loop
         ' Pno is -1 when the file ends right after the last net name, so that empty net is added
         ' here.
-        If Pno = -1 Then DBA.AddEmptyNet(Pcomp, LinN, Net, ET)
+        If Pno = -1 Then DBA.AddEmptyNet(NetName, LinN, Net, ET)
         If PINCNT = 1 Then DBA.AddToET("SNN", LinN, 1, "N", Net, "", ET, "I")
         NetErrors = NetErrors & ET
         Return WTF.ToBool(ET)

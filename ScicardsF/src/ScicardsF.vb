@@ -357,11 +357,11 @@ Public Class ScicardsF
     Private Function ReadNets(ByVal obr As System.IO.StreamReader, ByRef NetErrors As String, _
       ByRef LineNo As Integer, ByRef tl As String) As Boolean
 
-        Dim Compon As String = ""
+        Dim NetName As String = ""
         Dim NetErr As Boolean = False
-        Dim pin As String = ""
+        Dim Comp As String = ""
         Dim lparts As Integer = 0
-        Dim lZip As String = "'"
+        Dim Pin As String = "'"
         Dim PartDeclar As String = ""
         Dim DpinLn As String = ""
         Dim DLinNo As Integer = 0
@@ -387,13 +387,13 @@ Public Class ScicardsF
 
                 ' FP still False means the previous header got no pins, so it is reported as an
                 ' empty net.
-                If FP = False Then DBA.AddEmptyNet(Compon, DLinNo, DpinLn, ErrText)
+                If FP = False Then DBA.AddEmptyNet(NetName, DLinNo, DpinLn, ErrText)
 
                 If UCase(tl) = "EOS" Then GoTo AgainB2
                 ' nn = 1 means the previous net had exactly one pin.
                 If nn = 1 Then DBA.AddToET("SNN", DLinNo, True, "N", DpinLn, "", ErrText, "I")
 
-                Compon = WTF.Aray(1)
+                NetName = WTF.Aray(1)
                 DpinLn = tl
                 DLinNo = LineNo
                 SP = True
@@ -414,9 +414,9 @@ Public Class ScicardsF
                 End If
                 For np = 0 To lparts - 1 Step 2
 
-                    pin = WTF.Aray(np)
-                    lZip = WTF.Aray(np + 1)
-                    DBA.AddNet(Compon, pin, lZip, LineNo, DLinNo, pin & " " & lZip, DpinLn, SP, ErrText)
+                    Comp = WTF.Aray(np)
+                    Pin = WTF.Aray(np + 1)
+                    DBA.AddNet(NetName, Comp, Pin, LineNo, DLinNo, Comp & " " & Pin, DpinLn, SP, ErrText)
                     FP = True
                     SP = False
                     nn = nn + 1

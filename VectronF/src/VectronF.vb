@@ -237,8 +237,8 @@ Public Class VectronF
         Dim XNet As String = ""
         Dim Xtl As String = ""
         Dim ErrLine As String = ""
-        Dim cmp As String = ""
         Dim pin As String = ""
+        Dim cmp As String = ""
         Dim tmppin As String = ""
         Dim ln As Integer = 1
         Dim Xln As String = ""
@@ -280,9 +280,9 @@ Public Class VectronF
                 cnt = WTF.RedimIt(WTF.Aray, cnt + 1)
             End If
             For i As Integer = 0 To cnt - 1 Step 2
-                pin = WTF.Aray(i)
-                cmp = WTF.Aray(i + 1)
-                DBA.AddNet(CurrentNet, pin, cmp, LineNo, ln, tl, Xln, BlankNet, ErrLine)
+                cmp = WTF.Aray(i)
+                pin = WTF.Aray(i + 1)
+                DBA.AddNet(CurrentNet, cmp, pin, LineNo, ln, tl, Xln, BlankNet, ErrLine)
                 ' BlankNet is true only for the first pair after a "*" header.
                 BlankNet = False
                 CntPin += 1
@@ -297,7 +297,7 @@ Public Class VectronF
     End Function
     Private Function ReadParts(ByVal obr As IO.StreamReader, ByRef tl As String, ByRef LineNo As Integer, ByRef PartErrors As String, ByRef ProjectName As String) As Boolean
         Dim cmp As String = ""
-        Dim color As String = ""
+        Dim Pkg As String = ""
         Dim XData As String = ""
         Dim ErrLine As String = ""
         Dim ln As Integer = 1
@@ -309,8 +309,8 @@ Public Class VectronF
             If tl = "" Then
                 Continue Do
             End If
-            WTF.GetSplitVals(tl, cmp, color, " ")
-            DBA.AddComponent(cmp, False, "", True, color, False, "", False, "", LineNo, tl, False, ErrLine)
+            WTF.GetSplitVals(tl, cmp, Pkg, " ")
+            DBA.AddComponent(cmp, False, "", True, Pkg, False, "", False, "", LineNo, tl, False, ErrLine)
         Loop
         PartErrors &= ErrLine
         Return WTF.ToBool(ErrLine)

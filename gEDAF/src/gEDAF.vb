@@ -174,33 +174,33 @@ TheEnd:
 
     Private Function ReadNets(ByVal obr As IO.StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer) As Boolean
         Dim err As String = ""
-        Dim NetName As String = ""
+        Dim Comp As String = ""
         Dim Pin As String = ""
         Dim m As Integer
         Dim i As Integer
-        Dim Line As String = ""
+        Dim NetName As String = ""
         Dim Post As String = ""
         Dim first As Boolean = False
         Dim PostLine As Integer = 0
         Dim Part1 As String = ""
         Dim Part2 As String = ""
-        Dim end_do As String
+        Dim tl As String
         Dim splits As Integer = 0
 
 
         While obr.Peek() <> -1
 
-            end_do = WTF.ReadLine(obr, LineNo, True, False)
+            tl = WTF.ReadLine(obr, LineNo, True, False)
 
-            If end_do = "" Then Continue While
+            If tl = "" Then Continue While
 
             ' A double space marks a new net header. splits counts the previous net's nodes, and
             ' exactly one means a single-node net.
-            If WTF.GetSplitVals(end_do, Part1, Part2, "  ") Then ' SF20 - C1 C2 C3
+            If WTF.GetSplitVals(tl, Part1, Part2, "  ") Then ' SF20 - C1 C2 C3
                 If splits = 1 Then DBA.AddToET("SNN", PostLine, True, "N", Post, "", err, "I")
-                Line = Part1
+                NetName = Part1
 
-                Post = end_do
+                Post = tl
                 PostLine = LineNo
                 first = True
                 splits = 0
@@ -211,7 +211,7 @@ TheEnd:
                     If InStr(Part1, "-") > 0 Then
                         Part2 = Part1
                     Else
-                        DBA.AddEmptyNet(Part1, LineNo, end_do, err)
+                        DBA.AddEmptyNet(Part1, LineNo, tl, err)
                         Continue While
                     End If
                 Else
@@ -221,8 +221,8 @@ TheEnd:
             m = WTF.SplitString(Part2, " ")
             For i = 0 To m - 1
                 ' A node without a hyphen is reported but still added.
-                If WTF.GetSplitVals(WTF.Aray(i), NetName, Pin, "-") = False Then DBA.AddToET("NODEMM", LineNo, True, "N", WTF.Aray(i), "-", err, "E")
-                DBA.AddNet(Line, NetName, Pin, LineNo, LineNo, WTF.Aray(i), end_do, first, err)
+                If WTF.GetSplitVals(WTF.Aray(i), Comp, Pin, "-") = False Then DBA.AddToET("NODEMM", LineNo, True, "N", WTF.Aray(i), "-", err, "E")
+                DBA.AddNet(NetName, Comp, Pin, LineNo, LineNo, WTF.Aray(i), tl, first, err)
                 first = False
                 splits += 1
             Next
