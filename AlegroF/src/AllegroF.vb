@@ -60,8 +60,8 @@ Public Class AllegroF
                 WireListFile, filn, True)
     End Sub
     Private Function WriteNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ARAN As DBArrays.DBArrays.Net()) As Boolean
-        Dim ErrorString, tl, LastNet, Pin, ln As String
-        Dim ErrCnt, NoOfWires As Integer
+        Dim ErrorString, tl, LastNet, Pin, ErrText As String
+        Dim i, NoOfWires As Integer
         Dim FirstTime As Boolean
 
         tl = ""
@@ -70,7 +70,7 @@ Public Class AllegroF
         FirstTime = True
         ErrorString = ""
         Pin = ""
-        ln = ""
+        ErrText = ""
 
         tl = "$NETS"
         WTF.WriteLine(obw, LineNo, tl)
@@ -78,9 +78,9 @@ Public Class AllegroF
         ' Stops at UBound - 1, so the last array element is never written. Entries of one net
         ' must be adjacent, because a new line starts each time Net changes; a net split
         ' across the array is written as several lines.
-        For ErrCnt = 0 To UBound(ARAN) - 1
-            Pin = DBA.GetPin(ErrCnt, ARAN)
-            If ARAN(ErrCnt).Net <> LastNet Then
+        For i = 0 To UBound(ARAN) - 1
+            Pin = DBA.GetPin(i, ARAN)
+            If ARAN(i).Net <> LastNet Then
                 If FirstTime Then
                     FirstTime = False
                 Else
@@ -88,15 +88,15 @@ Public Class AllegroF
                         WTF.WriteLine(obw, LineNo, tl)
                     End If
                 End If
-                LastNet = ARAN(ErrCnt).Net
+                LastNet = ARAN(i).Net
                 ' An empty net is dropped entirely when DDEN is set; otherwise it is logged as
                 ' EN and written as "Net; " with no pins.
-                If DBA.IsEmptyNet(ARAN(ErrCnt).Component, Pin, ErrCnt, ARAN) Then
+                If DBA.IsEmptyNet(ARAN(i).Component, Pin, i, ARAN) Then
                     If DBA.DDEN Then
                         tl = ""
                         Continue For
                     End If
-                    DBA.AddToET("EN", LineNo, True, "N", tl, LastNet, ln, "I")
+                    DBA.AddToET("EN", LineNo, True, "N", tl, LastNet, ErrText, "I")
                     tl = LastNet & "; "
                     Continue For
                 Else
@@ -104,9 +104,9 @@ Public Class AllegroF
                 End If
                 NoOfWires = 0
             End If
-            tl = tl & " " & ARAN(ErrCnt).Component & "." & Pin
-            DBA.ChkOutVal("C", ARAN(ErrCnt).Component, LineNo, True, "N", tl, ln)
-            DBA.ChkOutVal("PIN", Pin, LineNo, True, "N", tl, ln)
+            tl = tl & " " & ARAN(i).Component & "." & Pin
+            DBA.ChkOutVal("C", ARAN(i).Component, LineNo, True, "N", tl, ErrText)
+            DBA.ChkOutVal("PIN", Pin, LineNo, True, "N", tl, ErrText)
             NoOfWires += 1
             ' Seven pins per line, then " ," and a four-space continuation line. Example: 15
             ' pins give lines of 7, 7 and 1. NoOfWires is reset only when a new net starts.
@@ -122,8 +122,8 @@ Public Class AllegroF
         If Trim(tl) <> "" Then
             WTF.WriteLine(obw, LineNo, tl)
         End If
-        NetErrors = NetErrors & ln
-        Return WTF.ToBool(ln)
+        NetErrors = NetErrors & ErrText
+        Return WTF.ToBool(ErrText)
     End Function
 
     Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef PartErrors As String, ByRef ARAP As DBArrays.DBArrays.Part()) As Boolean

@@ -456,10 +456,10 @@ SkipEmptyNet:
     ''' </summary>
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         Dim XText As String = "", Filetype As String = ""
-        Dim Colon As Boolean = False, Tollsymbols As Boolean = False
+        Dim Colon As Boolean = False, HasXmlDecl As Boolean = False
         Dim coln As Boolean = False
         Dim BeginNet As Boolean = False
-        Dim EndNet As Boolean = False
+        Dim HasNodesTag As Boolean = False
         Dim Beginnode As Boolean = False
         Dim EndNode As Boolean = False
         Dim NodeTag As Boolean = False
@@ -473,7 +473,7 @@ SkipEmptyNet:
         Dim Head As Boolean = False
         Dim Parts As Boolean = False
         Dim Part As Boolean = False
-        Dim HasReference As Boolean = False
+        Dim HasFootprint As Boolean = False
         Dim HasValue As Boolean = False
         Dim NoofAraElements As Integer = 0, lwno As Integer = 0
         Dim Errtyp As String = ""
@@ -489,7 +489,7 @@ SkipEmptyNet:
                 coln = True : If XText.Contains(":") Then Colon = True
             End If
             ' Get Design Express Results
-            If WTF.Aray(0) = "<?XML" Then Tollsymbols = True
+            If WTF.Aray(0) = "<?XML" Then HasXmlDecl = True
             If XText = "<DEXNETLIST>" Then BeginNet = True
             ' A DEX part line must have "/>" as its fourth space-separated token, so reference and
             ' value cannot contain spaces.
@@ -501,19 +501,19 @@ SkipEmptyNet:
             If XText = "<HEAD>" Then Head = True
             If XText = "<PARTS>" Then Parts = True
             If XText = "<PART>" Then Partnode = True
-            If XText = "<NODES>" Then EndNet = True
+            If XText = "<NODES>" Then HasNodesTag = True
             If XText = "<NODE>" Then NodeTag = True
             If XText.Contains("<INDEX>") Then Index = True
             If XText = "<TERMINAL>" Then TerminalTag = True
             If XText.Contains("<ID>") Then id = True
-            If XText.Contains("<FOOTPRINT>") Then HasReference = True
+            If XText.Contains("<FOOTPRINT>") Then HasFootprint = True
             If XText.Contains("<PIN>") Then Pin = True
 
             ' Get punctuation results for both 
-            If lwno = 0 And (Part Or (Tollsymbols And Parts) Or coln) Then
+            If lwno = 0 And (Part Or (HasXmlDecl And Parts) Or coln) Then
                 If Part And DBA.HasPuncuation(XText, "({[',:;#*|!^") Then
                     lwno = ln : Errtyp = DBA.PunctuationErr
-                ElseIf Tollsymbols And Parts And DBA.HasPuncuation(XText, "({[" & Chr(34) & "'=,:;#*|!^") Then
+                ElseIf HasXmlDecl And Parts And DBA.HasPuncuation(XText, "({[" & Chr(34) & "'=,:;#*|!^") Then
                     lwno = ln : Errtyp = DBA.PunctuationErr
                 ElseIf coln And DBA.HasPuncuation(XText, "{[" & Chr(34) & "'=,;#*|!^") Then
                     lwno = ln : Errtyp = DBA.PunctuationErr
@@ -525,16 +525,16 @@ SkipEmptyNet:
         End While
         ' Each recognised format removes from needs the characters it does not require, so only
         ' characters that are really missing are left.
-        If Tollsymbols And Part And Beginnode And Terminal And (Not coln) Then
+        If HasXmlDecl And Part And Beginnode And Terminal And (Not coln) Then
             needs = WTF.ReplaceNull(needs, Chr(40) & Chr(41))
             Filetype = "DEX"
         End If
-        If Tollsymbols And Netlist And Head And Parts And Partnode And id And HasReference And EndNet And NodeTag And Index And TerminalTag And Pin Then
+        If HasXmlDecl And Netlist And Head And Parts And Partnode And id And HasFootprint And HasNodesTag And NodeTag And Index And TerminalTag And Pin Then
             needs = WTF.ReplaceNull(needs, Chr(40) & Chr(41) & Chr(61) & Chr(34))
             Filetype = "EDA"
         End If
         If coln And (Not Part) And (Not Beginnode) And (Not Terminal) And (Not Netlist) And (Not Head) And (Not Parts) _
-            And (Not Partnode) And (Not id) And (Not HasReference) Then
+            And (Not Partnode) And (Not id) And (Not HasFootprint) Then
             needs = WTF.ReplaceNull(needs, Chr(40) & Chr(41) & Chr(61) & Chr(60) & Chr(62) & Chr(34))
             If Colon Then Filetype = "NetOnlyColon" Else Filetype = "NetOnly"
         End If

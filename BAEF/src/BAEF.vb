@@ -550,7 +550,7 @@ PartsDone:
         Dim NetErr As String = ""
         Dim PCount As Integer = 0
         Dim EmptyNets As Integer = -1
-        Dim The23 As Boolean
+        Dim NumberedNets As Boolean
         Dim NetC As Integer = 1
         Dim NetStart As Boolean = True
         Dim NetName As String = ""
@@ -559,9 +559,9 @@ PartsDone:
         Dim PinLen As Integer = 0
         Dim PStPos As Integer
 
-        The23 = False
+        NumberedNets = False
         If FileType = "NNN" Then
-            The23 = True
+            NumberedNets = True
 
         End If
 
@@ -571,7 +571,7 @@ PartsDone:
             RemoveComments(tl)
             If UCase(tl) = "END." Then Exit Do
 
-            If The23 Then
+            If NumberedNets Then
                 If NetStart Then
                     NetStart = False
                     ' Nets without names are numbered NET00001, NET00002 and so on. Only five

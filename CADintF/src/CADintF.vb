@@ -30,17 +30,17 @@ Public Class CADintF
     Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef ValueHdr As String, ByRef ValueErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         Dim obw As StreamWriter
         Dim ln As Integer
-        Dim Placeholder As String
+        Dim OutLine As String
         Dim valsexist As Boolean = False
         Dim netsexist As Boolean = False
         Dim XValExists, XComExists, XNetExists As Boolean
-        Placeholder = ""
+        OutLine = ""
         XComExists = False
         XNetExists = False
         ln = 1
         obw = New StreamWriter(filn)
-        Placeholder = "(PATH," & ProjectName & "()"
-        WTF.WriteLine(obw, ln, Placeholder)
+        OutLine = "(PATH," & ProjectName & "()"
+        WTF.WriteLine(obw, ln, OutLine)
         ' With DSO set, the sorted arrays are written, and the writers take part, package and
         ' library straight from the array instead of calling GetXrefFromEDWin.
         If DBA.DSO Then
@@ -52,10 +52,10 @@ Public Class CADintF
             XValExists = WriteValues(obw, ln, ValueErrors, DBA.Parts)
             XNetExists = WriteNets(obw, ln, NetErrors, DBA.Nets)
         End If
-        Placeholder = ")"
-        WTF.WriteLine(obw, ln, Placeholder)
-        Placeholder = ")," & ProjectName
-        WTF.WriteLine(obw, ln, Placeholder)
+        OutLine = ")"
+        WTF.WriteLine(obw, ln, OutLine)
+        OutLine = ")," & ProjectName
+        WTF.WriteLine(obw, ln, OutLine)
         obw.Close()
         obw.Dispose()
         DBA.SaveEnd(XComExists, PartHdr, PartErrors, XValExists, ValueHdr, ValueErrors, XNetExists, NetHdr, NetErrors, WireListFile, filn, True)
@@ -63,25 +63,25 @@ Public Class CADintF
     End Sub
     Private Function WriteNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ARAN() As Net) As Boolean
         Dim ln As Integer
-        Dim Placeholder As String
-        Dim Placeholder1, Placeholder2 As String
+        Dim OutLine As String
+        Dim PartName, PkgName As String
         Dim Placeholder3 As String
         Dim preNET As String
         Dim Out As Boolean = True
-        Dim Sero As String
+        Dim CompPrefix As String
         Dim repin As String
         Dim XisFile As String
         Dim XisFileErrors As String
         Dim EmptyNetAdded As Boolean
-        Placeholder = ""
+        OutLine = ""
         preNET = ""
         Out = True
-        Sero = ""
+        CompPrefix = ""
         repin = ""
         XisFileErrors = ""
         EmptyNetAdded = False
-        Placeholder = "(NODES"
-        WTF.WriteLine(obw, LineNo, Placeholder)
+        OutLine = "(NODES"
+        WTF.WriteLine(obw, LineNo, OutLine)
         ' Rows of one net must be adjacent, since a group ends whenever Net changes. The bound
         ' stops one short, so the last array element is never written.
         For ln = 0 To UBound(ARAN) - 1
@@ -92,51 +92,51 @@ Public Class CADintF
                 If Not Out Then
                     If EmptyNetAdded And DBA.DDEN Then
                     Else
-                        Placeholder = ")"
-                        If Placeholder <> "" Then WTF.WriteLine(obw, LineNo, Placeholder)
-                        Placeholder = ""
+                        OutLine = ")"
+                        If OutLine <> "" Then WTF.WriteLine(obw, LineNo, OutLine)
+                        OutLine = ""
                     End If
                 End If
                 Out = False
                 preNET = ARAN(ln).Net
-                Placeholder = "(" & ARAN(ln).Net
+                OutLine = "(" & ARAN(ln).Net
                 If DBA.IsEmptyNet(ARAN(ln).Component, repin, ln, ARAN) Then
                     EmptyNetAdded = True
                     ' With DDEN set, an empty net is left out of the output: neither its "(" line
                     ' nor its node line is written.
                     If DBA.DDEN Then Continue For
-                    DBA.AddToET("EN", LineNo, True, "N", Placeholder, preNET, XisFileErrors, "I")
+                    DBA.AddToET("EN", LineNo, True, "N", OutLine, preNET, XisFileErrors, "I")
                 End If
             End If
-            If Placeholder <> "" Then WTF.WriteLine(obw, LineNo, Placeholder)
-            Placeholder = ""
+            If OutLine <> "" Then WTF.WriteLine(obw, LineNo, OutLine)
+            OutLine = ""
             ' A node line is "component,pin", so "R1," & "2" gives "R1,2". With no component, only
             ' the pin is written.
-            If ARAN(ln).Component = "" Then Sero = "" Else Sero = ARAN(ln).Component & ","
-            Placeholder = Sero & repin & ""
+            If ARAN(ln).Component = "" Then CompPrefix = "" Else CompPrefix = ARAN(ln).Component & ","
+            OutLine = CompPrefix & repin
             If Not EmptyNetAdded Then
-                DBA.ChkOutVal("C", Sero, LineNo, True, "N", Placeholder, XisFileErrors)
-                DBA.ChkOutVal("PIN", repin, LineNo, True, "N", Placeholder, XisFileErrors)
+                DBA.ChkOutVal("C", CompPrefix, LineNo, True, "N", OutLine, XisFileErrors)
+                DBA.ChkOutVal("PIN", repin, LineNo, True, "N", OutLine, XisFileErrors)
             End If
 
-            If Placeholder <> "" Then WTF.WriteLine(obw, LineNo, Placeholder)
-            Placeholder = ""
+            If OutLine <> "" Then WTF.WriteLine(obw, LineNo, OutLine)
+            OutLine = ""
         Next
         ' This closes the last net. NODES itself is closed by SaveWireList.
-        Placeholder = ")"
-        If Placeholder <> "" Then WTF.WriteLine(obw, LineNo, Placeholder)
+        OutLine = ")"
+        If OutLine <> "" Then WTF.WriteLine(obw, LineNo, OutLine)
         NetErrors = NetErrors & XisFileErrors
         Return WTF.ToBool(XisFileErrors)
     End Function
     Private Function WriteValues(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef ValueErrors As String, ByRef ARAP() As Part) As Boolean
         Dim XCompID As Integer
         Dim vall As String = ""
-        Dim Placeholder As String = ""
+        Dim OutLine As String = ""
         Dim repin As String = ""
         Dim preID As String = ""
         Dim err As String = ""
-        Placeholder = "(VALUES"
-        WTF.WriteLine(obw, LineNo, Placeholder)
+        OutLine = "(VALUES"
+        WTF.WriteLine(obw, LineNo, OutLine)
         For XCompID = 0 To UBound(ARAP) - 1
             ' Values come from the cross-referenced library name first, then the part's own value,
             ' then the "Val" default. For example, an empty XLib and Value "10k" give "R1,10k".
@@ -151,13 +151,13 @@ Public Class CADintF
             Else
                 vall = preID
             End If
-            Placeholder = ARAP(XCompID).Component & "," & vall
-            DBA.ChkOutVal("C", ARAP(XCompID).Component, LineNo, True, "V", Placeholder, err)
-            DBA.ChkOutVal("VAL", preID, vall, LineNo, True, "V", Placeholder, err)
-            WTF.WriteLine(obw, LineNo, Placeholder)
+            OutLine = ARAP(XCompID).Component & "," & vall
+            DBA.ChkOutVal("C", ARAP(XCompID).Component, LineNo, True, "V", OutLine, err)
+            DBA.ChkOutVal("VAL", preID, vall, LineNo, True, "V", OutLine, err)
+            WTF.WriteLine(obw, LineNo, OutLine)
         Next
-        Placeholder = ")"
-        WTF.WriteLine(obw, LineNo, Placeholder)
+        OutLine = ")"
+        WTF.WriteLine(obw, LineNo, OutLine)
         ' Unlike the other writers, this replaces ValueErrors instead of appending to it.
         ValueErrors = err
         Return WTF.ToBool(err)
@@ -165,16 +165,16 @@ Public Class CADintF
     Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef PartErrors As String, ByRef ARAP() As Part) As Boolean
         Dim XCompID As Integer
         Dim ErrorsInFile As String
-        Dim Placeholder As String
-        Dim Placeholder1, Placeholder2 As String
+        Dim OutLine As String
+        Dim PartName, PkgName As String
         Dim Placeholder3 As String
-        Placeholder = ""
+        OutLine = ""
         ErrorsInFile = ""
-        Placeholder1 = ""
-        Placeholder2 = ""
+        PartName = ""
+        PkgName = ""
         Placeholder3 = ""
-        Placeholder = "(COMPONENTS"
-        WTF.WriteLine(obw, LineNo, Placeholder)
+        OutLine = "(COMPONENTS"
+        WTF.WriteLine(obw, LineNo, OutLine)
         For XCompID = 0 To UBound(ARAP) - 1
             If DBA.DSO Then
                 DBA.XPart = ARAP(XCompID).Part
@@ -183,31 +183,31 @@ Public Class CADintF
                 DBA.GetXrefFromEDWin(ARAP(XCompID).XRefID, ARAP(XCompID).Value, ARAP(XCompID).CompType)
             End If
             If DBA.XPart = "" Then
-                Placeholder1 = DBA.GetDefault("CADint", "Part")
+                PartName = DBA.GetDefault("CADint", "Part")
             Else
-                Placeholder1 = DBA.XPart
+                PartName = DBA.XPart
             End If
             If DBA.XPkg = "" Then
-                Placeholder2 = DBA.GetDefault("CADint", "Pkg")
+                PkgName = DBA.GetDefault("CADint", "Pkg")
             Else
-                Placeholder2 = DBA.XPkg
+                PkgName = DBA.XPkg
             End If
             ' The "Part" format writes "R1,<part>", and any other format writes "R1,*<package>".
             ' The star is what ReadComponents and GetFileType use to recognise a package file.
             If DBA.SubOutFileFormat = "Part" Then
-                Placeholder = ARAP(XCompID).Component & "," & Placeholder1
-                DBA.ChkOutVal("C", ARAP(XCompID).Component, LineNo, True, "C", Placeholder, ErrorsInFile)
-                DBA.ChkOutVal("PRT", DBA.XPart, Placeholder1, LineNo, True, "C", Placeholder, ErrorsInFile)
+                OutLine = ARAP(XCompID).Component & "," & PartName
+                DBA.ChkOutVal("C", ARAP(XCompID).Component, LineNo, True, "C", OutLine, ErrorsInFile)
+                DBA.ChkOutVal("PRT", DBA.XPart, PartName, LineNo, True, "C", OutLine, ErrorsInFile)
             Else
-                Placeholder = ARAP(XCompID).Component & ",*" & Placeholder2
-                DBA.ChkOutVal("C", ARAP(XCompID).Component, LineNo, True, "C", Placeholder, ErrorsInFile)
-                DBA.ChkOutVal("PKG", DBA.XPkg, Placeholder2, LineNo, True, "C", Placeholder, ErrorsInFile)
+                OutLine = ARAP(XCompID).Component & ",*" & PkgName
+                DBA.ChkOutVal("C", ARAP(XCompID).Component, LineNo, True, "C", OutLine, ErrorsInFile)
+                DBA.ChkOutVal("PKG", DBA.XPkg, PkgName, LineNo, True, "C", OutLine, ErrorsInFile)
             End If
 
-            WTF.WriteLine(obw, LineNo, Placeholder)
+            WTF.WriteLine(obw, LineNo, OutLine)
         Next
-        Placeholder = ")"
-        WTF.WriteLine(obw, LineNo, Placeholder)
+        OutLine = ")"
+        WTF.WriteLine(obw, LineNo, OutLine)
         PartErrors = PartErrors & ErrorsInFile
         Return WTF.ToBool(ErrorsInFile)
     End Function
@@ -308,7 +308,7 @@ Public Class CADintF
     Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         Dim obr As StreamReader
 
-        Dim Placeholder As String = ""
+        Dim OutLine As String = ""
         Dim testline As String = ""
         Dim Str_FileType As String = ""
         Dim Bool_IsProject As Boolean = False
@@ -373,7 +373,7 @@ Public Class CADintF
         Dim XisOpen As Boolean = False
         Dim dpin As String = ""
         Dim XisFileError As String = ""
-        Dim Placeholder As String = ""
+        Dim OutLine As String = ""
         Dim NetLineNo As Integer = 0
         Dim emptyflag As Boolean = False
         Dim ln As Integer = 0
@@ -393,7 +393,7 @@ Public Class CADintF
                 End If
                 XisClosed = True
                 If emptyflag Then
-                    DBA.AddEmptyNet(cnn, NetLineNo, Placeholder, XisFileError)
+                    DBA.AddEmptyNet(cnn, NetLineNo, OutLine, XisFileError)
                 End If
             ElseIf WTF.LeftStr(WLF, 1) = "(" Then
                 ' A "(" while the previous net is still open means that net's ")" is missing.
@@ -405,17 +405,17 @@ Public Class CADintF
                 ' single-node net, reported as information. The same check runs after the loop for
                 ' the last net.
                 If ln = 1 Then
-                    DBA.AddToET("SNN", NetLineNo, True, "N", Placeholder, "", XisFileError, "I")
+                    DBA.AddToET("SNN", NetLineNo, True, "N", OutLine, "", XisFileError, "I")
                 End If
                 NetLineNo = LineNo
-                Placeholder = WLF
+                OutLine = WLF
                 emptyflag = True
                 ln = 0 ' reset count for  net empty verification 
             Else
                 ' A line without a comma is reported but still passed to AddNet with whatever the
                 ' split produced.
                 If Not WTF.GetSplitVals(WLF, ind, dpin, ",") Then DBA.AddToET("NODEMM", LineNo, True, "N", WLF, ",", XisFileError, "E")
-                DBA.AddNet(cnn, ind, dpin, LineNo, NetLineNo, WLF, Placeholder, emptyflag, XisFileError)
+                DBA.AddNet(cnn, ind, dpin, LineNo, NetLineNo, WLF, OutLine, emptyflag, XisFileError)
                 emptyflag = False
                 ln = ln + 1
             End If
@@ -425,7 +425,7 @@ Public Class CADintF
             DBA.AddToET("EOFE", LineNo, True, "C", "", "", XisFileError, "E")
         End If
         If ln = 1 Then
-            DBA.AddToET("SNN", NetLineNo, True, "N", Placeholder, "", XisFileError, "I")
+            DBA.AddToET("SNN", NetLineNo, True, "N", OutLine, "", XisFileError, "I")
         End If
 
         NetErrors = NetErrors & XisFileError

@@ -296,13 +296,13 @@ nx1:        End While
         Dim PLF As Boolean = False
         Dim DesF As Boolean = False
         Dim NLF As Boolean = False
-        Dim SecF As Boolean = False
-        Dim CapF As Boolean = False
+        Dim HasX As Boolean = False
+        Dim HasY As Boolean = False
         Dim SepF As Boolean = False
-        Dim MultF As Boolean = False
-        Dim VArayF As Boolean = False
-        Dim instF As Boolean = False
-        Dim NetF As Boolean = False
+        Dim HasPartNumber As Boolean = False
+        Dim HasSch As Boolean = False
+        Dim HasUniqId As Boolean = False
+        Dim HasClass As Boolean = False
         Dim BegF As Boolean = False
         Dim EndF As Boolean = False
         Dim XF As Boolean = False
@@ -312,8 +312,8 @@ nx1:        End While
         Dim TmpErr As String = ""
         Dim TmpLn As Integer = 0
         Dim rvalu As String = ""
-        Dim FrontF As Boolean = False
-        Dim BotF As Boolean = False
+        Dim HasPackage As Boolean = False
+        Dim HasValue As Boolean = False
         Dim UnitF As Boolean = False
 
         Dim ibr As StreamReader = New StreamReader(filn)
@@ -332,22 +332,22 @@ nx1:        End While
                     ' piece is cut at the equals sign before it is compared.
                     If tl.Split(WTF.Period).Length - 1 = 2 And WTF.Aray(0) = "PART" And tl.Contains("=") Then
                         WTF.GetSplitVals(WTF.Aray(2), WTF.Aray(2), compo, "=")
-                        If WTF.Aray(2) = "PACKAGETOP" Then FrontF = True
-                        If WTF.Aray(2) = "PACKAGEBOT" Then FrontF = True
-                        If WTF.Aray(2) = "VALUE" Then BotF = True
-                        If WTF.Aray(2) = "PARTNUMBER" Then MultF = True
-                        If WTF.Aray(2) = "SCH" Then VArayF = True
-                        If WTF.Aray(2) = "UNIQID" Then instF = True
-                        If WTF.Aray(2) = "CLASS" Then NetF = True
-                        If WTF.Aray(2) = "X" Then SecF = True
-                        If WTF.Aray(2) = "Y" Then CapF = True
+                        If WTF.Aray(2) = "PACKAGETOP" Then HasPackage = True
+                        If WTF.Aray(2) = "PACKAGEBOT" Then HasPackage = True
+                        If WTF.Aray(2) = "VALUE" Then HasValue = True
+                        If WTF.Aray(2) = "PARTNUMBER" Then HasPartNumber = True
+                        If WTF.Aray(2) = "SCH" Then HasSch = True
+                        If WTF.Aray(2) = "UNIQID" Then HasUniqId = True
+                        If WTF.Aray(2) = "CLASS" Then HasClass = True
+                        If WTF.Aray(2) = "X" Then HasX = True
+                        If WTF.Aray(2) = "Y" Then HasY = True
                     End If
                     ' A coordinate line such as PART.R1.X = 1.5000 has three periods, so it fails
                     ' the two-period test above. Its third piece then reads X = 1 and is matched
                     ' here.
                     If UBound(WTF.Aray) > 2 Then
-                        If WTF.Aray(2).Contains("X =") Then SecF = True
-                        If WTF.Aray(2).Contains("Y =") Then CapF = True
+                        If WTF.Aray(2).Contains("X =") Then HasX = True
+                        If WTF.Aray(2).Contains("Y =") Then HasY = True
                     End If
                 End If
                 If tl.Contains("NET LIST") Then NLF = True
@@ -365,7 +365,7 @@ nx1:        End While
         ' Every one of these must be seen for the file to be accepted. Field names only count
         ' between "Part List" and "Net List". Any other result returns an empty string, which
         ' LoadWireList reports as a format error.
-        If PLF And NLF And FrontF And BotF And MultF And VArayF And instF And NetF And SecF And CapF Then
+        If PLF And NLF And HasPackage And HasValue And HasPartNumber And HasSch And HasUniqId And HasClass And HasX And HasY Then
             rvalu = "Standard"
         End If
         If Not TmpLn = 0 Then

@@ -270,8 +270,8 @@ Public Class DashF
         Dim obr As StreamReader = New StreamReader(filn)
         '************************************************************************************************************
         'DETERMINES FILE TYPE
-        Dim Wah As String = GetFileType(filn, ObLineCounter)
-        If ((Wah = "") Or (needs <> "")) Then
+        Dim FileType As String = GetFileType(filn, ObLineCounter)
+        If ((FileType = "") Or (needs <> "")) Then
             DBA.AddToET("IFF", 0, True, "F", "", "", HeaderErrors, "C")
             If (needs <> "") Then
                 DBA.AddToET("IFFN", ObLineCounter, True, "F", tLine, needs, HeaderErrors, "C")

@@ -171,7 +171,7 @@ SkipIt:
         Dim tl As String
         Dim fl As Integer = 0
         Dim Found As Boolean
-        Dim Haveva As Boolean
+        Dim HasNetlistTag As Boolean
         ' A missing file returns without calling LoadEnd, so nothing is recorded.
         If System.IO.File.Exists(filn) = False Then
             Exit Sub
@@ -182,7 +182,7 @@ SkipIt:
         Found = False
         Dim LineNo As Integer = 0
         GotSomething = False
-        Haveva = False
+        HasNetlistTag = False
 
         OBR = New System.IO.StreamReader(filn)
         '--------------------------------------------- Get File Type.
@@ -213,7 +213,7 @@ SkipIt:
                         ElseIf WTF.LeftStr(tl, 2) = "<!" Then
 
                         ElseIf UCase(WTF.Aray(0)) = "<NETLIST" Then
-                            Haveva = True
+                            HasNetlistTag = True
                             ' ReadNets leaves tl holding the last line it read. The check below
                             ' sees whether it stopped on the closing netlist tag.
                             Found = ReadNets(OBR, NetErrors, LineNo, tl)
@@ -233,7 +233,7 @@ SkipIt:
         OBR.Close()
         OBR.Dispose()
 
-        DBA.LoadEnd(Haveva, "", "", True, "", "", True, "", "", Found, NetHdr, NetErrors, GotSomething, EndHdr, EndErrors, 0, "", 0, "", WireListFile, filn, True)
+        DBA.LoadEnd(HasNetlistTag, "", "", True, "", "", True, "", "", Found, NetHdr, NetErrors, GotSomething, EndHdr, EndErrors, 0, "", 0, "", WireListFile, filn, True)
 
     End Sub
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String

@@ -18,26 +18,26 @@ Public Class KiCadF
         Dim tl As String = "" ' Text Line
         Dim db As Boolean = False
         Dim LineNo As Integer = 1
-        Dim MyLogStream As StreamWriter
+        Dim obw As StreamWriter
         ' Opening the writer overwrites any existing file at filn.
-        MyLogStream = New StreamWriter(filn)
+        obw = New StreamWriter(filn)
         tl = "# EESchema Netlist"
-        WTF.WriteLine(MyLogStream, LineNo, tl)
+        WTF.WriteLine(obw, LineNo, tl)
         tl = "("
-        WTF.WriteLine(MyLogStream, LineNo, tl)
+        WTF.WriteLine(obw, LineNo, tl)
         If DBA.DSO Then
-            db = WriteNets(MyLogStream, LineNo, NetErrors, DBA.SortedParts, DBA.SortedNets)
+            db = WriteNets(obw, LineNo, NetErrors, DBA.SortedParts, DBA.SortedNets)
         Else
-            db = WriteNets(MyLogStream, LineNo, NetErrors, DBA.Parts, DBA.Nets)
+            db = WriteNets(obw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
         End If
         tl = "  )"
-        WTF.WriteLine(MyLogStream, LineNo, tl)
+        WTF.WriteLine(obw, LineNo, tl)
         tl = ")"
-        WTF.WriteLine(MyLogStream, LineNo, tl)
+        WTF.WriteLine(obw, LineNo, tl)
         tl = "*"
-        WTF.WriteLine(MyLogStream, LineNo, tl)
-        MyLogStream.Close()
-        MyLogStream.Dispose()
+        WTF.WriteLine(obw, LineNo, tl)
+        obw.Close()
+        obw.Dispose()
         DBA.SaveEnd(True, "", "", True, "", "", db, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     Private Function WriteNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String,

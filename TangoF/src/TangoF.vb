@@ -224,23 +224,23 @@ Public Class TangoF
     ''' </summary>
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         Dim l As String = "", pl As String = ""
-        Dim OpenSq, ClosedSq, obabse, obxr, opnSq, ClsRnd, PrvCosed, ssba, obr, OpnRnd As Boolean
+        Dim OpenSq, ClosedSq, BothBracketsOnLine, SeenBracket, SeenParen, ClsRnd, PrvCosed, ssba, SeenHyphen, SeenComma As Boolean
         OpenSq = False
         ClosedSq = False
-        obabse = False
-        opnSq = False
+        BothBracketsOnLine = False
+        SeenParen = False
         ssba = False
-        obr = False
-        OpnRnd = False
-        obxr = False
+        SeenHyphen = False
+        SeenComma = False
+        SeenBracket = False
         ClsRnd = False
         PrvCosed = False
         Dim Lnw As Integer = 0
         Dim tl As String = ""
-        Dim obw As Boolean = False
+        Dim SeenDoubleColon As Boolean = False
         Dim obrr As StreamReader
 
-        Dim obr1 As Boolean = False '05 02 2014
+        Dim SeenPeriod As Boolean = False '05 02 2014
         Dim obr2 As Boolean = False '05 02 2014
 
         obrr = New StreamReader(filn)
@@ -252,27 +252,27 @@ Public Class TangoF
 
 
             ' A single line holding both "[" and "]" makes the file unrecognised.
-            If OpenSq And ClosedSq Then obabse = True  '01 02 2014
-            If OpenSq Or ClosedSq Then obxr = True
+            If OpenSq And ClosedSq Then BothBracketsOnLine = True  '01 02 2014
+            If OpenSq Or ClosedSq Then SeenBracket = True
             OpenSq = False
             ClosedSq = False
-            If l.Contains("::") Then obw = True '01 02 2014
-            If InStr(l, "(") > 0 Then opnSq = True
-            ' opnSq stays set after the first "(", so every later line is searched for a
+            If l.Contains("::") Then SeenDoubleColon = True '01 02 2014
+            If InStr(l, "(") > 0 Then SeenParen = True
+            ' SeenParen stays set after the first "(", so every later line is searched for a
             ' separator. On the same line "-" is tested before "." and ",".
-            If opnSq Then
+            If SeenParen Then
                 If InStr(l, "-") > 0 Then
-                    obr = True
+                    SeenHyphen = True
                 ElseIf InStr(l, ".") > 0 Then
-                    obr1 = True '13 02 2014
+                    SeenPeriod = True '13 02 2014
                 ElseIf InStr(l, ",") > 0 Then
-                    OpnRnd = True
+                    SeenComma = True
                 End If
             End If
             ' Only the first line with bad punctuation is kept.
             If Lnw = 0 Then
-                If opnSq Or (OpenSq Xor ClosedSq) Then
-                    If obr Or obr1 Then 'Contains - or .
+                If SeenParen Or (OpenSq Xor ClosedSq) Then
+                    If SeenHyphen Or SeenPeriod Then 'Contains - or .
                         ' Once a "-" or "." separator has appeared, a comma also counts as bad
                         ' punctuation.
                         If DBA.HasPuncuation(l, "{""'=,:;#*|!^") Then '+ <> \ () $ &  
@@ -289,16 +289,16 @@ Public Class TangoF
             End If
             needs = DBA.NeedsPunctuation(l, needs)
         Loop
-        If obxr And Not obabse And opnSq Then
+        If SeenBracket And Not BothBracketsOnLine And SeenParen Then
             ' Period wins over Comma, and Comma wins over Hyphen. Hyphen is refused if any line
             ' contained "::". The two separators not used are dropped from needs.
-            If obr1 Then '13 02 2014
+            If SeenPeriod Then '13 02 2014
                 needs = WTF.ReplaceNull(needs, ",-") '13 02 2014
                 pl = "Period" '13 02 2014
-            ElseIf OpnRnd Then '13 02 2014
+            ElseIf SeenComma Then '13 02 2014
                 needs = WTF.ReplaceNull(needs, ".-") '13 02 2014
                 pl = "Comma" '13 02 2014
-            ElseIf obr And Not obw Then
+            ElseIf SeenHyphen And Not SeenDoubleColon Then
                 needs = WTF.ReplaceNull(needs, ",.")
                 pl = "Hyphen" '13 02 2014
             End If
