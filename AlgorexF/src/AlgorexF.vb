@@ -25,7 +25,7 @@ Public Class AlgorexF
     'This function saves a standard CAD Net list to an Algorex ASCII FILE
     Public Sub SaveWireList(ByVal filn As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
 
-        Dim i, j, lr As Integer
+        Dim i, j As Integer
         Dim cp As String
 
         Dim Nts() As DBArrays.DBArrays.Net
@@ -58,18 +58,17 @@ Public Class AlgorexF
         Erepl = False
 
         For j = 0 To UBound(Nts) - 1
-            lr = j
             pin = DBA.GetPin(j, Nts)
             ' A net header is written only when the name changes, so entries of one net must sit
             ' next to each other or the header repeats.
             If rn <> Nts(j).Net Then
                 rn = Nts(j).Net
-                np = Nts(lr).Net
-                If DBA.IsEmptyNet(Nts(lr).Component, pin, j, Nts) Then
+                np = Nts(j).Net
+                If DBA.IsEmptyNet(Nts(j).Component, pin, j, Nts) Then
                     If DBA.DDEN Then
                         Continue For
                     Else
-                        DBA.AddToET("EN", ld, True, "N", np, Nts(lr).Net, tl, "I")
+                        DBA.AddToET("EN", ld, True, "N", np, Nts(j).Net, tl, "I")
                     End If
                     ' With DDEN off, np still holds the net name, so an empty net is written as a
                     ' header with no pin lines.
@@ -78,16 +77,16 @@ Public Class AlgorexF
                     WTF.WriteLine(obw, ld, np)
                 End If
             End If
-            cn = Nts(lr).Component
+            cn = Nts(j).Component
             lc = DBA.ComponentIndex(cn, DBA.Parts)
             ' DBA.XPart is read right after this call to choose the part name.
             DBA.GetXrefFromEDWin(DBA.Parts(lc).XRefID, DBA.Parts(lc).Value, DBA.Parts(lc).CompType) 'do not remove
             If DBA.XPart = "" Then pn = DBA.GetDefault("Algorex", "Part") Else pn = DBA.XPart
-            np = Nts(lr).Component + " (" + pn + ")-" + pin
+            np = Nts(j).Component + " (" + pn + ")-" + pin
             ' A comma follows every pin except the last of a net, so a line reads like "U1
             ' (7400)-3," and the net's final line has no comma.
             If Nts(j).Net = Nts(j + 1).Net Then np = np + ","
-            DBA.ChkOutVal("C", Nts(lr).Component, ld, True, "N", np, tl)
+            DBA.ChkOutVal("C", Nts(j).Component, ld, True, "N", np, tl)
             DBA.ChkOutVal("PRT", DBA.XPart, pn, ld, True, "N", np, tl)
             DBA.ChkOutVal("PIN", pin, ld, True, "N", np, tl)
 

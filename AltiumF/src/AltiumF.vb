@@ -120,7 +120,7 @@ Public Class AltiumF
 
         NetErrors += ErrorText
 
-        Return CBool(WTF.ToBool(ErrorText))
+        Return WTF.ToBool(ErrorText)
 
     End Function
 
@@ -173,7 +173,7 @@ Public Class AltiumF
 
         NetErrors += ErrorText
 
-        Return CBool(WTF.ToBool(ErrorText))
+        Return WTF.ToBool(ErrorText)
 
     End Function
 
@@ -241,7 +241,7 @@ Public Class AltiumF
 
         PartErrors += ErrorText
 
-        Return CBool(WTF.ToBool(ErrorText))
+        Return WTF.ToBool(ErrorText)
 
     End Function
 
@@ -295,7 +295,7 @@ Public Class AltiumF
 
         PartErrors += ErrorText
 
-        Return CBool(WTF.ToBool(ErrorText))
+        Return WTF.ToBool(ErrorText)
 
     End Function
 
@@ -699,7 +699,7 @@ ExitFunction:
 
         NetErrors += ErrorText
 
-        Return CBool(WTF.ToBool(ErrorText))
+        Return WTF.ToBool(ErrorText)
 
     End Function
 
@@ -825,7 +825,7 @@ ExitFunction:
 
         NetErrors += ErrorText
 
-        Return CBool(WTF.ToBool(ErrorText))
+        Return WTF.ToBool(ErrorText)
 
     End Function
 
@@ -953,7 +953,7 @@ ExitFunction:
         DBA.SubInFileFormat = FileType
         PartErrors += ErrorText
 
-        Return CBool(WTF.ToBool(ErrorText))
+        Return WTF.ToBool(ErrorText)
 
     End Function
 

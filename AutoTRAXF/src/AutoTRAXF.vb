@@ -672,11 +672,11 @@ Lineagain:
                     If UCase(Stitl) <> "REFERENCE" Then DBA.AddToET("PM", LineNo, True, "C", tl, "reference", Errs, "E")
                     ' Splitting on the quote character gives one more piece than there are quotes,
                     ' so reference="R1" yields 2 and passes.
-                    If StLib.Split(WTF.Quote.ToString.ToCharArray).Length - 1 <> 2 Then DBA.AddToET("CBM", LineNo, True, "C", StLib, Chr(34), Errs, "E") 'Bad Component Bad Format  Name contains bad text
+                    If StLib.Split(WTF.Quote).Length - 1 <> 2 Then DBA.AddToET("CBM", LineNo, True, "C", StLib, Chr(34), Errs, "E") 'Bad Component Bad Format  Name contains bad text
                     StLib = WTF.TrimIt(StLib, Chr(34))
                     If Not WTF.GetSplitVals(WTF.Aray(2), Stitl, Value, "=") Then DBA.AddToET("PKGMM", LineNo, True, "C", tl, "=", Errs, "E")  'value missng quotes
                     If UCase(Stitl) <> "VALUE" Then DBA.AddToET("PM", LineNo, True, "C", tl, "value", Errs, "E")
-                    If Value.Split(WTF.Quote.ToString.ToCharArray).Length - 1 <> 2 Then DBA.AddToET("PKGBM", LineNo, True, "C", Value, Chr(34), Errs, "E") 'Bad Package Bad Format  Value contains bad text
+                    If Value.Split(WTF.Quote).Length - 1 <> 2 Then DBA.AddToET("PKGBM", LineNo, True, "C", Value, Chr(34), Errs, "E") 'Bad Package Bad Format  Value contains bad text
                     Value = WTF.TrimIt(Value, Chr(34))
 
                     DBA.AddComponent(StLib, False, "", True, Value, False, "", False, "", LineNo, tl, True, Errs)
@@ -807,7 +807,7 @@ EOFE:
                 If UCase(XText) <> "INDEX" Then DBA.AddToET("PM", LineNo, True, "N", tl, "Index", Errs, "E")
                 If Not WTF.GetSplitVals(WTF.Aray(2), XText, Nm, "=") Then DBA.AddToET("NETMM", LineNo, True, "N", tl, "=", Errs, "E")
                 If UCase(XText) <> "NAME" Then DBA.AddToET("PM", LineNo, True, "N", tl, "name", Errs, "E")
-                If Nm.Split(WTF.Quote.ToString.ToCharArray).Length - 1 <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", Nm, Chr(34), Errs, "E")
+                If Nm.Split(WTF.Quote).Length - 1 <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", Nm, Chr(34), Errs, "E")
                 Nm = WTF.TrimIt(Nm, Chr(34))
                 Nm = WTF.TrimIt(Nm, ">")
                 If PinCount = 1 Then DBA.AddToET("SNN", VerifyNodeNumber, True, "N", LastLn, "", Errs, "I")
@@ -820,11 +820,11 @@ EOFE:
                 If WTF.RightStr(tl, 2) <> "/>" Then DBA.AddToET("BLFBM", LineNo, True, "N", tl, ">", Errs, "E")
                 If Not WTF.GetSplitVals(WTF.Aray(1), XText, Component, "=") Then DBA.AddToET("CMM", LineNo, True, "N", tl, "=", Errs, "E")  'reference missng quotes
                 If UCase(XText) <> "DEVICE" Then DBA.AddToET("PM", LineNo, True, "N", tl, "Device", Errs, "E")
-                If Component.Split(WTF.Quote.ToString.ToCharArray).Length - 1 <> 2 Then DBA.AddToET("CBM", LineNo, True, "N", Component, Chr(34), Errs, "E") 'Bad Component Bad Format  Name contains bad text
+                If Component.Split(WTF.Quote).Length - 1 <> 2 Then DBA.AddToET("CBM", LineNo, True, "N", Component, Chr(34), Errs, "E") 'Bad Component Bad Format  Name contains bad text
                 Component = WTF.TrimIt(Component, Chr(34))
                 If Not WTF.GetSplitVals(WTF.Aray(2), XText, XText1, "=") Then DBA.AddToET("PINMM", LineNo, True, "N", tl, "=", Errs, "E")  ' pin value missng quotes
                 If UCase(XText) <> "PIN" Then DBA.AddToET("PM", LineNo, True, "N", tl, "pin", Errs, "E")
-                If XText1.Split(WTF.Quote.ToString.ToCharArray).Length - 1 <> 2 Then DBA.AddToET("PINBM", LineNo, True, "N", XText1, Chr(34), Errs, "E") 'Bad Component Bad Format  Name contains bad text
+                If XText1.Split(WTF.Quote).Length - 1 <> 2 Then DBA.AddToET("PINBM", LineNo, True, "N", XText1, Chr(34), Errs, "E") 'Bad Component Bad Format  Name contains bad text
                 XText1 = WTF.TrimIt(XText1, Chr(34))
                 ' The last argument is True only for the first terminal under a node.
                 DBA.AddNet(Nm, Component, XText1, LineNo, VerifyNodeNumber, tl, LastLn, Not EmptyNet, Errs)

@@ -22,7 +22,6 @@ Public Class DKMagicF
         Dim netString As String = ""
         Dim NetErr As String = ""
         Dim ncmw As Integer = 0 'Net Component Counter
-        Dim pn As Integer
         Dim pin As String = ""
         Dim DoNetHeader As Boolean = True
         Dim fat As Boolean = False
@@ -42,10 +41,9 @@ Public Class DKMagicF
         For m = 0 To UBound(Nets) - 1 'lets save!
             ' The loop stops one short of UBound, so Nets(m + 1) at the six-connection check is
             ' always in range.
-            pn = m
             pin = DBA.GetPin(m, Nets)
             'used
-            If Nets(pn).Net <> netnest Then
+            If Nets(m).Net <> netnest Then
                 ' The first net has no earlier line to close.
                 If DoNetHeader Then
                     DoNetHeader = False
@@ -63,11 +61,11 @@ Public Class DKMagicF
                         End If
                     End If
                 End If
-                netnest = Nets(pn).Net
+                netnest = Nets(m).Net
                 wasEmpty = False
                 ' An empty net is either dropped when DDEN is set, or logged and written as a bare
                 ' header that later closes as "name[]".
-                If DBA.IsEmptyNet(Nets(pn).Component, pin, m, Nets) Then
+                If DBA.IsEmptyNet(Nets(m).Component, pin, m, Nets) Then
                     If DBA.DDEN Then
                         ' Clearing the buffer means nothing is written for this net when the next
                         ' one starts.
@@ -83,8 +81,8 @@ Public Class DKMagicF
                 ncmw = 0
             End If
 
-            netString = netString & Nets(pn).Component & "-" & pin & ","
-            DBA.ChkOutVal("C", Nets(pn).Component, ln, True, "N", netString, NetErr)
+            netString = netString & Nets(m).Component & "-" & pin & ","
+            DBA.ChkOutVal("C", Nets(m).Component, ln, True, "N", netString, NetErr)
             DBA.ChkOutVal("PIN", pin, ln, True, "N", netString, NetErr)
 
             ncmw = ncmw + 1

@@ -27,15 +27,13 @@ Public Class FreePCBF
         Dim tline As String = ""
         Dim errs As String = ""
         Dim coor As String = ""
-        Dim lpin As Integer = 0
         Dim onet As String = ""
-        Dim hasC As Boolean = False
+        Dim NetOK As Boolean = False
         Dim pinCount As Integer = 0
         Dim emn As Boolean = False
         Dim obw As New IO.StreamWriter(filn)
         ' Stops one short of UBound, which keeps Nets(i + 1) in range at the eight-pin check.
         For i As Integer = 0 To UBound(Nets) - 1 'iline is set to pin in Net
-            lpin = i
             iline = DBA.GetPin(i, Nets)
             ' A new net flushes the previous line; an empty previous net gets a bare "Pins:" line
             ' after its name.
@@ -48,12 +46,12 @@ Public Class FreePCBF
                     End If
                 End If
                 onet = Nets(i).Net
-                tline = "Name: " & Nets(lpin).Net
+                tline = "Name: " & Nets(i).Net
                 ' With DDEN set an empty net is dropped entirely; otherwise its name line is held
                 ' and written at the next net change.
-                If DBA.IsEmptyNet(Nets(lpin).Component, iline, i, Nets) Then
+                If DBA.IsEmptyNet(Nets(i).Component, iline, i, Nets) Then
                     If DBA.DDEN = True Then tline = "" : GoTo endi 'Do not show empty net!
-                    DBA.AddToET("EN", ln, True, "N", tline, Nets(lpin).Net, errs, "I")
+                    DBA.AddToET("EN", ln, True, "N", tline, Nets(i).Net, errs, "I")
                     emn = True
                     GoTo endi
                 End If
@@ -63,9 +61,9 @@ Public Class FreePCBF
                 pinCount = 0
             End If
             ' Each pin is written as Component.pin, e.g. "Pins: U1.3 R2.1".
-            tline = tline & " " & Nets(lpin).Component & "." & iline
+            tline = tline & " " & Nets(i).Component & "." & iline
             pinCount = pinCount + 1
-            DBA.ChkOutVal("C", Nets(lpin).Component, ln, True, "N", tline, errs)
+            DBA.ChkOutVal("C", Nets(i).Component, ln, True, "N", tline, errs)
             DBA.ChkOutVal("PIN", iline, ln, True, "N", tline, errs)
             ' After eight pins, if the net continues, the line is flushed and a five-space
             ' indented continuation line starts.
@@ -86,8 +84,8 @@ endi:
         End If
         obw.Close() : obw.Dispose()
         NetErrors = NetErrors & errs
-        hasC = WTF.ToBool(errs)
-        DBA.SaveEnd(True, "", "", True, "", "", hasC, NetHdr, NetErrors, WireListFile, filn, True)
+        NetOK = WTF.ToBool(errs)
+        DBA.SaveEnd(True, "", "", True, "", "", NetOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
 
     Public Sub LoadWireList(ByVal filn As String, ByRef Header As String, ByRef HeaderErrors As String, _
@@ -97,7 +95,7 @@ endi:
 
         Dim errs As String = ""
         Dim ln As Integer = 0
-        Dim hasC As Boolean = False
+        Dim NetOK As Boolean = False
         Dim obr As New IO.StreamReader(filn)
         Dim ftype As String = GetFileType(filn, ln)
         ' The file is rejected before any net is read, so a bad format or punctuation error leaves
@@ -114,11 +112,11 @@ endi:
             ' here for obr, which is still at the file start.
             ln = 0
             While obr.Peek <> -1
-                hasC = ReadNets(obr, NetErrors, ln, errs)
+                NetOK = ReadNets(obr, NetErrors, ln, errs)
             End While
         End If
         obr.Close() : obr.Dispose()
-        DBA.LoadEnd(True, "", "", True, "", "", True, "", "", hasC, NetHdr, NetErrors, True, "", "", 0, "()", 0, "", WireListFile, filn, True)
+        DBA.LoadEnd(True, "", "", True, "", "", True, "", "", NetOK, NetHdr, NetErrors, True, "", "", 0, "()", 0, "", WireListFile, filn, True)
     End Sub
 
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
@@ -223,8 +221,7 @@ goEnd:
             If DBA.DDEN = False Then DBA.AddEmptyNet(net1, conNum, tl, errs)
         End If
         NetErrors = NetErrors & errs
-        hasC = WTF.ToBool(errs)
-        Return hasC
+        Return WTF.ToBool(errs)
     End Function
 
 #End Region

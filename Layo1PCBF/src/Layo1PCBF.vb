@@ -36,7 +36,6 @@ Public Class Layo1PCBF
         Dim fh As Integer = 1
         Dim PartErr As String = ""
         Dim PartOK As Boolean = False
-        Dim LoopXfer As Integer
 
         If DBA.DSO Then
             sortedParts = DBA.SortedParts
@@ -52,14 +51,13 @@ Public Class Layo1PCBF
         WTF.WriteLine(sw, fh, rl)
         ' Stops one short of UBound, so the last slot of the array is never written.
         For LoopX = 0 To UBound(sortedParts) - 1
-            LoopXfer = LoopX
             If DBA.DSO Then
-                DBA.XPart = sortedParts(LoopXfer).Part
-                DBA.XPkg = sortedParts(LoopXfer).Package
+                DBA.XPart = sortedParts(LoopX).Part
+                DBA.XPkg = sortedParts(LoopX).Package
             Else
-                DBA.GetXrefFromEDWin(sortedParts(LoopXfer).XRefID, _
-                    sortedParts(LoopXfer).Value, _
-                    sortedParts(LoopXfer).CompType)
+                DBA.GetXrefFromEDWin(sortedParts(LoopX).XRefID, _
+                    sortedParts(LoopX).Value, _
+                    sortedParts(LoopX).CompType)
             End If
             If DBA.XPart = "" Then
                 SubKey = DBA.GetDefault("Layo1PCB", "Part")
@@ -73,10 +71,10 @@ Public Class Layo1PCBF
             End If
             ' Columns are 20 characters each: reference from 1, "PART " from 21, part from 26,
             ' package from 46.
-            rl = WTF.PadRight(sortedParts(LoopXfer).Component, 20)
+            rl = WTF.PadRight(sortedParts(LoopX).Component, 20)
             rl = rl & "PART " & WTF.PadRight(SubKey, 20)
             rl = rl & WTF.PadRight(t2, 20)
-            DBA.ChkOutVal("C", sortedParts(LoopXfer).Component, fh, False, "C", rl, PartErr)
+            DBA.ChkOutVal("C", sortedParts(LoopX).Component, fh, False, "C", rl, PartErr)
             DBA.ChkOutVal("PRT", DBA.XPart, SubKey, fh, False, "C", rl, PartErr)
             DBA.ChkOutVal("PKG", DBA.XPkg, t2, fh, False, "C", rl, PartErr)
             WTF.WriteLine(sw, fh, rl)
@@ -97,7 +95,6 @@ Public Class Layo1PCBF
         Dim lastnet As String
         Dim PinNbr As String
         Dim loopx As Integer
-        Dim loopMain As Integer
         Dim linepl As Integer
         Dim fh As Integer
         Dim NetErr As String
@@ -121,11 +118,10 @@ Public Class Layo1PCBF
 
         Dim sw As New IO.StreamWriter(filn)
         For loopx = 0 To UBound(sortedNets) - 1
-            loopMain = loopx
             PinNbr = DBA.GetPin(loopx, sortedNets)
-            If lastnet <> sortedNets(loopMain).Net Then
-                lastnet = sortedNets(loopMain).Net
-                If DBA.IsEmptyNet(sortedNets(loopMain).Component, PinNbr, loopx, sortedNets) Then
+            If lastnet <> sortedNets(loopx).Net Then
+                lastnet = sortedNets(loopx).Net
+                If DBA.IsEmptyNet(sortedNets(loopx).Component, PinNbr, loopx, sortedNets) Then
                     If Not DBA.DDEN Then
                         ' ETup is True only for the first entry, so the reported line is fh there
                         ' and fh + 1 afterwards.
@@ -156,15 +152,15 @@ Public Class Layo1PCBF
             ' 2, and each continuation line starts again with NET 'name'. loopx + 1 is at most
             ' UBound here, so the lookahead stays inside the array.
             If linepl = 5 Then
-                If sortedNets(loopx + 1).Net = sortedNets(loopMain).Net Then
+                If sortedNets(loopx + 1).Net = sortedNets(loopx).Net Then
                     WTF.WriteLine(sw, fh, ovtl)
                     linepl = 0
                     ovtl = ("NET " & ChrW(39)) & lastnet & (ChrW(39))
                 End If
             End If
-            If Not DBA.IsEmptyNet(sortedNets(loopMain).Component, PinNbr, loopx, sortedNets) Then
-                ovtl &= " " & sortedNets(loopMain).Component & "-" & PinNbr
-                DBA.ChkOutVal("C", sortedNets(loopMain).Component, fh, True, "N", ovtl, NetErr)
+            If Not DBA.IsEmptyNet(sortedNets(loopx).Component, PinNbr, loopx, sortedNets) Then
+                ovtl &= " " & sortedNets(loopx).Component & "-" & PinNbr
+                DBA.ChkOutVal("C", sortedNets(loopx).Component, fh, True, "N", ovtl, NetErr)
                 DBA.ChkOutVal("PIN", PinNbr, fh, True, "N", ovtl, NetErr)
             End If
 iterateloop:

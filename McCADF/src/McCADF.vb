@@ -55,7 +55,6 @@ Public Class McCADF
         Dim NType As String
         Dim NetError As String
         Dim towriteNET As String = ""
-        Dim NetIDX As Integer
         IOStream = New System.IO.StreamWriter(filn)
         NType = ""
         NetOK = False
@@ -68,16 +67,15 @@ Public Class McCADF
         End If
         ' The last element of each array is not visited; the bound stops one short of UBound.
         For i As Integer = 0 To UBound(Net2, 1) - 1
-            NetIDX = i
             'create the Net Pin
             NType = DBA.GetPin(i, Net2)
             ' Rows must be grouped by net, because the net name is written only on its first row
             ' and later rows start with a tab.
-            If StoredNet <> Net2(NetIDX).Net Then
-                StoredNet = Net2(NetIDX).Net
+            If StoredNet <> Net2(i).Net Then
+                StoredNet = Net2(i).Net
                 'Test for an N type net created by adding a netname
                 'Determines if more than just the Netname has been entered
-                If DBA.IsEmptyNet(Net2(NetIDX).Component, NType, i, Net2) Then
+                If DBA.IsEmptyNet(Net2(i).Component, NType, i, Net2) Then
                     ' StoredNet is already updated here, so skipping the entry still treats any
                     ' further rows of this net as continuation rows.
                     If DBA.DDEN Then
@@ -101,14 +99,14 @@ Public Class McCADF
                 ' written as #1. Parts2 comes from the same DSO choice as in SavePartsList, which
                 ' keeps the numbers aligned.
                 line = line & "#" & Format(
-                DBA.ComponentIndex(Net2(NetIDX).Component, Parts2) + 1,
+                DBA.ComponentIndex(Net2(i).Component, Parts2) + 1,
                 "") & vbTab & NType
             Else
-                line = line & Net2(NetIDX).Component & vbTab & NType
+                line = line & Net2(i).Component & vbTab & NType
             End If
             'write the line
-            If Not DBA.IsEmptyNet(Net2(NetIDX).Component, NType, i, Net2) Then
-                DBA.ChkOutVal("C", Net2(NetIDX).Component, ln, True, "N", line, NetError)
+            If Not DBA.IsEmptyNet(Net2(i).Component, NType, i, Net2) Then
+                DBA.ChkOutVal("C", Net2(i).Component, ln, True, "N", line, NetError)
                 DBA.ChkOutVal("PIN", NType, ln, True, "N", line, NetError)
             End If
             WTF.WriteLine(IOStream, ln, line)

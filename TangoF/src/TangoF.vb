@@ -46,7 +46,7 @@ Public Class TangoF
         Dim l, n, p As String, en As Boolean
         Dim e As String = "", nn As String = ""
         Dim s As String = "", z As String = ""
-        Dim ii, j As Integer
+        Dim j As Integer
         Dim en2 As Boolean = False
         Dim m As Boolean = True
         Dim q As String = ""
@@ -57,10 +57,9 @@ Public Class TangoF
             Case "Hyphen" : q = "-"
         End Select
         For i As Integer = 0 To UBound(ARAN) - 1
-            ii = i
             nn = DBA.GetPin(i, ARAN)
-            If Not (ARAN(ii).Net = e) Then 'New Net
-                If DBA.IsEmptyNet(ARAN(ii).Component, nn, i, ARAN) Then
+            If Not (ARAN(i).Net = e) Then 'New Net
+                If DBA.IsEmptyNet(ARAN(i).Component, nn, i, ARAN) Then
                     ' With DDEN the entry is dropped and e is left unchanged. The previous net
                     ' then stays open until the next written net closes it.
                     If DBA.DDEN Then Continue For
@@ -71,7 +70,7 @@ Public Class TangoF
                     p = ")"
                     WTF.WriteLine(obw, LineNo, p)
                 End If
-                e = ARAN(ii).Net
+                e = ARAN(i).Net
                 p = "("
                 WTF.WriteLine(obw, LineNo, p)
                 p = e
@@ -83,11 +82,11 @@ Public Class TangoF
                 End If
                 WTF.WriteLine(obw, LineNo, p)
             End If
-            p = ARAN(ii).Component & q & nn
+            p = ARAN(i).Component & q & nn
             ' For an empty net the name is written and EN is logged, but no pin line. en2 is
             ' cleared after every entry.
             If Not en2 Then '04.05
-                DBA.CheckCP(ARAN(ii).Component, nn, i, LineNo, p, z, ARAN)
+                DBA.CheckCP(ARAN(i).Component, nn, i, LineNo, p, z, ARAN)
                 WTF.WriteLine(obw, LineNo, p)
             End If
             en2 = False
@@ -99,18 +98,16 @@ Public Class TangoF
         Dim l, n, p, pt As String
         Dim e As String = "", nn As String = ""
         Dim s As String = "", z As String = ""
-        Dim ii As Integer
 
 
         For i As Integer = 0 To UBound(ARAP) - 1
-            ii = i
             If DBA.DSO Then
-                DBA.XPart = ARAP(ii).Part
-                DBA.XPkg = ARAP(ii).Package
+                DBA.XPart = ARAP(i).Part
+                DBA.XPkg = ARAP(i).Package
             Else
                 ' XPart and XPkg are read right after this, so both branches must leave them set
                 ' for this part. An empty value falls back to the Tango default.
-                DBA.GetXrefFromEDWin(ARAP(ii).XRefID, ARAP(ii).Value, ARAP(ii).CompType)
+                DBA.GetXrefFromEDWin(ARAP(i).XRefID, ARAP(i).Value, ARAP(i).CompType)
             End If
             If DBA.XPart = "" Then
                 pt = DBA.GetDefault("Tango", "Part")
@@ -129,8 +126,8 @@ Public Class TangoF
             WTF.WriteLine(obw, LineNo, nn)
 
 
-            nn = ARAP(ii).Component
-            DBA.ChkOutVal("C", ARAP(ii).Component, LineNo, True, "C", nn, s)
+            nn = ARAP(i).Component
+            DBA.ChkOutVal("C", ARAP(i).Component, LineNo, True, "C", nn, s)
             WTF.WriteLine(obw, LineNo, nn)
 
             nn = p

@@ -45,7 +45,7 @@ Public Class UnknownF
         Dim NetOK As Boolean
         Dim fils As IO.StreamWriter
         Dim RcdStart, temp1 As String
-        Dim i, j, k As Integer
+        Dim i, k As Integer
         Dim ArayVals() As String
 
         If DBA.DSO Then
@@ -69,10 +69,9 @@ Public Class UnknownF
         RcdStart = "Net  Part  Pad  Pin  Sheet"
         WTF.WriteLine(fils, ln, RcdStart)
         For i = 0 To UBound(Nets) - 1
-            j = i
 
             'Reset the number of the net
-            If LstNet <> Nets(j).Net Then
+            If LstNet <> Nets(i).Net Then
                 numno += 1
                 ' Numbers restart at 1 and rise each time the net changes, e.g. nets A, A, B give
                 ' N$1, a blank prefix, and N$2.
@@ -89,13 +88,13 @@ Public Class UnknownF
             ' even when its record is skipped.
             LstNet = Nets(i).Net
 
-            If DBA.IsEmptyNet(Nets(j).Component, pin, i, Nets) Then Continue For
+            If DBA.IsEmptyNet(Nets(i).Component, pin, i, Nets) Then Continue For
 
             'INTRODUCE THE NEW RECORD
-            RcdStart = RcdStart & Nets(j).Component & " " & ps & " " & pin & " 1"
+            RcdStart = RcdStart & Nets(i).Component & " " & ps & " " & pin & " 1"
 
             'Validate Component (must exist)
-            DBA.ChkOutVal("C", Nets(j).Component, ln, True, "N", RcdStart, Errors)
+            DBA.ChkOutVal("C", Nets(i).Component, ln, True, "N", RcdStart, Errors)
             'Validate Pin (Must exist)
             DBA.ChkOutVal("PIN", pin, ln, True, "N", RcdStart, Errors)
             'Validate PinName (Must exist)
