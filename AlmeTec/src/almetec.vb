@@ -310,12 +310,12 @@ NextNet:
             Else
                 DBA.GetXrefFromEDWin(ARAP(i).XRefID, ARAP(i).Value, ARAP(i).CompType)
             End If
-            ' When part, package and value are all blank, the "Pritator" defaults are written
+            ' When part, package and value are all blank, the "Douglas" defaults are written
             ' instead. The checks further down log that substitution.
             If DBA.XPart = "" And DBA.XPkg = "" And ARAP(i).Value = "" Then
-                PartName = DBA.GetDefault("Pritator", "Part")
-                PkgName = DBA.GetDefault("Pritator", "Pkg")
-                Value = DBA.GetDefault("Pritator", "Val")
+                PartName = DBA.GetDefault("Douglas", "Part")
+                PkgName = DBA.GetDefault("Douglas", "Pkg")
+                Value = DBA.GetDefault("Douglas", "Val")
             Else
                 PartName = DBA.XPart
                 PkgName = DBA.XPkg
