@@ -17,8 +17,8 @@ End Function
 Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
     Dim LineNo As Integer
     Dim Line As String = ""
-    Dim PtErr As Boolean = False
-    Dim NtErr As Boolean = False
+    Dim PartOK As Boolean = False
+    Dim NetOK As Boolean = False
     Dim obw As StreamWriter
 
     LineNo = 1
@@ -33,15 +33,15 @@ Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef Par
     WTF.WriteLine(obw, LineNo, Line)
     ' DSO selects the sorted arrays for output order.
     If DBA.DSO = True Then
-        PtErr = WriteComponents(obw, LineNo, PartErrors, DBA.SortedParts)
-        NtErr = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
+        PartOK = WriteComponents(obw, LineNo, PartErrors, DBA.SortedParts)
+        NetOK = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
     Else
-        PtErr = WriteComponents(obw, LineNo, PartErrors, DBA.Parts)
-        NtErr = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
+        PartOK = WriteComponents(obw, LineNo, PartErrors, DBA.Parts)
+        NetOK = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
     End If
     obw.Close()
     obw.Dispose()
-    DBA.SaveEnd(PtErr, PartHdr, PartErrors, True, "", "", NtErr, NetHdr, NetErrors, WireListFile, filn, True)
+    DBA.SaveEnd(PartOK, PartHdr, PartErrors, True, "", "", NetOK, NetHdr, NetErrors, WireListFile, filn, True)
 End Sub
 Private Function WriteNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ARAN() As DBArrays.DBArrays.Net) As Boolean
     Dim Line As String = ""
@@ -295,7 +295,7 @@ Public Sub LoadWireList(ByVal filn As String, ByRef Header As String, ByRef Head
     If File.Exists(filn) = False Then
         Exit Sub
     End If
-    Dim Enabled As Boolean = False
+    Dim PartsOK As Boolean = False
     Dim tl As String = ""
     Dim ln As Integer = 0
     Dim pc As Integer = 0
@@ -304,7 +304,7 @@ Public Sub LoadWireList(ByVal filn As String, ByRef Header As String, ByRef Head
     Dim ftyp As String
     Dim fdhead As Boolean = False
     Dim hnet As Boolean = False
-    Dim EndErrs As Boolean = False
+    Dim NetsOK As Boolean = False
     Dim ibr As StreamReader
     ibr = New StreamReader(filn)
     ftyp = GetFileType(filn, lno)
@@ -346,11 +346,11 @@ Public Sub LoadWireList(ByVal filn As String, ByRef Header As String, ByRef Head
                     ' ReadComponents stops at the first net line and leaves it in tl, so tl is
                     ' split again here to hand that line straight to ReadNets.
                     If UCase(WTF.Aray(2 - 1)) = "COMP" Then
-                        Enabled = ReadComponents(ibr, PartErrors, lno, tl, pc)
+                        PartsOK = ReadComponents(ibr, PartErrors, lno, tl, pc)
                     End If
                     WTF.SplitString(tl, " ")
                     If UCase(WTF.Aray(2 - 1)) = "NET" Then
-                        EndErrs = ReadNets(ibr, NetErrors, lno, tl, pc)
+                        NetsOK = ReadNets(ibr, NetErrors, lno, tl, pc)
                     End If
 
                 End If
@@ -360,7 +360,7 @@ Skipp:
     End If
     ibr.Close()
     ibr.Dispose()
-    DBA.LoadEnd(fdhead, Header, HeaderErrors, Enabled, PartHdr, PartErrors, True, "", "", EndErrs, NetHdr, NetErrors, True, "", "", pc, "()", 0, "", WireListFile, filn, True)
+    DBA.LoadEnd(fdhead, Header, HeaderErrors, PartsOK, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, True, "", "", pc, "()", 0, "", WireListFile, filn, True)
 End Sub
 Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
     Dim sReader As StreamReader

@@ -37,16 +37,16 @@ Public Class RedacF
         If DBA.SubOutFileFormat = "HEA" Then SaveHEA(filn, LineNo, PartHdr, PartErrors, NetHdr, NetErrors, WireListFile, tl) Else SaveRecal(filn, LineNo, PartHdr, PartErrors, NetHdr, NetErrors, WireListFile, PartListFile, tl, OutputPartListPath)
     End Sub
     Private Sub SaveRecal(ByVal filn As String, ByRef LineNo As Integer, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef PartListFile As String, ByRef tl As String, ByRef OutputPartListPath As String)
-        Dim sw As StreamWriter, swp As StreamWriter, DataWritten As Boolean = False, NetErrorsWritten As Boolean = False, periodLoc As Integer = 0
+        Dim sw As StreamWriter, swp As StreamWriter, DataWritten As Boolean = False, NetsOK As Boolean = False, periodLoc As Integer = 0
         sw = New System.IO.StreamWriter(filn)
         WriteRecalHeader(sw, LineNo)
         ' DSO selects the sorted arrays. The same choice is made for the parts below, so both
         ' files follow one ordering.
-        If DBA.DSO Then NetErrorsWritten = WriteRecalNets(sw, LineNo, NetErrors, DBA.SortedNets) Else NetErrorsWritten = WriteRecalNets(sw, LineNo, NetErrors, DBA.Nets)
+        If DBA.DSO Then NetsOK = WriteRecalNets(sw, LineNo, NetErrors, DBA.SortedNets) Else NetsOK = WriteRecalNets(sw, LineNo, NetErrors, DBA.Nets)
         sw.Close() : sw.Dispose()
         ' The net result is reported before the part file is opened. A failure writing the .prt
         ' file leaves this wirelist result already recorded.
-        DBA.SaveEnd(True, "", "", True, "", "", NetErrorsWritten, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(True, "", "", True, "", "", NetsOK, NetHdr, NetErrors, WireListFile, filn, True)
 
         LineNo = 1
         ' InStrRev gives the 1-based position of the last dot, so the first periodLoc characters
@@ -63,22 +63,22 @@ Public Class RedacF
     End Sub
 
     Private Sub SaveHEA(ByVal filn As String, ByRef LineNo As Integer, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef tl As String)
-        Dim sw As StreamWriter, DataWritten As Boolean = False, NetErrorsWritten As Boolean = False
+        Dim sw As StreamWriter, DataWritten As Boolean = False, NetsOK As Boolean = False
         sw = New System.IO.StreamWriter(filn)
         ' Components are written before nets. ReadComponents stops at the first .ADD_TER, so this
         ' order is what lets the file load back.
         WriteHeader(sw, LineNo)
         If DBA.DSO Then
             DataWritten = WriteComponents(sw, LineNo, PartErrors, DBA.SortedParts)
-            NetErrorsWritten = WriteNets(sw, LineNo, NetErrors, DBA.SortedNets)
+            NetsOK = WriteNets(sw, LineNo, NetErrors, DBA.SortedNets)
         Else
             DataWritten = WriteComponents(sw, LineNo, PartErrors, DBA.Parts)
-            NetErrorsWritten = WriteNets(sw, LineNo, NetErrors, DBA.Nets)
+            NetsOK = WriteNets(sw, LineNo, NetErrors, DBA.Nets)
         End If
         tl = "" : WTF.WriteLine(sw, LineNo, tl)
         tl = ".END" : WTF.WriteLine(sw, LineNo, tl)
         sw.Close() : sw.Dispose()
-        DBA.SaveEnd(DataWritten, PartHdr, PartErrors, True, "", "", NetErrorsWritten, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(DataWritten, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
 
     Private Sub WriteRecalHeader(ByVal obw As IO.StreamWriter, ByRef LineNo As Integer)

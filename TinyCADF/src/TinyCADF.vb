@@ -27,7 +27,7 @@ Public Class TinyCADF
                           ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         ' ln is passed by reference through every writer, so each error entry carries the output
         ' line it belongs to.
-        Dim tl As String = "", ln As Integer = 1 : Dim PartError As Boolean = False : Dim NetError As Boolean = False
+        Dim tl As String = "", ln As Integer = 1 : Dim PartOK As Boolean = False : Dim NetOK As Boolean = False
 
 
         Dim obw As New System.IO.StreamWriter(filn)
@@ -50,11 +50,11 @@ Public Class TinyCADF
         ' With DSO set, the sorted tables are written, and parts take their part and package from
         ' the record itself.
         If DBA.DSO Then
-            PartError = WriteComponents(obw, ln, PartErrors, DBA.SortedParts)
-            NetError = WriteNets(obw, ln, NetErrors, DBA.SortedNets)
+            PartOK = WriteComponents(obw, ln, PartErrors, DBA.SortedParts)
+            NetOK = WriteNets(obw, ln, NetErrors, DBA.SortedNets)
         Else
-            PartError = WriteComponents(obw, ln, PartErrors, DBA.Parts)
-            NetError = WriteNets(obw, ln, NetErrors, DBA.Nets)
+            PartOK = WriteComponents(obw, ln, PartErrors, DBA.Parts)
+            NetOK = WriteNets(obw, ln, NetErrors, DBA.Nets)
         End If
         If DBA.SubOutFileFormat = "xml" Then
             tl = "</netlist>"
@@ -64,7 +64,7 @@ Public Class TinyCADF
         obw.Close()
         obw.Dispose()
 
-        DBA.SaveEnd(PartError, PartHdr, PartErrors, True, "", "", NetError, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(PartOK, PartHdr, PartErrors, True, "", "", NetOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     ''' <summary>
     ''' ARAN must be grouped by net, because a new net starts whenever Net differs from the previous
@@ -445,7 +445,7 @@ SkipNet:
                         Net = WTF.Aray(1)
                         ' The name must hold exactly two apostrophes. 'GND' splits into three
                         ' pieces, giving 2.
-                        it = Net.Split(CChar(WTF.Apostrophe)).Length - 1
+                        it = Net.Split(WTF.Apostrophe).Length - 1
                         If it <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", Net, "'", Errs, "E")      'Error # 9
                         If count = 1 Then
                             DBA.AddToET("SNN", el, True, "N", en, "", Errs, "I")
@@ -463,7 +463,7 @@ SkipNet:
                     If UCase(WTF.Aray(0)) = "<NET" Then
                         If Not WTF.GetSplitVals(WTF.Aray(1), pv, Net, "=") Then DBA.AddToET("NETMM", LineNo, True, "N", tl, "=", Errs, "E")
                         If UCase(pv) = "NAME" Then
-                            it = Net.Split(CChar(WTF.Quote)).Length - 1
+                            it = Net.Split(WTF.Quote).Length - 1
                             If it <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", Net, """", Errs, "E")        'Error # 9
                             If count = 1 Then
                                 DBA.AddToET("SNN", el, True, "N", en, "", Errs, "I")
@@ -476,7 +476,7 @@ SkipNet:
                             count = 0
                         Else
                             Net = WTF.TrimIt(Net, ">")
-                            it = Net.Split(CChar(WTF.Quote)).Length - 1
+                            it = Net.Split(WTF.Quote).Length - 1
                             If it <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", Net, """", Errs, "E")        'Error # 9
                             Net = WTF.TrimIt(Net, """")
                             If IsNumeric(Net) Then it = CInt(Net)
@@ -498,15 +498,15 @@ SkipNet:
                         If UBound(WTF.Aray) < 4 Then WTF.RedimIt(WTF.Aray, 4)   'Error # 15
                         NoEndNet = False
                         WTF.GetSplitVals(WTF.Aray(1), pv, Ref, "=")
-                        it = Ref.Split(CChar(WTF.Quote)).Length - 1         'Error # 5
+                        it = Ref.Split(WTF.Quote).Length - 1         'Error # 5
                         If it <> 2 Then DBA.AddToET("CBM", LineNo, True, "N", Ref, """", Errs, "E")     'Error # 4
                         Ref = WTF.TrimIt(Ref, """")
                         WTF.GetSplitVals(WTF.Aray(3), pv, FirstPin, "=")         'Error # 6
-                        it = FirstPin.Split(CChar(WTF.Quote)).Length - 1                'Error # 5
+                        it = FirstPin.Split(WTF.Quote).Length - 1                'Error # 5
                         If it <> 2 Then DBA.AddToET("PRTBM", LineNo, True, "N", FirstPin, """", Errs, "E")     'Error # 4
                         FirstPin = WTF.TrimIt(FirstPin, """")
                         WTF.GetSplitVals(WTF.Aray(4), pv, vl, "=")
-                        it = vl.Split(CChar(WTF.Quote)).Length - 1                          'Error # 5
+                        it = vl.Split(WTF.Quote).Length - 1                          'Error # 5
                         If it <> 2 Then DBA.AddToET("TYPEBM", LineNo, True, "N", vl, """", Errs, "E")             'Error # 4
                         vl = WTF.TrimIt(vl, """")
                         vl = WTF.TrimIt(vl, "/")
@@ -536,11 +536,11 @@ SkipNet:
                         sp = WTF.SplitString(WTF.Aray(1), " ")
                         NetFound = True
                         For n As Integer = 0 To sp - 1
-                            it = WTF.Aray(n).Split(CChar(WTF.Comma)).Length - 1
+                            it = WTF.Aray(n).Split(WTF.Comma).Length - 1
                             If it <> 1 Then DBA.AddToET("NODEMM", LineNo, True, "N", WTF.Aray(n), "),(", Errs, "E")
-                            it = WTF.Aray(n).Split(CChar(WTF.OpenParenthesis)).Length - 1
+                            it = WTF.Aray(n).Split(WTF.OpenParenthesis).Length - 1
                             If it = 0 Then DBA.AddToET("NODEBM", LineNo, True, "N", WTF.Aray(n), "(", Errs, "E")
-                            it = WTF.Aray(n).Split(CChar(WTF.CloseParenthesis)).Length - 1
+                            it = WTF.Aray(n).Split(WTF.CloseParenthesis).Length - 1
                             If it = 0 Then DBA.AddToET("NODEBM", LineNo, True, "N", WTF.Aray(n), ")", Errs, "E")
                             WTF.Aray(n) = WTF.TrimIt(WTF.Aray(n), "(")
                             WTF.Aray(n) = WTF.TrimIt(WTF.Aray(n), ")")
@@ -587,7 +587,7 @@ NetsDone:
                         DBA.AddToET("PCE", LineNo, True, "C", tl, "", tn, "E")       'Error 8
                     End If
                     If Not WTF.GetSplitVals(WTF.Aray(1), fl, Ref, "=") Then DBA.AddToET("CMM", LineNo, True, "C", tl, "=", tn, "E")
-                    q = Ref.Split(CChar(WTF.Quote)).Length - 1
+                    q = Ref.Split(WTF.Quote).Length - 1
                     If q <> 2 Then DBA.AddToET("CBM", LineNo, True, "C", Ref, """", tn, "E")      'Error # 9
                     Ref = WTF.TrimIt(Ref, """")
                     ' These two splits drop "<part" and the ref field. For <part ref="R1"
@@ -596,7 +596,7 @@ NetsDone:
                     WTF.GetSplitVals(Trim(tl), fl, fv, " ")
                     WTF.GetSplitVals(fv, fl, tl, " ")
                     If Not WTF.GetSplitVals(tl, fl, Part, "=") Then DBA.AddToET("CMM", LineNo, True, "C", Part, "=", tn, "E")
-                    q = Part.Split(CChar(WTF.Quote)).Length - 1
+                    q = Part.Split(WTF.Quote).Length - 1
                     If q <> 2 Then DBA.AddToET("PRTBM", LineNo, True, "C", Part, """", tn, "E")      'Error # 9
                     Part = WTF.TrimIt(Part, """")
                     Part = WTF.TrimIt(Part, ">")
@@ -611,7 +611,7 @@ NetsDone:
                         End If
                         Ref = WTF.Aray(1)
                         If Not WTF.GetSplitVals(tl, fl, Part, "=") Then DBA.AddToET("BLFMM", LineNo, True, "C", tl, "=", tn, "E")
-                        q = Ref.Split(CChar(WTF.Apostrophe)).Length - 1
+                        q = Ref.Split(WTF.Apostrophe).Length - 1
                         If q <> 2 Then DBA.AddToET("CMM", LineNo, True, "C", Ref, "'", tn, "E")      'Error # 9
                         Ref = WTF.TrimIt(Ref, "'")
                         DBA.AddComponent(Ref, True, Part, False, "", False, "", False, "", LineNo, tl, True, tn)

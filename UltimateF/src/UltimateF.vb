@@ -222,7 +222,7 @@ Public Class UltimateF
 
 #Region "Load Compoments List"
     Public Sub LoadPartList(ByVal filn As String, ByRef ProjectName As String, ByRef Hdr As String, ByRef HdrErrors As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef PartListFile As String)
-        Dim LoadError As Boolean
+        Dim PartsOK As Boolean
         Dim orec As String
         Dim LineNo As Integer
         Dim FromWL As String = ""
@@ -243,7 +243,7 @@ Public Class UltimateF
             Exit Sub
         End If
         Dim S As StreamReader
-        LoadError = True
+        PartsOK = True
         orec = ""
         LineNo = 0
         compID = ""
@@ -311,13 +311,13 @@ lv2next:
         Loop
         S.Close()
         S.Dispose()
-        ' LoadError is passed on as a success flag. It stays True unless PartErrors holds any
+        ' PartsOK is passed on as a success flag. It stays True unless PartErrors holds any
         ' text, including text passed in by the caller.
         If PartErrors <> "" Then
-            LoadError = False
+            PartsOK = False
             PartListFile = System.IO.Path.GetFileName(filn)
         End If
-        DBA.LoadEnd(True, "", "", LoadError, PartHdr, PartErrors, True, "", "", True, "", "", True, "", "", 0, "", 0, "", PartListFile, filn, False)
+        DBA.LoadEnd(True, "", "", PartsOK, PartHdr, PartErrors, True, "", "", True, "", "", True, "", "", 0, "", 0, "", PartListFile, filn, False)
     End Sub
 #End Region
 

@@ -64,11 +64,11 @@ Public Class VisulaF
     Private Function WriteNets(ByVal obw As StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, _
                                ByRef ARAN() As DBArrays.DBArrays.Net) As Boolean
 
-        Dim tls, last_Renamed, line2, lpin, ErrorMessages As String
+        Dim tls, LastNet, line2, lpin, ErrorMessages As String
         Dim i, jagged As Integer
         Dim emptyNet As Boolean
         ErrorMessages = ""
-        last_Renamed = ""
+        LastNet = ""
         tls = ""
         lpin = ""
         jagged = 0
@@ -79,20 +79,20 @@ Public Class VisulaF
             ' rows of one net must be adjacent. A net split across the array would be written
             ' as two nets. The first pin goes on .ADD_TER, the second on .TER, and the rest on
             ' indented continuation lines.
-            If ARAN(i).Net <> last_Renamed Then
-                last_Renamed = ARAN(i).Net
+            If ARAN(i).Net <> LastNet Then
+                LastNet = ARAN(i).Net
                 If DBA.IsEmptyNet(ARAN(i).Component, lpin, i, ARAN) Then
                     If DBA.DDEN Then
                         GoTo l10
                     End If
                     ' The entry is numbered LineNo + 1 because a blank separator line is
                     ' written before this net's .ADD_TER line.
-                    DBA.AddToET("EN", LineNo + 1, True, "N", "", last_Renamed, ErrorMessages, "I")
+                    DBA.AddToET("EN", LineNo + 1, True, "N", "", LastNet, ErrorMessages, "I")
                     emptyNet = True
                 End If
                 tls = ""
                 WTF.WriteLine(obw, LineNo, tls)
-                line2 = ".ADD_TER " & Chr(34) & ARAN(i).Component & Chr(34) & " " & Chr(34) & lpin & Chr(34) & " " & Chr(34) & last_Renamed & Chr(34)
+                line2 = ".ADD_TER " & Chr(34) & ARAN(i).Component & Chr(34) & " " & Chr(34) & lpin & Chr(34) & " " & Chr(34) & LastNet & Chr(34)
                 DBA.CheckCP(ARAN(i).Component, lpin, i, LineNo, line2, ErrorMessages, ARAN)
                 WTF.WriteLine(obw, LineNo, line2)
                 jagged = 0
