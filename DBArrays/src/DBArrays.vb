@@ -314,9 +314,8 @@ DoneUpdateComponent:
             ' This match is case-sensitive, unlike ComponentIndex. Only the first part that
             ' matches by name is tried.
             If Parts(k).Component = comp Then
-                Dim i As Integer = k
-                If GetXrefFromEDWin(Parts(i).XRefID, _
-                                        Parts(i).Value, Parts(i).CompType) = True Then
+                If GetXrefFromEDWin(Parts(k).XRefID, _
+                                        Parts(k).Value, Parts(k).CompType) = True Then
                     ' GetXrefFromEDWin also sets XPkg and XLib, so they change as a side effect of
                     ' this call.
                     GetXrefPartFromComponent = XPart

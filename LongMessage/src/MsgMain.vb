@@ -189,7 +189,7 @@ L1:
 
         Dim s As Integer = MsgTxt.GetFirstCharIndexOfCurrentLine()
         Dim l As Integer = MsgTxt.GetLineFromCharIndex(s)
-        Dim sl As String = MsgTxt.Lines(l).ToString
+        Dim sl As String = MsgTxt.Lines(l)
         Dim p As Integer = InStr(sl, "- Line ")
         If p = 0 Then p = InStr(sl, "* Line ")
         If p = 0 Then p = InStr(sl, "! Line ")

@@ -18,14 +18,12 @@ namespace PADS_PCBF
 		public bool SetDB(DBArrays.DBArrays DBX)
 		{
 			DBA = DBX;
-			bool ret = false;
-            return ret;
+			return false;
 		}
 		public bool SetWTF(WTFunctions.Functions WTFX)
 		{
 			WTF = WTFX;
-			bool ret = false;
-            return ret;
+			return false;
 		}
         public void SaveWireList(string filn, ref string PartHdr, ref string PartErrors, ref string NetHdr, ref string NetErrors, ref string PartListFile, ref string WireListFile, ref string ProjectName)
 		{
@@ -456,9 +454,7 @@ namespace PADS_PCBF
 
 
 			// 
-			DBArrays.DBArrays DBX;
-			DBX = DBA;
-			DBX.LoadEnd(Xpads, ref Header, ref HeaderErrors, PartsList, ref PartHdr, ref PartErrors, true, ref T2, ref T3,
+			DBA.LoadEnd(Xpads, ref Header, ref HeaderErrors, PartsList, ref PartHdr, ref PartErrors, true, ref T2, ref T3,
 			             true, ref T4, ref T5, Xeof, ref EndHdr, ref EndErrors, 0, "", 0, "", ref PartListFile, ref filn, false);
 		}
 		public void LoadWireList(string filn, ref string Header, ref string HeaderErrors, ref string PartHdr, ref string PartErrors, ref string NetHdr, ref string NetErrors, ref string EndHdr, ref string EndErrors, ref string WireListFile, ref string ProjectName)
@@ -595,9 +591,7 @@ namespace PADS_PCBF
 			obr.Close();
 			obr.Dispose();
 			T2 = "";
-			DBArrays.DBArrays DBX;
-			DBX = DBA;
-			DBX.LoadEnd(Extend, ref Header, ref HeaderErrors, PartsList, ref PartHdr, ref PartErrors, true, ref T2, ref T3, 
+			DBA.LoadEnd(Extend, ref Header, ref HeaderErrors, PartsList, ref PartHdr, ref PartErrors, true, ref T2, ref T3, 
 						NetsList, ref NetHdr, ref NetErrors, Xeof, ref EndHdr, ref EndErrors, ERRPTR, "", 0, "",
 						ref WireListFile, ref filn, true);
 		}

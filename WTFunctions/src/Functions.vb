@@ -168,7 +168,7 @@ Public Class Functions
         Return Value
     End Function
     Public Function AppPath(ByVal SubDir As String) As String
-        Dim p As String = AppDomain.CurrentDomain.BaseDirectory.ToString & SubDir
+        Dim p As String = AppDomain.CurrentDomain.BaseDirectory & SubDir
 
         ' The folder is created if missing, so callers can write into the returned path at once.
         If Not System.IO.Directory.Exists(p) Then
@@ -237,8 +237,7 @@ Public Class Functions
         If Not System.IO.File.Exists(filn) Then Return ""
         Dim Path As String = System.IO.Path.GetDirectoryName(filn) & "\"
         Dim Basename As String = System.IO.Path.GetFileNameWithoutExtension(filn)
-        Dim newfile As String = Path & Basename & "." & Ext
-        Return newfile
+        Return Path & Basename & "." & Ext
     End Function
     Public Function ReplaceIt(ByVal ts As String, ByVal Delim As String, ByVal NewDelim As String) As String
         Dim s As String = ts
@@ -390,8 +389,7 @@ Public Class Functions
     End Function
     'Creates a Global Unique Identifier
     Public Function GUID() As String
-        Dim g As String = System.Guid.NewGuid().ToString
-        Return g
+        Return System.Guid.NewGuid().ToString
     End Function
     Public Function IsEncoded(ByVal filn As String) As Boolean
         Dim Encoded As Boolean = False

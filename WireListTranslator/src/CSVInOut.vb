@@ -133,7 +133,7 @@ Public Class CSVInOut
         tl = SRd.ReadLine
         ' The field count is the number of commas plus one. "Net,Comp,Pin" has 2 commas and gives
         ' 3 columns.
-        Dim N As Integer = tl.Split(CChar(WTF.Comma)).Length - 1
+        Dim N As Integer = tl.Split(WTF.Comma).Length - 1
         Dim tn As Integer
         Dim Na As Integer
         If Net = True Then
@@ -212,7 +212,7 @@ Public Class CSVInOut
             Else
                 ' Three fully quoted fields give six quote marks. Any other count is logged as
                 ' BLFBM, but the line is still parsed.
-                If tl.Split(CChar(WTF.Quote)).Length - 1 <> 6 Then DBA.AddToET("BLFBM", LineNo, True, "N", tl, """", ETLin, "E")
+                If tl.Split(WTF.Quote).Length - 1 <> 6 Then DBA.AddToET("BLFBM", LineNo, True, "N", tl, """", ETLin, "E")
                 tl = tl.Replace("""", "")
 
                 NumWrote = WTF.SplitString(tl, ",", False, True, WTF.Aray)
