@@ -24,14 +24,14 @@ Public Class OsmondF
         Dim mVar As String
         Dim CurCom As String = ""
         Dim LineNo As Integer = 1
-        Dim PrevComp As String = "#()#"
+        Dim PrevNet As String = "#()#"
         Dim I As Integer
         Dim PrevPin As String = ""
         Dim CurPin As String = ""
         Dim compCount As Integer = 0
         Dim PartListErr As String = ""
         Dim NetListErr As String = ""
-        Dim PinsOK As Boolean
+        Dim IsEmpty As Boolean
         Dim CompsOK As Boolean = False
         Dim NodesOK As Boolean = False
         Dim obw As StreamWriter
@@ -46,14 +46,14 @@ Public Class OsmondF
         CurPin = ""
         mVar = ""
         compCount = 0
-        ' PrevComp holds the name of the net being written, not a component. Starting it at ""
-        ' makes the first entry open a new Signal block.
-        PrevComp = ""
+        ' PrevNet holds the name of the net being written. Starting it at "" makes the first
+        ' entry open a new Signal block.
+        PrevNet = ""
         CompsOK = False
         NodesOK = False
         PartListErr = ""
         NetListErr = ""
-        PinsOK = False ' to begin with there was no net
+        IsEmpty = False ' to begin with there was no net
 
         obw = New StreamWriter(filn)
         ' The tables keep a spare empty slot at the end (see ReadPart), so UBound > 0 means at
@@ -72,24 +72,24 @@ Public Class OsmondF
             For I = 0 To UBound(NetList) - 1
 
                 CurPin = DBA.GetPin(I, NetList)
-                If NetList(I).Net <> PrevComp Then
+                If NetList(I).Net <> PrevNet Then
                     ' An empty net is either skipped (DDEN set) or written as a Signal line
                     ' followed by "  {}", which ReadNet reads back as an empty net.
                     If DBA.IsEmptyNet(NetList(I).Component, CurPin, I, NetList) Then
                         If DBA.DDEN Then
                             GoTo goback
                         Else
-                            PinsOK = True
+                            IsEmpty = True
                         End If
                     Else
-                        PinsOK = False
+                        IsEmpty = False
                     End If
-                    PrevComp = NetList(I).Net
-                    mVar = "Signal """ + PrevComp + """"
+                    PrevNet = NetList(I).Net
+                    mVar = "Signal """ + PrevNet + """"
                     WTF.WriteLine(obw, LineNo, mVar)
                     mVar = "  {"
 
-                    If PinsOK Then
+                    If IsEmpty Then
                         mVar = mVar + Chr(125)
                         obw.WriteLine(mVar)
                         GoTo goback
@@ -100,7 +100,7 @@ Public Class OsmondF
                 ' The brace is closed only when the next entry belongs to another net, so all
                 ' nodes of one net go on a single line. The last real net closes against the spare
                 ' slot.
-                If NetList(I + 1).Net <> PrevComp Then
+                If NetList(I + 1).Net <> PrevNet Then
                     mVar = mVar + " " + Chr(125)
                     obw.WriteLine(mVar)
                 End If
@@ -422,8 +422,8 @@ goback2:
     ''' one or two of each. A malformed Value is reported, but the part is still added.
     ''' </summary>
     Private Function ReadPart(ByVal obr As StreamReader, ByRef LineNo As Integer, ByRef tl As String, ByVal Mode As String, ByRef PartErrors As String) As Boolean
-        Dim CPart As String = ""
         Dim CompName As String = ""
+        Dim CPart As String = ""
         Dim CompVal As String = ""
         Dim XRef As String = ""
         Dim PartErr As String = ""
@@ -451,7 +451,7 @@ goback2:
 
         ALTypePrt = False
         If WTF.LeftStr(Mode, 2) = "WL" Then ALTypePrt = True
-        CompName = WTF.Aray(1)
+        CPart = WTF.Aray(1)
         ShtVal1 = True
         CompOpen = tl.Split(WTF.OpenCurleyBracket).Length - 1
         CompClose = tl.Split(WTF.CloseCurleyBracket).Length - 1
@@ -463,7 +463,7 @@ goback2:
         tl = tl.Replace(Chr(125), "")
         WTF.SplitString(tl, " ")
 
-        If UBound(WTF.Aray) > 3 Then CPart = WTF.Aray(3) ' Part
+        If UBound(WTF.Aray) > 3 Then CompName = WTF.Aray(3) ' Name
         If UBound(WTF.Aray) > 5 Then
             If UCase(WTF.Aray(4)) = "VALUE" Then
                 ' The value must sit between exactly two quotes. The two GetSplitVals calls take
@@ -534,13 +534,13 @@ goback2:
                     .CompPosition(LOC).side = "B"
                 End If
 
-                .CompPosition(LOC).comp = CPart
+                .CompPosition(LOC).comp = CompName
                 .CompPosition(LOC).pin1 = "1"
                 .CompPosition(LOC).pinlast = "1"
             End With
             ReDim Preserve DBA.CompPosition(UBound(DBA.CompPosition) + 1)
         End If
-        DBA.AddComponent(CPart, ShtVal1, CompName, False, "", False, "", False, CompVal, LineNo, tl, ALTypePrt, PartErr)
+        DBA.AddComponent(CompName, ShtVal1, CPart, False, "", False, "", False, CompVal, LineNo, tl, ALTypePrt, PartErr)
 goback2:
         PartErrors = PartErrors + PartErr
 

@@ -764,8 +764,8 @@ Public Class P_CADF
 #Region "WRL"
     Private Function LoadWRL(ByVal obr As StreamReader, ByRef LineNo As Integer, ByRef NodesSectionOK As Boolean, ByRef NetErrors As String) As Boolean
         Dim tl As String = ""
-        Dim net As String = ""
         Dim Comp As String = ""
+        Dim NetName As String = ""
         Dim ins1 As Integer = 0
         Dim err1 As Boolean = False
         Dim Pin As String = ""
@@ -788,12 +788,12 @@ Public Class P_CADF
             ' whose first token has no hyphen starts a new net and resets EN.
             ins1 = InStr(WTF.Aray(0), "-")
             If ins1 > 0 Then
-                Comp = ""
+                NetName = ""
             Else
                 If EN = 1 Then
                     DBA.AddToET("SNN", EN_LineNo, True, "N", EN_Line, "", EWhere, "I")
                 End If
-                Comp = WTF.Aray(0)
+                NetName = WTF.Aray(0)
                 EN_Line = tl
                 EN_LineNo = LineNo
                 EN = 0
@@ -801,18 +801,16 @@ Public Class P_CADF
 
             ' A net name alone on its line is registered as an empty net.
             If Lns = 1 Then
-                DBA.AddEmptyNet(Comp, LineNo, tl, EWhere)
+                DBA.AddEmptyNet(NetName, LineNo, tl, EWhere)
                 Continue Do
             End If
 
             err1 = True
             For i As Integer = 1 To Lns - 1
-                If Not WTF.GetSplitVals(WTF.Aray(i), net, Pin, "-") Then
+                If Not WTF.GetSplitVals(WTF.Aray(i), Comp, Pin, "-") Then
                     DBA.AddToET("NODEMM", LineNo, True, "N", WTF.Aray(i), "-", EWhere, "E")
                 End If
-                ' Arguments follow the order used in ReadALTNets: Comp holds the net name, net the
-                ' component part of the node, and Pin the pin.
-                DBA.AddNet(Comp, net, Pin, LineNo, LineNo, WTF.Aray(i), tl, err1, EWhere)
+                DBA.AddNet(NetName, Comp, Pin, LineNo, LineNo, WTF.Aray(i), tl, err1, EWhere)
                 err1 = False
                 EN = EN + 1
             Next

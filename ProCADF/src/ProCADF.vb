@@ -878,7 +878,7 @@ Public Class ProCADF
         Dim tempn As String = ""
         Dim tempnl As String = ""
         Dim xerr As String = ""
-        Dim tpin As String = ""
+        Dim NetName As String = ""
         Dim tpinname As String = ""
 
         While obr.Peek() <> -1
@@ -900,13 +900,13 @@ Public Class ProCADF
                 tempc = WTF.Aray(0)
                 ' Written pin lines split as "U1", "(1", ")", "IN", "A0", "NET1". So Aray(1) is
                 ' the pin with "(" trimmed, Aray(3) the direction, Aray(4) the pin name and
-                ' Aray(5), put in tpin, the signal name. A pin that fills its parentheses, as in
+                ' Aray(5), put in NetName, the signal name. A pin that fills its parentheses, as in
                 ' "(1234)", shifts every later field by one.
                 tempp = WTF.TrimIt(WTF.Aray(1), "(")
                 tempnl = tempp & ":" & WTF.Aray(3)
                 tpinname = WTF.Aray(4)
-                tpin = WTF.Aray(5)
-                DBA.UpdateNet(tpin, tempc, False, tempp, tempnl, tpinname, tempn, LineNo, LineNo, tl, tl, True, xerr)
+                NetName = WTF.Aray(5)
+                DBA.UpdateNet(NetName, tempc, False, tempp, tempnl, tpinname, tempn, LineNo, LineNo, tl, tl, True, xerr)
 
             End If
         End While

@@ -527,11 +527,11 @@ Public Class RedacF
             wl As String = "", xr As String = "", _
          err As String = ""
 
-        Dim RefDes As String = "", xrefid As String = "", CompType As String = "", returnc As String = "", _
-            pin As String = "", pn As Integer = 0, nn As Integer = 0, firstpin As Boolean = True
-        Dim Pkg As String = "", ln As Integer = 0, EndFound As Boolean = False
+        Dim NetLine As String = "", NetName As String = "", CompType As String = "", returnc As String = "", _
+            Comp As String = "", pn As Integer = 0, nn As Integer = 0, firstpin As Boolean = True
+        Dim Pin As String = "", ln As Integer = 0, EndFound As Boolean = False
         first = True : neterr = False : loaderr = 0 : returnc = ""
-        Net = "" : CompType = "" : xrefid = "" : Pkg = "" : pin = "" : pn = 0
+        Net = "" : CompType = "" : NetName = "" : Pin = "" : Comp = "" : pn = 0
         Do While obr.Peek() <> -1
             ' On the first pass, tl is the .ADD_TER line that ReadComponents stopped on, so
             ' nothing is read.
@@ -550,32 +550,31 @@ Public Class RedacF
                 If nn <> 4 Then
                     nn = WTF.RedimIt(WTF.Aray, 4) : DBA.AddToET("PCE", LineNo, True, "N", tl, "", returnc, "E")
                 End If
-                If pn = 1 Then DBA.AddToET("SNN", ln, True, "N", RefDes, "", returnc, "I")
-                ' WriteNets writes these lines as .ADD_TER, component, pin, net. Fields 1 to 3 go
-                ' to pin, Pkg and xrefid in that order.
-                pin = WTF.Aray(1)
-                Pkg = WTF.Aray(2) : xrefid = WTF.Aray(3)
-                ' RefDes keeps the whole .ADD_TER line and ln keeps its line number. Both are used
+                If pn = 1 Then DBA.AddToET("SNN", ln, True, "N", NetLine, "", returnc, "I")
+                ' WriteNets writes these lines as .ADD_TER, component, pin, net.
+                Comp = WTF.Aray(1)
+                Pin = WTF.Aray(2) : NetName = WTF.Aray(3)
+                ' NetLine keeps the whole .ADD_TER line and ln keeps its line number. Both are used
                 ' to report later rows of the same net.
-                RefDes = tl : ln = LineNo : firstpin = True : pn = 0
+                NetLine = tl : ln = LineNo : firstpin = True : pn = 0
             ElseIf UCase(WTF.Aray(0)) = ".TER" Then
                 If nn <> 4 Then nn = WTF.RedimIt(WTF.Aray, 4) : DBA.AddToET("PCE", LineNo, True, "N", tl, "", returnc, "E")
-                ' .TER rows and indented rows set no net of their own and reuse xrefid from the
+                ' .TER rows and indented rows set no net of their own and reuse NetName from the
                 ' last .ADD_TER.
-                pin = WTF.Aray(2)
-                Pkg = WTF.Aray(3)
+                Comp = WTF.Aray(2)
+                Pin = WTF.Aray(3)
             ElseIf UCase(Trim(tl)) = ".END" Then
                 EndFound = True
                 Exit Do
             Else
                 If nn <> 4 Then nn = WTF.RedimIt(WTF.Aray, 4) : DBA.AddToET("PCE", LineNo, True, "N", tl, "", returnc, "E")
-                pin = WTF.Aray(2)
-                Pkg = WTF.Aray(3)
+                Comp = WTF.Aray(2)
+                Pin = WTF.Aray(3)
             End If
             ' A row with both fields empty is an empty net. It is not counted in pn and does not
             ' clear firstpin.
-            If pin = "" And Pkg = "" Then DBA.AddEmptyNet(xrefid, LineNo, tl, returnc) : Continue Do
-            DBA.AddNet(xrefid, pin, Pkg, LineNo, ln, tl, RefDes, firstpin, returnc)
+            If Comp = "" And Pin = "" Then DBA.AddEmptyNet(NetName, LineNo, tl, returnc) : Continue Do
+            DBA.AddNet(NetName, Comp, Pin, LineNo, ln, tl, NetLine, firstpin, returnc)
             firstpin = False
             pn = pn + 1
         Loop
@@ -584,7 +583,7 @@ Public Class RedacF
         If Not EndFound Then DBA.AddToET("EOFE", LineNo, True, "N", tl, "", returnc, "E")
 
         ' The last net has no following .ADD_TER, so its single-node check is repeated here.
-        If pn = 1 Then DBA.AddToET("SNN", ln, True, "N", RefDes, "", returnc, "I")
+        If pn = 1 Then DBA.AddToET("SNN", ln, True, "N", NetLine, "", returnc, "I")
         NetErrors = NetErrors & returnc
 
         Return WTF.ToBool(returnc)

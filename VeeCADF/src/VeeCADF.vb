@@ -93,7 +93,7 @@ Public Class VeeCADF
         Dim sline As String = ""
         Dim lastnet As String = ""
         Dim SaveEN As Boolean = False
-        Dim Comp As String = ""
+        Dim Errs As String = ""
         Dim Pin As String = ""
         Dim feerr As String = ""
         Dim pp As Integer
@@ -110,7 +110,7 @@ Public Class VeeCADF
                         sline = ""
                         Continue For
                     Else
-                        DBA.AddToET("EN", LineNo, True, "N", "", lastnet, Comp, "I")
+                        DBA.AddToET("EN", LineNo, True, "N", "", lastnet, Errs, "I")
                         SaveEN = True
                     End If
                 Else
@@ -124,16 +124,15 @@ Public Class VeeCADF
             Pin = GetNodePins(lastnet, ARAN(pp).Component, ARAN)
             If Pin = "-1" Or SaveEN Then Continue For
             sline = "      " & ARAN(pp).Component & Pin
-            ' In this function Comp gathers error text, not a part name; that text is what gets
-            ' added to NetErrors.
-            DBA.ChkOutVal("C", ARAN(pp).Component, LineNo, True, "N", sline, Comp)
-            DBA.ChkOutVal("PIN", Pin, LineNo, True, "N", sline, Comp)
+            ' Errs gathers the error text that is added to NetErrors.
+            DBA.ChkOutVal("C", ARAN(pp).Component, LineNo, True, "N", sline, Errs)
+            DBA.ChkOutVal("PIN", Pin, LineNo, True, "N", sline, Errs)
             If sline <> "" Then WTF.WriteLine(obw, LineNo, sline)
             sline = ""
         Next pp
 
-        NetErrors += Comp
-        Return WTF.ToBool(Comp)
+        NetErrors += Errs
+        Return WTF.ToBool(Errs)
     End Function
     Private Function GetNodePins(net As String, comp As String, ARA() As DBArrays.DBArrays.Net) As String
         ' Static, so the last part and net pair survives between calls. "-1" tells the caller that
@@ -296,12 +295,12 @@ Public Class VeeCADF
     Private Function ReadNodesNets(obr As System.IO.StreamReader, ByRef NetErrors As String,
        ByRef LineNo As Integer) As Boolean
         Dim sline As String = ""
+        Dim NetName As String = ""
         Dim Comp As String = ""
         Dim Pin As String = ""
-        Dim Net As String = ""
         Dim feerr As String = ""
-        Dim ARAIN As String = ""
-        Dim ARAINLineNo As Integer = 0
+        Dim NetLine As String = ""
+        Dim NetLineNo As Integer = 0
         Dim NewCompFLR As Boolean = False
         ' -1 means no net header has been read yet, so nothing is checked before the first one.
         Dim nn As Integer = -1
@@ -309,32 +308,32 @@ Public Class VeeCADF
         While obr.Peek <> -1
             sline = WTF.ReadLine(obr, LineNo, False, False)
             If sline = "" Then Continue While
-            ' In this format an unindented line is a net name, kept in Comp. Reaching it closes
+            ' In this format an unindented line is a net name, kept in NetName. Reaching it closes
             ' the previous net, whose count nn decides whether that net is reported as empty or
             ' single-node.
             If WTF.LeftStr(sline, 1) <> " " Then
                 If nn <> -1 Then
                     If nn = 0 Then
-                        If Not DBA.DDEN Then DBA.AddEmptyNet(Comp, ARAINLineNo, ARAIN, feerr)
+                        If Not DBA.DDEN Then DBA.AddEmptyNet(NetName, NetLineNo, NetLine, feerr)
                     End If
-                    If nn = 1 Then DBA.AddToET("SNN", ARAINLineNo,
-                               True, "N", ARAIN, "", feerr, "I")
+                    If nn = 1 Then DBA.AddToET("SNN", NetLineNo,
+                               True, "N", NetLine, "", feerr, "I")
                 End If
 
-                Comp = Trim(sline)
-                ARAIN = sline
-                ARAINLineNo = LineNo
+                NetName = Trim(sline)
+                NetLine = sline
+                NetLineNo = LineNo
                 nn = 0
                 NewCompFLR = True
             Else
                 Call WTF.SplitString(sline, ",")
-                Pin = WTF.Aray(0)
+                Comp = WTF.Aray(0)
                 ' Each field after the first is one pin of the part in Aray(0), so "R1,1,2" adds
                 ' two nodes.
                 For ff = 1 To UBound(WTF.Aray) - 1
-                    Net = WTF.Aray(ff)
-                    DBA.AddNet(Comp, Pin, Net, LineNo,
-                        ARAINLineNo, sline, ARAIN, NewCompFLR, feerr)
+                    Pin = WTF.Aray(ff)
+                    DBA.AddNet(NetName, Comp, Pin, LineNo,
+                        NetLineNo, sline, NetLine, NewCompFLR, feerr)
                     NewCompFLR = False
                     nn += 1
                 Next
@@ -342,10 +341,10 @@ Public Class VeeCADF
         End While
         ' The last net has no following header, so its count is checked here.
         If nn = 0 Then
-            If Not DBA.DDEN Then DBA.AddEmptyNet(Comp, ARAINLineNo, ARAIN, feerr)
+            If Not DBA.DDEN Then DBA.AddEmptyNet(NetName, NetLineNo, NetLine, feerr)
         End If
-        If nn = 1 Then DBA.AddToET("SNN", ARAINLineNo,
-                   True, "N", ARAIN, "", feerr, "I")
+        If nn = 1 Then DBA.AddToET("SNN", NetLineNo,
+                   True, "N", NetLine, "", feerr, "I")
 
         NetErrors += feerr
         Return WTF.ToBool(feerr)
