@@ -127,21 +127,20 @@ Public Class P_CADF
                 WTF.WriteLine(obw, LineNo, net)
                 net = ""
                 For item As Integer = 0 To UBound(ARAN)
-                    Dim i As Integer = item
                     Pin = DBA.GetPin(item, ARAN)
                     ' ARAN is expected to be grouped by net name. A new net line starts whenever
                     ' the name changes, so a name that reappears later in the array starts a
                     ' second line.
-                    If ARAN(i).Net <> Tnet Then
+                    If ARAN(item).Net <> Tnet Then
                         If net <> "" Then
                             WTF.WriteLine(obw, LineNo, net)
                             net = ""
                         End If
-                        Tnet = ARAN(i).Net
+                        Tnet = ARAN(item).Net
                         net = "  " & Tnet & " ="
                         ' With DDEN set, an empty net is dropped from the output. Otherwise it is
                         ' kept as a header with no nodes and logged as EN information.
-                        If DBA.IsEmptyNet(ARAN(i).Component, Pin, item, ARAN) Then
+                        If DBA.IsEmptyNet(ARAN(item).Component, Pin, item, ARAN) Then
                             If DBA.DDEN Then
                                 net = ""
                                 Continue For
@@ -150,22 +149,21 @@ Public Class P_CADF
                             End If
                         End If
                     End If
-                    If Not DBA.IsEmptyNet(ARAN(i).Component, Pin, item, ARAN) Then
-                        net = net & " " & ARAN(i).Component & "/" & Pin
+                    If Not DBA.IsEmptyNet(ARAN(item).Component, Pin, item, ARAN) Then
+                        net = net & " " & ARAN(item).Component & "/" & Pin
                         If item <> UBound(ARAN) Then
-                            DBA.CheckCP(ARAN(i).Component, Pin, item, LineNo, net, EWhere, ARAN)
+                            DBA.CheckCP(ARAN(item).Component, Pin, item, LineNo, net, EWhere, ARAN)
                         End If
                     End If
                 Next
             Case "ASCII"
                 For item As Integer = 0 To UBound(ARAP) - 1
-                    Dim i As Integer = item
                     If DBA.DSO Then
-                        DBA.XPart = ARAP(i).Part
+                        DBA.XPart = ARAP(item).Part
                     Else
                         ' DBA.XPart is read right after, so this call is what fills it when DSO is
                         ' off.
-                        DBA.GetXrefFromEDWin(ARAP(i).XRefID, ARAP(i).Value, ARAP(i).CompType)
+                        DBA.GetXrefFromEDWin(ARAP(item).XRefID, ARAP(item).Value, ARAP(item).CompType)
                     End If
                     If DBA.XPart = "" Then
                         dPrt = DBA.GetDefault("PCAD", "Part")
@@ -177,8 +175,8 @@ Public Class P_CADF
                     ' Each part becomes a block the ASCII loader reads back: "{I RES.PRT R1", then
                     ' "{CN", then one "pin net" line per connection such as "7 GND", then two
                     ' closing braces.
-                    net = Space(6) & "{I " & Tnet & ARAP(i).Component
-                    DBA.ChkOutVal("C", ARAP(i).Component, LineNo, True, "N", net, EWhere)
+                    net = Space(6) & "{I " & Tnet & ARAP(item).Component
+                    DBA.ChkOutVal("C", ARAP(item).Component, LineNo, True, "N", net, EWhere)
                     DBA.ChkOutVal("PRT", DBA.XPart, dPrt, LineNo, True, "N", net, EWhere)
                     WTF.WriteLine(obw, LineNo, net)
                     net = Space(8) & "{CN"
@@ -209,9 +207,8 @@ Public Class P_CADF
                 WTF.WriteLine(obw, LineNo, net)
                 net = ""
                 For item As Integer = 0 To UBound(ARAN)
-                    Dim i As Integer = item
                     Pin = DBA.GetPin(item, ARAN)
-                    If ARAN(i).Net <> Tnet Then
+                    If ARAN(item).Net <> Tnet Then
                         If net <> "" Then
                             ' NLT ends each net line with ";" and ALT does not. ReadNLTNets trims
                             ' the ";", while ReadALTNets expects none.
@@ -219,9 +216,9 @@ Public Class P_CADF
                             WTF.WriteLine(obw, LineNo, net)
                             net = ""
                         End If
-                        Tnet = ARAN(i).Net
+                        Tnet = ARAN(item).Net
                         net = "  " & Tnet & " ="
-                        If DBA.IsEmptyNet(ARAN(i).Component, Pin, item, ARAN) Then
+                        If DBA.IsEmptyNet(ARAN(item).Component, Pin, item, ARAN) Then
                             If DBA.DDEN Then
                                 net = ""
                                 Continue For
@@ -231,25 +228,24 @@ Public Class P_CADF
                             End If
                         End If
                     End If
-                    If Not DBA.IsEmptyNet(ARAN(i).Component, Pin, item, ARAN) Then
-                        net = net & " " & ARAN(i).Component & "/" & Pin
+                    If Not DBA.IsEmptyNet(ARAN(item).Component, Pin, item, ARAN) Then
+                        net = net & " " & ARAN(item).Component & "/" & Pin
                         If item <> UBound(ARAN) Then
-                            DBA.CheckCP(ARAN(i).Component, Pin, item, LineNo, net, EWhere, ARAN)
+                            DBA.CheckCP(ARAN(item).Component, Pin, item, LineNo, net, EWhere, ARAN)
                         End If
                     End If
                 Next
 
             Case "WRL"
                 For item As Integer = 0 To UBound(ARAN)
-                    Dim i As Integer = item
                     Pin = DBA.GetPin(item, ARAN)
-                    If Tnet <> ARAN(i).Net Then
-                        Tnet = ARAN(i).Net
+                    If Tnet <> ARAN(item).Net Then
+                        Tnet = ARAN(item).Net
                         If net <> "" Then
                             WTF.WriteLine(obw, LineNo, net)
                         End If
                         net = Tnet
-                        If DBA.IsEmptyNet(ARAN(i).Component, Pin, item, ARAN) Then
+                        If DBA.IsEmptyNet(ARAN(item).Component, Pin, item, ARAN) Then
                             If DBA.DDEN Then
                                 net = ""
                                 Continue For
@@ -259,12 +255,12 @@ Public Class P_CADF
                             End If
                         End If
                     End If
-                    If Not DBA.IsEmptyNet(ARAN(i).Component, Pin, item, ARAN) Then
+                    If Not DBA.IsEmptyNet(ARAN(item).Component, Pin, item, ARAN) Then
                         ' WRL nodes use "-" rather than "/", one line per net starting with the
                         ' net name, e.g. "GND U1-7 C3-2".
-                        net = net & " " & ARAN(i).Component & "-" & Pin
+                        net = net & " " & ARAN(item).Component & "-" & Pin
                         If item <> UBound(ARAN) Then
-                            DBA.CheckCP(ARAN(i).Component, Pin, item, LineNo, net, EWhere, ARAN)
+                            DBA.CheckCP(ARAN(item).Component, Pin, item, LineNo, net, EWhere, ARAN)
                         End If
                     End If
                 Next item
@@ -305,11 +301,10 @@ Public Class P_CADF
                 For item As Integer = 0 To UBound(DBA.Parts) - 1
                     Dim exists As Boolean = False
                     For tyb As Integer = 0 To UBound(tParts)
-                        Dim i As Integer = item
                         If DBA.DSO Then
-                            DBA.XPart = ARAP(i).Part
+                            DBA.XPart = ARAP(item).Part
                         Else
-                            DBA.GetXrefFromEDWin(ARAP(i).XRefID, ARAP(i).Value, ARAP(i).CompType)
+                            DBA.GetXrefFromEDWin(ARAP(item).XRefID, ARAP(item).Value, ARAP(item).CompType)
                         End If
                         tPart = DBA.XPart
                         If DBA.XPart = "" Then
@@ -318,8 +313,8 @@ Public Class P_CADF
                         Else
                             part = DBA.XPart
                         End If
-                        Cmp = ARAP(i).Component
-                        CTyp = ARAP(i).CompType
+                        Cmp = ARAP(item).Component
+                        CTyp = ARAP(item).CompType
                         ' Components are grouped by the pair of part name and CompType, so the
                         ' same part with different types gets separate lines.
                         If part = tParts(tyb) And CTyp = tCTypes(tyb) Then
@@ -363,28 +358,27 @@ Public Class P_CADF
                 tl = "PARTS"
                 WTF.WriteLine(obw, LineNo, tl)
                 For item As Integer = 0 To UBound(ARAP) - 1
-                    Dim i As Integer = item
                     If DBA.DSO Then
-                        DBA.XPart = ARAP(i).Part
+                        DBA.XPart = ARAP(item).Part
                     Else
-                        DBA.GetXrefFromEDWin(ARAP(i).XRefID, ARAP(i).Value, ARAP(i).CompType)
+                        DBA.GetXrefFromEDWin(ARAP(item).XRefID, ARAP(item).Value, ARAP(item).CompType)
                     End If
                     If DBA.XPart = "" Then
                         part = DBA.GetDefault("PCAD", "Part")
                     Else
                         part = DBA.XPart
                     End If
-                    If ARAP(i).Value = "" Then
+                    If ARAP(item).Value = "" Then
                         dValue = DBA.GetDefault("PCAD", "Val")
                     Else
-                        dValue = ARAP(i).Value
+                        dValue = ARAP(item).Value
                     End If
                     ' NLT part line: value 10K, component R1 and part RES give "  10K = R1; %
                     ' RES". An empty value or part falls back to the PCAD default.
                     tl = "  " & dValue & " = "
-                    tl = tl & ARAP(i).Component & "; % "
+                    tl = tl & ARAP(item).Component & "; % "
                     tl = tl & part
-                    DBA.ChkOutVal("C", ARAP(i).Component, LineNo, True, "C", tl, PWhere)
+                    DBA.ChkOutVal("C", ARAP(item).Component, LineNo, True, "C", tl, PWhere)
                     DBA.ChkOutVal("PRT", DBA.XPart, part, LineNo, True, "C", tl, PWhere)
                     WTF.WriteLine(obw, LineNo, tl)
                 Next

@@ -110,19 +110,18 @@ Public Class ProCADF
         ' adjacent in ARAN. Scattered entries give several rows for the same net. The last element
         ' of ARAN is never visited.
         For i As Integer = 0 To UBound(ARAN) - 1
-            Dim ni As Integer = i
             EmptyNetPin = DBA.GetPin(i, ARAN)
 
-            If tempnet <> ARAN(ni).Net Then
+            If tempnet <> ARAN(i).Net Then
 
                 If sh <> "" Then
                     WTF.WriteLine(obw, LineNo, sh)
                     ipinc = 0
                 End If
                 sh = ""
-                tempnet = ARAN(ni).Net
+                tempnet = ARAN(i).Net
 
-                If DBA.IsEmptyNet(ARAN(ni).Component, EmptyNetPin, i, ARAN) Then 'A occurs if Net = GND (/GND without any attached component)
+                If DBA.IsEmptyNet(ARAN(i).Component, EmptyNetPin, i, ARAN) Then 'A occurs if Net = GND (/GND without any attached component)
                     ' Skipping here leaves sh empty with tempnet already set, so the empty net
                     ' produces no row at all. Without DDEN the net is logged and its name is
                     ' written alone.
@@ -133,10 +132,10 @@ Public Class ProCADF
                 sh = WTF.PadRight(tempnet, maxnetlen)
             End If
 
-            If DBA.IsEmptyNet(ARAN(ni).Component, EmptyNetPin, i, ARAN) = False Then
-                DBA.ChkOutVal("C", ARAN(ni).Component, LineNo, True, "N", sh, xerr)
+            If DBA.IsEmptyNet(ARAN(i).Component, EmptyNetPin, i, ARAN) = False Then
+                DBA.ChkOutVal("C", ARAN(i).Component, LineNo, True, "N", sh, xerr)
                 DBA.ChkOutVal("PIN", EmptyNetPin, LineNo, True, "N", sh, xerr)
-                sh = sh & " " & ARAN(ni).Component & "," & EmptyNetPin
+                sh = sh & " " & ARAN(i).Component & "," & EmptyNetPin
                 ipinc = ipinc + 1
                 ' After nine nodes the row is written and a continuation row repeating the net
                 ' name is started, but only when the next entry is the same net; otherwise the
@@ -177,19 +176,18 @@ Public Class ProCADF
         sh = ""
 
         For i As Integer = 0 To UBound(ARAN) - 1
-            Dim ni As Integer = i
             EmptyNetPin = DBA.GetPin(i, ARAN)
 
-            If tempnet <> ARAN(ni).Net Then
+            If tempnet <> ARAN(i).Net Then
 
                 If sh <> "" Then
                     WTF.WriteLine(obw, LineNo, sh)
                     ipinc = 0
                 End If
                 sh = ""
-                tempnet = ARAN(ni).Net
+                tempnet = ARAN(i).Net
 
-                If DBA.IsEmptyNet(ARAN(ni).Component, EmptyNetPin, i, ARAN) Then 'A occurs if Net = GND (/GND without any attached component)
+                If DBA.IsEmptyNet(ARAN(i).Component, EmptyNetPin, i, ARAN) Then 'A occurs if Net = GND (/GND without any attached component)
                     If DBA.DDEN Then Continue For 'E213 "Empty Net: {0}. Vanished during processing."
                     DBA.AddToET("EN", LineNo, True, "N", "", tempnet, xerr, "I")
                 End If
@@ -197,10 +195,10 @@ Public Class ProCADF
                 sh = WTF.PadRight("/" & tempnet, maxnetlen)
             End If
 
-            If DBA.IsEmptyNet(ARAN(ni).Component, EmptyNetPin, i, ARAN) = False Then
-                DBA.ChkOutVal("C", ARAN(ni).Component, LineNo, True, "N", sh, xerr)
+            If DBA.IsEmptyNet(ARAN(i).Component, EmptyNetPin, i, ARAN) = False Then
+                DBA.ChkOutVal("C", ARAN(i).Component, LineNo, True, "N", sh, xerr)
                 DBA.ChkOutVal("PIN", EmptyNetPin, LineNo, True, "N", sh, xerr)
-                sh = sh & " " & ARAN(ni).Component & "," & EmptyNetPin
+                sh = sh & " " & ARAN(i).Component & "," & EmptyNetPin
                 ipinc = ipinc + 1
                 If ipinc = 9 And ARAN(i + 1).Net = ARAN(i).Net Then
                     WTF.WriteLine(obw, LineNo, sh)
@@ -280,7 +278,6 @@ Public Class ProCADF
         WTF.WriteLine(obw, LineNo, sh)
 
         For ic As Integer = 0 To UBound(ARAP) - 1
-            Dim ni As Integer = ic
 
             ' With DSO the cross-reference values come from the part record; otherwise
             ' GetXrefFromEDWin sets DBA.XPart, DBA.XPkg and DBA.XLib. These are shared fields, so
@@ -353,7 +350,7 @@ Public Class ProCADF
                 tempval = tempval & WTF.PadRight(nline, 10)
                 tempval = tempval & WTF.PadRight("1", 4)
                 sh = sh & tempval
-                sh = sh & WTF.PadRight("[" & tlib & "]" & tpart, 21) & ARAP(ni).Value
+                sh = sh & WTF.PadRight("[" & tlib & "]" & tpart, 21) & ARAP(ic).Value
                 WTF.WriteLine(obw, LineNo, sh)
 
             End If
@@ -370,14 +367,13 @@ Public Class ProCADF
         ' The lookup is repeated because DBA.XPart, DBA.XPkg and DBA.XLib hold only the last part
         ' from the first pass.
         For ic As Integer = 0 To UBound(ARAP) - 1
-            Dim ni As Integer = ic
 
             If DBA.DSO Then
-                DBA.XPart = ARAP(ni).Part
-                DBA.XPkg = ARAP(ni).Package
-                DBA.XLib = ARAP(ni).Library
+                DBA.XPart = ARAP(ic).Part
+                DBA.XPkg = ARAP(ic).Package
+                DBA.XLib = ARAP(ic).Library
             Else
-                DBA.GetXrefFromEDWin(ARAP(ni).XRefID, ARAP(ni).Value, ARAP(ni).CompType)
+                DBA.GetXrefFromEDWin(ARAP(ic).XRefID, ARAP(ic).Value, ARAP(ic).CompType)
             End If
 
             If DBA.XPart = "" Then
@@ -402,7 +398,7 @@ Public Class ProCADF
 
             WTF.WriteLine(obw, LineNo, sh)
 
-            sh = "          REFERENCES: " & ARAP(ni).Component
+            sh = "          REFERENCES: " & ARAP(ic).Component
             WTF.WriteLine(obw, LineNo, sh)
 
             sh = "          CELL DATA:"
@@ -444,10 +440,8 @@ Public Class ProCADF
         ' Every part scans the whole net array, so the cost is parts times net entries. A blank
         ' line follows each part even when it has no pins.
         For i As Integer = 0 To UBound(ARAP) - 1
-            Dim ni As Integer = i
             For j As Integer = 0 To UBound(ARAN) - 1
-                Dim nj As Integer = j
-                If ARAP(ni).Component = ARAN(nj).Component Then
+                If ARAP(i).Component = ARAN(j).Component Then
 
                     tpin = DBA.GetPin(j, ARAN)
                     tpinname = DBA.GetPinName(j, ARAN)
@@ -464,7 +458,7 @@ Public Class ProCADF
                     cn = WTF.PadRight(cn, 9)
 
                     If IsNumeric(tpin) = False Then DBA.AddToET("PINNN", LineNo, True, "N", sh, tpin, xerr, "E")
-                    sh = "     " & WTF.PadRight(ARAN(nj).Component, 6) & "(" & WTF.PadRight(tpin, 4) & ")  " & cn & WTF.PadRight(tpinname, 15) & ARAN(nj).Net
+                    sh = "     " & WTF.PadRight(ARAN(j).Component, 6) & "(" & WTF.PadRight(tpin, 4) & ")  " & cn & WTF.PadRight(tpinname, 15) & ARAN(j).Net
 
                     DBA.ChkOutVal("DIR", pinatt, cn, LineNo, True, "N", sh, xerr)
                     WTF.WriteLine(obw, LineNo, sh)
@@ -502,11 +496,10 @@ Public Class ProCADF
         WTF.WriteLine(Processing, templineno, sh)
 
         For i As Integer = 0 To UBound(ARAPR) - 1
-            Dim ni As Integer = i
             If DBA.DSO Then
-                DBA.XPkg = ARAPR(ni).Package
+                DBA.XPkg = ARAPR(i).Package
             Else
-                DBA.GetXrefFromEDWin(ARAPR(ni).XRefID, ARAPR(ni).Value, ARAPR(ni).CompType)
+                DBA.GetXrefFromEDWin(ARAPR(i).XRefID, ARAPR(i).Value, ARAPR(i).CompType)
             End If
 
             If DBA.XPkg = "" Then
@@ -515,12 +508,12 @@ Public Class ProCADF
                 tempstr = DBA.XPkg
             End If
 
-            lastcomp = ARAPR(ni).Component
+            lastcomp = ARAPR(i).Component
 
             ' Gives lines like "U1       [PKG]DIP14", which ReadParts splits at "]" into "[PKG"
             ' and "DIP14".
-            sh = WTF.PadRight(ARAPR(ni).Component, 9) & "[PKG]" & tempstr
-            DBA.ChkOutVal("C", ARAPR(ni).Component, templineno, True, "C", sh, xerr)
+            sh = WTF.PadRight(ARAPR(i).Component, 9) & "[PKG]" & tempstr
+            DBA.ChkOutVal("C", ARAPR(i).Component, templineno, True, "C", sh, xerr)
             DBA.ChkOutVal("PKG", DBA.XPkg, tempstr, templineno, False, "C", sh, xerr)
 
             WTF.WriteLine(Processing, templineno, sh)

@@ -135,13 +135,12 @@ Public Class UltiboardF
         WTF.WriteLine(obw, LineNo, ComponentLine)
         ' Part arrays keep a spare empty last slot, so loops stop at UBound - 1.
         For i As Integer = 0 To UBound(parts) - 1
-            Dim j As Integer = i
-            WTF.GetSplitVals(parts(j).Value, lc, lp, ":")
+            WTF.GetSplitVals(parts(i).Value, lc, lp, ":")
             If DBA.DSO = True Then
-                DBA.XPart = parts(j).Part
-                DBA.XPkg = parts(j).Package
+                DBA.XPart = parts(i).Part
+                DBA.XPkg = parts(i).Package
             Else
-                DBA.GetXrefFromEDWin(parts(j).XRefID, parts(j).Value, parts(j).CompType)
+                DBA.GetXrefFromEDWin(parts(i).XRefID, parts(i).Value, parts(i).CompType)
             End If
             If DBA.XPart = "" Then
                 tp = DBA.GetDefault("Ultiboard", "Part")
@@ -153,7 +152,7 @@ Public Class UltiboardF
             Else
                 tk = DBA.XPkg
             End If
-            pcount = DBA.GetCompPosition(parts(j).Component)
+            pcount = DBA.GetCompPosition(parts(i).Component)
 
             ' Coordinates are written as 0,0,0 when there is no board datum, the part has no
             ' stored position, or conversion is off.
@@ -161,28 +160,28 @@ Public Class UltiboardF
                 ' The line has seven comma-separated fields ending in ";": component, part,
                 ' package, x, y, rotation, and the text before ":" in the value. ReadParts checks
                 ' for exactly six commas when reading it back.
-                ComponentLine = parts(j).Component & "," & tp & "," & tk & ",0,0,0," & lc & ";"
+                ComponentLine = parts(i).Component & "," & tp & "," & tk & ",0,0,0," & lc & ";"
             Else
-                ComponentLine = parts(j).Component & "," & tp & "," & tk & ","
+                ComponentLine = parts(i).Component & "," & tp & "," & tk & ","
                 With DBA
 
                     ' And binds tighter than Or, so this reads as (inch datum and inch output) or
                     ' (mm datum and mm output). Matching units are copied unchanged.
                     If UCase(DBA.BoardDatum.ID) = "I" And UCase(DBA.OutputUnits) = "INCH" Or _
                         UCase(DBA.BoardDatum.ID) = "MM" And UCase(DBA.OutputUnits) = "MM" Then
-                        X = .CompPosition(j).x1
-                        Y = .CompPosition(j).y1
+                        X = .CompPosition(i).x1
+                        Y = .CompPosition(i).y1
                     Else
                         ' Any datum other than "I" is treated as millimetres.
                         If UCase(DBA.BoardDatum.ID) = "I" Then
-                            X = WTF.InchToMil(.CompPosition(j).x1)
-                            Y = WTF.InchToMil(.CompPosition(j).y1)
+                            X = WTF.InchToMil(.CompPosition(i).x1)
+                            Y = WTF.InchToMil(.CompPosition(i).y1)
                         Else
-                            X = WTF.MMToMil(.CompPosition(j).x1)
-                            Y = WTF.MMToMil(.CompPosition(j).y1)
+                            X = WTF.MMToMil(.CompPosition(i).x1)
+                            Y = WTF.MMToMil(.CompPosition(i).y1)
                         End If
                     End If
-                    Rot = .CompPosition(j).Rot
+                    Rot = .CompPosition(i).Rot
                 End With
                 ' Positions are rounded to whole units and rotation to one decimal, e.g. 1250.4
                 ' gives "1250" and 90 gives "90.0".
@@ -404,37 +403,36 @@ Public Class UltiboardF
 
         For i As Integer = 0 To UBound(PL) - 1
 
-            Dim z As Integer = i
-            tl = vbTab & "(instance """ & PL(z).dPart & """ """ & PL(z).comp & """"
-            DBA.ChkOutVal("C", PL(z).comp, LineNo, True, "C", tl, PartErr)
-            DBA.ChkOutVal("PRT", PL(z).Part, PL(z).dPart, LineNo, True, "C", tl, PartErr)
+            tl = vbTab & "(instance """ & PL(i).dPart & """ """ & PL(i).comp & """"
+            DBA.ChkOutVal("C", PL(i).comp, LineNo, True, "C", tl, PartErr)
+            DBA.ChkOutVal("PRT", PL(i).Part, PL(i).dPart, LineNo, True, "C", tl, PartErr)
             WTF.WriteLine(obw, LineNo, tl)
-            tl = vbTab & vbTab & "(device """ & PL(z).dDevice & """)"
-            DBA.ChkOutVal("DEV", PL(z).Device, PL(z).dDevice, LineNo, True, "C", tl, PartErr)
+            tl = vbTab & vbTab & "(device """ & PL(i).dDevice & """)"
+            DBA.ChkOutVal("DEV", PL(i).Device, PL(i).dDevice, LineNo, True, "C", tl, PartErr)
             WTF.WriteLine(obw, LineNo, tl)
-            If PL(z).Value = "" Then
-                lv = PL(z).dValue
+            If PL(i).Value = "" Then
+                lv = PL(i).dValue
             Else
-                lv = PL(z).Value
+                lv = PL(i).Value
             End If
             tl = vbTab & vbTab & "(value """ & lv & """)"
-            DBA.ChkOutVal("VAL", lv, PL(z).dValue, LineNo, True, "C", tl, PartErr)
+            DBA.ChkOutVal("VAL", lv, PL(i).dValue, LineNo, True, "C", tl, PartErr)
             WTF.WriteLine(obw, LineNo, tl)
-            If PL(z).Pkgman = "" Then
-                lk = PL(z).dPkgman
+            If PL(i).Pkgman = "" Then
+                lk = PL(i).dPkgman
             Else
-                lk = PL(z).Pkgman
+                lk = PL(i).Pkgman
             End If
             tl = vbTab & vbTab & "(package_manufacturer """ & lk & """)"
-            DBA.ChkOutVal("DEV", PL(z).Pkgman, PL(z).dPkgman, LineNo, True, "C", tl, PartErr)
+            DBA.ChkOutVal("DEV", PL(i).Pkgman, PL(i).dPkgman, LineNo, True, "C", tl, PartErr)
             WTF.WriteLine(obw, LineNo, tl)
-            If PL(z).Pkg = "" Then
-                lp = PL(z).dPkg
+            If PL(i).Pkg = "" Then
+                lp = PL(i).dPkg
             Else
-                lp = PL(z).Pkg
+                lp = PL(i).Pkg
             End If
             tl = vbTab & vbTab & "(package_type """ & lp & """)"
-            DBA.ChkOutVal("PKG", PL(z).Pkg, lp, LineNo, True, "C", tl, PartErr)
+            DBA.ChkOutVal("PKG", PL(i).Pkg, lp, LineNo, True, "C", tl, PartErr)
             WTF.WriteLine(obw, LineNo, tl)
             tl = vbTab & vbTab & "(rlc_component ""0"")"
             WTF.WriteLine(obw, LineNo, tl)
@@ -446,29 +444,29 @@ Public Class UltiboardF
                 tl = vbTab & vbTab & vbTab & "(section_guid ""{" & WTF.GUID() & "}"")"
                 WTF.WriteLine(obw, LineNo, tl)
             End If
-            For ip As Integer = 0 To UBound(PL(z).pins) - 1
+            For ip As Integer = 0 To UBound(PL(i).pins) - 1
                 ipCnt = ip
                 If DBA.SubOutFileFormat = "11-14" Then
-                    tl = vbTab & vbTab & vbTab & "(pin """ & PL(z).pins(ipCnt).pin & """"
+                    tl = vbTab & vbTab & vbTab & "(pin """ & PL(i).pins(ipCnt).pin & """"
                 Else
-                    tl = vbTab & vbTab & "(pin """ & PL(z).pins(ipCnt).pin & """"
+                    tl = vbTab & vbTab & "(pin """ & PL(i).pins(ipCnt).pin & """"
                 End If
                 WTF.WriteLine(obw, LineNo, tl)
-                tl = indent & "(net """ & PL(z).pins(ipCnt).net & """)"
+                tl = indent & "(net """ & PL(i).pins(ipCnt).net & """)"
                 WTF.WriteLine(obw, LineNo, tl)
-                If PL(z).pins(ipCnt).type = "" Then
-                    tt = PL(z).pins(ipCnt).dtype
+                If PL(i).pins(ipCnt).type = "" Then
+                    tt = PL(i).pins(ipCnt).dtype
                 Else
-                    tt = PL(z).pins(ipCnt).type
+                    tt = PL(i).pins(ipCnt).type
                 End If
                 tl = indent & "(pintype """ & tt & """)"
-                DBA.ChkOutVal("TYPE", PL(z).pins(ipCnt).type, PL(z).pins(ipCnt).dtype, LineNo, True, "C", tl, PartErr)
+                DBA.ChkOutVal("TYPE", PL(i).pins(ipCnt).type, PL(i).pins(ipCnt).dtype, LineNo, True, "C", tl, PartErr)
                 WTF.WriteLine(obw, LineNo, tl)
                 tl = indent & "(pingroup """")"
                 WTF.WriteLine(obw, LineNo, tl)
                 tl = indent & "(gategroup """")"
                 WTF.WriteLine(obw, LineNo, tl)
-                tl = indent & "(label """ & PL(z).pins(ipCnt).name & """)"
+                tl = indent & "(label """ & PL(i).pins(ipCnt).name & """)"
                 WTF.WriteLine(obw, LineNo, tl)
                 tl = indent & "(gate """")"
                 WTF.WriteLine(obw, LineNo, tl)
@@ -507,11 +505,10 @@ Public Class UltiboardF
             tl = ""
         End If
         For i As Integer = 0 To UBound(ARAN) - 1
-            Dim p As Integer = i
             ' Entries with the same net name must sit next to each other. Each change of name
             ' starts a new net, so a name that appears again later is written as a second net.
-            If ln <> ARAN(p).Net Then
-                ln = ARAN(p).Net
+            If ln <> ARAN(i).Net Then
+                ln = ARAN(i).Net
                 Select Case DBA.SubOutFileFormat
                     Case "5"
                         ' Format 5 writes a "* NAME" heading and then one node line per net, e.g.
@@ -522,7 +519,7 @@ Public Class UltiboardF
                         End If
                         ' An empty net is left out entirely when DBA.DDEN is set. Otherwise its
                         ' heading is written and an EN entry is recorded against the heading line.
-                        If DBA.IsEmptyNet(ARAN(p).Component, DBA.GetPin(i, ARAN), i, ARAN) = True Then
+                        If DBA.IsEmptyNet(ARAN(i).Component, DBA.GetPin(i, ARAN), i, ARAN) = True Then
                             If DBA.DDEN = True Then
                                 tl = ""
                                 Continue For
@@ -530,13 +527,13 @@ Public Class UltiboardF
                         End If
                         tl = ""
                         WTF.WriteLine(obw, LineNo, tl)
-                        tl = "* " & ARAN(p).Net
+                        tl = "* " & ARAN(i).Net
                         ' Taken before the heading is written, so LNN is the line number of the
                         ' heading itself.
                         LNN = LineNo
                         WTF.WriteLine(obw, LineNo, tl)
-                        If DBA.IsEmptyNet(ARAN(p).Component, DBA.GetPin(i, ARAN), i, ARAN) = False Then
-                            tl = ARAN(p).Component & "-" & DBA.GetPin(i, ARAN) & ","
+                        If DBA.IsEmptyNet(ARAN(i).Component, DBA.GetPin(i, ARAN), i, ARAN) = False Then
+                            tl = ARAN(i).Component & "-" & DBA.GetPin(i, ARAN) & ","
                             net = 1
 
                         Else
@@ -562,7 +559,7 @@ Public Class UltiboardF
             Else
                 Select Case DBA.SubOutFileFormat
                     Case "5"
-                        tl = tl & ARAN(p).Component & "-" & DBA.GetPin(i, ARAN) & ","
+                        tl = tl & ARAN(i).Component & "-" & DBA.GetPin(i, ARAN) & ","
                 End Select
 
             End If
