@@ -174,7 +174,6 @@ Public Class AlmeTec
         Dim LastNetName As String = ""
         Dim FirstNet As Boolean = True
         Dim Cview As String = ""
-        Dim Pview As String = ""
         Dim NoPins As Integer = 0
         Dim LongestCompName As Integer = 0
         Dim Errors As String = ""
@@ -226,7 +225,7 @@ Public Class AlmeTec
                     Else
                         NetNameOK = True
                         'Add error to list of errors
-                        DBA.AddToET("EN", LineNo, True, "N", Cview, LastNetName, Pview, "I")
+                        DBA.AddToET("EN", LineNo, True, "N", Cview, LastNetName, Errors, "I")
                         Cview = WTF.LeftStr(ARAN(j).Net & Space(LongestCompName), LongestCompName)
                         'Go to next Net
                         GoTo NextNet
@@ -240,8 +239,8 @@ Public Class AlmeTec
             'Add the component and pin to the line
             Cview = Cview & " " & ARAN(j).Component & "-" & PinName
             'Check component and pin numbers
-            DBA.ChkOutVal("C", ARAN(j).Component, LineNo, True, "N", Cview, Pview)
-            DBA.ChkOutVal("PIN", PinName, LineNo, True, "N", Cview, Pview)
+            DBA.ChkOutVal("C", ARAN(j).Component, LineNo, True, "N", Cview, Errors)
+            DBA.ChkOutVal("PIN", PinName, LineNo, True, "N", Cview, Errors)
 
             'Increment Line if needed
             NoPins = NoPins + 1
@@ -271,8 +270,8 @@ NextNet:
         End If
 
         'Return to the calling program
-        NetErrors &= Pview
-        Return WTF.ToBool(Pview)
+        NetErrors &= Errors
+        Return WTF.ToBool(Errors)
     End Function
 
     Private Function WriteComponents(ByVal obw As IO.StreamWriter, ByRef LineNo As Integer, ByRef PartErrors As String, ByRef ARAP() As DBArrays.DBArrays.Part) As Boolean
@@ -376,7 +375,7 @@ NextNet:
         Dim FileType As String
         Dim LineNo As Integer
         Dim hasTL As Boolean
-        Dim gemx As IO.StreamReader
+        Dim obr As IO.StreamReader
         Dim NetsOK As Boolean
 
         Dim FileFound As Boolean
@@ -400,7 +399,7 @@ NextNet:
         hasEnd = False
         NetList = False
         'open the file for processing
-        gemx = New IO.StreamReader(filn)
+        obr = New IO.StreamReader(filn)
         ' GetFileType opens its own reader on the file. ln comes back as the line of the first
         ' punctuation error, if there was one.
         FileType = GetFileType(filn, LineNo)
@@ -418,21 +417,21 @@ NextNet:
                 ' count restarts here for the real read.
                 LineNo = 0
                 'Load the contents of the file into the data structure
-                While gemx.Peek <> -1
+                While obr.Peek <> -1
 
-                    CurrentLine = WTF.ReadLine(gemx, LineNo, False, False)
+                    CurrentLine = WTF.ReadLine(obr, LineNo, False, False)
                     'Read the Net List section
                     If UCase(CurrentLine) = "***NETLIST***" And NetList Then
                         hasNet = True
                         ' CurrentLine comes back holding the "***" line that ended the nets, so
                         ' the ***DONE*** test below still sees it in this pass.
-                        NetsOK = ReadNets(gemx, NetErrors, LineNo, CurrentLine)
+                        NetsOK = ReadNets(obr, NetErrors, LineNo, CurrentLine)
                     End If
                     If UCase(CurrentLine) = "***PARTS***" And Not NetList Then
                         'Read the part list
-                        hasComp = ReadComponents(gemx, PartErrors, LineNo, CurrentLine)
+                        hasComp = ReadComponents(obr, PartErrors, LineNo, CurrentLine)
                         NetList = True
-                        WTF.ResetPeek(gemx, LineNo)
+                        WTF.ResetPeek(obr, LineNo)
                     End If
                     If UCase(CurrentLine) = "***DONE***" Then hasEnd = True
                 End While
@@ -444,8 +443,8 @@ NextNet:
 
         'All done
         'Close the file
-        gemx.Close()
-        gemx.Dispose()
+        obr.Close()
+        obr.Dispose()
         DBA.LoadEnd(hasNet, Header, HeaderErrors, hasComp, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, hasTL, EndHdr, EndErrors, 0, "", 0, "", WireListFile, filn, True)
 
     End Sub

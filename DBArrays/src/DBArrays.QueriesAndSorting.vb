@@ -235,7 +235,7 @@ Partial Public Class DBArrays
     Dim Tsort As String
     Dim t As DataTable = New DataTable("DB")
     Dim Comp As String = ""
-    Dim NewStr As Integer = 0
+    Dim Start As Integer = 0
     Dim DV As DataView
     Dim Drv As DataRowView
     Dim Index As Integer
@@ -267,8 +267,8 @@ Partial Public Class DBArrays
         ' Right-aligns the designator suffix in 8 characters so numbers sort by length first: "R"
         ' & "2" gives "R       2", which sorts ahead of "R      12". Suffixes longer than 8 keep
         ' only their last 8 characters.
-        NewStr = Tsort.Length - 8
-        Tsort = Tsort.Substring(NewStr, 8)
+        Start = Tsort.Length - 8
+        Tsort = Tsort.Substring(Start, 8)
         Comp = .CompType & Tsort
         If Base Then
           t.Rows.Add(.Component, .CompType, .Part, .Package, .Library, .Value, .XRefID, Comp)
@@ -307,7 +307,7 @@ Partial Public Class DBArrays
     Dim Comp As String = ""
     Dim Pin As String = ""
     Dim Tc As String = ""
-    Dim NewStr As Integer = 0
+    Dim Start As Integer = 0
     Dim DV As DataView
     Dim Drv As DataRowView
     Dim Index As Integer
@@ -338,8 +338,8 @@ Partial Public Class DBArrays
         Tc = ARA(MyIndex).Component.Replace(C, "")
         If Tc = "" Then GoTo skipadd
         Tc = "        " & Tc
-        NewStr = Tc.Length - 8
-        Tc = Tc.Substring(NewStr, 8)
+        Start = Tc.Length - 8
+        Tc = Tc.Substring(Start, 8)
         Comp = C & Tc
       Else
         Comp = ""

@@ -223,7 +223,7 @@ Public Class EDWinF
         Dim cnet As String = ""
         Dim FirstNet As Boolean = True
         Dim XNet As String = ""
-        Dim XAdded As Boolean = False
+        Dim SkippedNet As Boolean = False
         Dim Errors As String = ""
         Dim PIN As String = ""
 
@@ -240,7 +240,7 @@ Public Class EDWinF
             If ARAN(k).Net <> cnet Then
                 ' Close the previous net. A net skipped as empty never had its opening written, so
                 ' it gets no ")".
-                If Not FirstNet And Not XAdded Then
+                If Not FirstNet And Not SkippedNet Then
                     S = ")"
                     WTF.WriteLine(obw, LineNo, S)
                 End If
@@ -248,12 +248,12 @@ Public Class EDWinF
                 'New net begins here...
                 FirstNet = False
                 cnet = ARAN(k).Net
-                XAdded = False
+                SkippedNet = False
                 ' With DDEN set, an empty net is left out entirely, heading included. Otherwise it
                 ' is logged as "EN" and written with no members.
                 If DBA.IsEmptyNet(ARAN(k).Component, PIN, k, ARAN) Then
                     If DBA.DDEN Then   'Don't output 'empty nets' if this option is true
-                        XAdded = True
+                        SkippedNet = True
                         GoTo SkipWrite
                     Else    'If false, then check for any empty nets.....
                         DBA.AddToET("EN", LineNo, True, "N", "", cnet, Errors, "I")
@@ -279,7 +279,7 @@ SkipWrite:
         Next k
 
         'Add the end parenthesis
-        If Not XAdded Then
+        If Not SkippedNet Then
             S = ")"
             WTF.WriteLine(obw, LineNo, S)
         End If
@@ -725,7 +725,7 @@ CloseFile:
         Dim XLine As String = ""
         Dim ln As Integer = 0
         Dim Skip As Boolean = False
-        Dim NoNets As Integer = 0
+        Dim NodeCount As Integer = 0
 
         'loop through the NODES section - til we see a ")"
         Do While obr.Peek <> -1
@@ -762,7 +762,7 @@ CloseFile:
                 If XnetAdded Then DBA.AddToET("EONNNF", LineNo, True, "N", tl, "", Errors, "E")
                 ' A net with exactly one member is reported as "SNN" at its heading line when the
                 ' next net opens. The last net is checked after the loop.
-                If NoNets = 1 Then DBA.AddToET("SNN", ln, True, "N", XLine, "", Errors, "I")
+                If NodeCount = 1 Then DBA.AddToET("SNN", ln, True, "N", XLine, "", Errors, "I")
                 XnetAdded = True
                 NetsPresent = False
                 ' Drop the leading "(", so "(GND" gives the net name "GND".
@@ -773,7 +773,7 @@ CloseFile:
                 Skip = True
                 ENPCount = LineNo
                 EmptyNet = True
-                NoNets = 0
+                NodeCount = 0
             Else
                 ' Split the Record
                 If WTF.GetSplitVals(tl, Comp, Pin, ",") = False Then
@@ -782,7 +782,7 @@ CloseFile:
                 DBA.AddNet(cnet, Comp, Pin, LineNo, ln, tl, XLine, Skip, Errors)
                 Skip = False
                 EmptyNet = False
-                NoNets = NoNets + 1
+                NodeCount = NodeCount + 1
             End If
 nextloop:
         Loop
@@ -790,7 +790,7 @@ nextloop:
         'OK, if there is no closing parens, then somethings wrong....
         DBA.AddToET("EOFE", LineNo, True, "C", "", "", Errors, "E")
 endnodes:
-        If NoNets = 1 Then DBA.AddToET("SNN", ln, True, "N", XLine, "", Errors, "I")
+        If NodeCount = 1 Then DBA.AddToET("SNN", ln, True, "N", XLine, "", Errors, "I")
 
         NetErrors = NetErrors & Errors
         Return WTF.ToBool(Errors)

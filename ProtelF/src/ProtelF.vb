@@ -26,26 +26,26 @@ Public Class ProtelF
     ''' </summary>
     Public Sub SaveWireList(ByVal filn As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         Dim LineNo As Integer
-        Dim EndE As Boolean
+        Dim NetsOK As Boolean
         Dim obw As System.IO.StreamWriter
         Dim PW As Boolean
         Dim SubFileType As String = ""
         LineNo = 1
         PW = False
-        EndE = False
+        NetsOK = False
         obw = New System.IO.StreamWriter(filn)
         ' With DSO set, the sorted arrays are written; otherwise the unsorted ones.
         If DBA.DSO Then
             PW = WriteComponents(obw, LineNo, PartErrors, DBA.SortedParts)
-            EndE = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
+            NetsOK = WriteNets(obw, LineNo, NetErrors, DBA.SortedNets)
         Else
             PW = WriteComponents(obw, LineNo, PartErrors, DBA.Parts)
-            EndE = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
+            NetsOK = WriteNets(obw, LineNo, NetErrors, DBA.Nets)
         End If
         ' The file is closed before SaveEnd gets the results.
         obw.Close()
         obw.Dispose()
-        DBA.SaveEnd(PW, PartHdr, PartErrors, True, "", "", EndE, NetHdr, NetErrors, WireListFile, filn, True)
+        DBA.SaveEnd(PW, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
     ''' <summary>
     ''' Expects the entries of one net to sit next to each other. A change in the Net value closes
@@ -53,14 +53,14 @@ Public Class ProtelF
     ''' </summary>
     Private Function WriteNets(ByVal obw As System.IO.StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ARAN() As DBArrays.DBArrays.Net) As Boolean
         Dim Mline As String = ""
-        Dim LN3 As String = ""
+        Dim PrevNet As String = ""
         Dim FN As Boolean = True
         Dim TR As String = ""
         Dim Pinn As String = ""
         Dim SkipNet As Boolean = False
         For i As Integer = 0 To UBound(ARAN) - 1
             Pinn = DBA.GetPin(i, ARAN)
-            If LN3 <> ARAN(i).Net Then
+            If PrevNet <> ARAN(i).Net Then
                 ' FN stops a ")" from being written before the first net.
                 If Not FN Then
                     Mline = ")"
@@ -72,7 +72,7 @@ Public Class ProtelF
                 Else
                     FN = False
                 End If
-                LN3 = ARAN(i).Net
+                PrevNet = ARAN(i).Net
                 If DBA.IsEmptyNet(ARAN(i).Component, Pinn, i, ARAN) Then
                     ' With DDEN set, an empty net is dropped. SkipNet then also stops the ")" that
                     ' would close it.
@@ -80,12 +80,12 @@ Public Class ProtelF
                         SkipNet = True
                         GoTo NextNet
                     Else
-                        DBA.AddToET("EN", LineNo + 1, True, "N", "", LN3, TR, "I")
+                        DBA.AddToET("EN", LineNo + 1, True, "N", "", PrevNet, TR, "I")
                     End If
                 End If
                 Mline = "("
                 WTF.WriteLine(obw, LineNo, Mline)
-                Mline = LN3
+                Mline = PrevNet
                 WTF.WriteLine(obw, LineNo, Mline)
             End If
             Mline = ARAN(i).Component & "-" & Pinn
@@ -357,7 +357,7 @@ NextNet:
     Private Function ReadNets(ByVal obr As System.IO.StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String, ByRef NCount As Integer) As Boolean
         Dim CPinNo As String = ""
         Dim PN As String = ""
-        Dim ReadLine As Boolean = True
+        Dim UseCallerLine As Boolean = True
         Dim BN As String = ""
         Dim NC As Boolean = True
         Dim op As Boolean = False
@@ -371,11 +371,11 @@ NextNet:
 
         NCount = WTF.UpdateCount(tl, NCount, "(", ")")
         Do While obr.Peek <> -1
-            If Not ReadLine Then
+            If Not UseCallerLine Then
                 tl = WTF.ReadLine(obr, LineNo, True, False)
                 NCount = WTF.UpdateCount(tl, NCount, "(", ")")
             Else
-                ReadLine = False
+                UseCallerLine = False
             End If
             ' A "(" seen while a net is still open is recorded as NETMM with ")" expected.
             If tl = "(" Then
@@ -447,7 +447,7 @@ Fin:
     ''' </summary>
     Private Function ReadComponents(ByVal obr As System.IO.StreamReader, ByRef PartErrors As String, ByRef LineNo As Integer, ByRef tl As String, ByRef PCount As Integer, ByVal FileType As String) As Boolean
         Dim comp As String = ""
-        Dim ReadLine As Boolean
+        Dim UseCallerLine As Boolean
         Dim fno As Integer
         Dim PKG As String = ""
         Dim AddPart As Boolean = True
@@ -456,13 +456,13 @@ Fin:
         Dim PrtNote As String = ""
         Dim PartT As String = ""
         Dim SPT As Boolean = False
-        fno = 7 : ReadLine = True : PrtNote = ""
+        fno = 7 : UseCallerLine = True : PrtNote = ""
         Do While obr.Peek <> -1
-            If Not ReadLine Then
+            If Not UseCallerLine Then
                 tl = WTF.ReadLine(obr, LineNo, True, False)
                 PCount = WTF.UpdateCount(tl, PCount, "[", "]")
             Else
-                ReadLine = False
+                UseCallerLine = False
             End If
             ' Long files skip every blank line, so empty values such as DESCRIPTION are never
             ' counted as fields.

@@ -139,7 +139,7 @@ Public Class UltimateF
     Public Sub SaveWireList(ByVal filn As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef WireListFile As String, ByRef ProjectName As String)
         Dim Nets() As DBArrays.DBArrays.Net
         Dim PrevNet As String = ""
-        Dim Added As Boolean
+        Dim EmptyNet As Boolean
         Dim NetError As String
         Dim PNI As Integer = 0
         Dim pin As String = ""
@@ -162,7 +162,7 @@ Public Class UltimateF
         WTF.WriteLine(S, mLineNo, rec)
         Dim NCnt As Integer = 0
         Dim pn As Integer = 0
-        Dim NetNo As String = ""
+        Dim OutLine As String = ""
         Dim WriteNet As Boolean = False
         For i = 0 To UBound(Nets) - 1
 
@@ -170,8 +170,8 @@ Public Class UltimateF
             If PrevNet <> Nets(i).Net Then
                 PrevNet = Nets(i).Net
                 NCnt = 0
-                Added = DBA.IsEmptyNet(Nets(i).Component, pin, i, Nets)
-                If Added = True Then
+                EmptyNet = DBA.IsEmptyNet(Nets(i).Component, pin, i, Nets)
+                If EmptyNet = True Then
                     If DBA.DDEN = False Then
                         ' A node line still pending is flushed before this header, so the header
                         ' lands one line later.
@@ -188,28 +188,28 @@ Public Class UltimateF
                 End If
                 ' Each net's nodes build up on one line, each followed by a comma, and that line
                 ' is written when the next net starts.
-                If NetNo <> "" Then WTF.WriteLine(S, mLineNo, NetNo)
+                If OutLine <> "" Then WTF.WriteLine(S, mLineNo, OutLine)
                 ' Nets are numbered in output order, not by name. When the file is loaded again, a
                 ' numeric name comes back as "NET" plus the number.
-                NetNo = "* " & WTF.PadRight(Format(PNI, ""), 11) & "(WIDTH=1.00)"
-                WTF.WriteLine(S, mLineNo, NetNo)
-                NetNo = ""
+                OutLine = "* " & WTF.PadRight(Format(PNI, ""), 11) & "(WIDTH=1.00)"
+                WTF.WriteLine(S, mLineNo, OutLine)
+                OutLine = ""
                 PNI = PNI + 1
             End If
             If DBA.IsEmptyNet(Nets(i).Component, pin, i, Nets) = False Then
                 WriteNet = True
-                NetNo &= Nets(i).Component & "-" & pin & ","
+                OutLine &= Nets(i).Component & "-" & pin & ","
                 NCnt = NCnt + 1
-                DBA.ChkOutVal("C", Nets(i).Component, mLineNo, True, "N", NetNo, NetError)
-                DBA.ChkOutVal("PIN", pin, mLineNo, True, "N", NetNo, NetError)
+                DBA.ChkOutVal("C", Nets(i).Component, mLineNo, True, "N", OutLine, NetError)
+                DBA.ChkOutVal("PIN", pin, mLineNo, True, "N", OutLine, NetError)
             Else : WriteNet = False
             End If
         Next
-        If NetNo <> "" Then WTF.WriteLine(S, mLineNo, NetNo)
-        NetNo = ""
-        WTF.WriteLine(S, mLineNo, NetNo)
-        NetNo = "++++ END OF LIST ++++"
-        WTF.WriteLine(S, mLineNo, NetNo)
+        If OutLine <> "" Then WTF.WriteLine(S, mLineNo, OutLine)
+        OutLine = ""
+        WTF.WriteLine(S, mLineNo, OutLine)
+        OutLine = "++++ END OF LIST ++++"
+        WTF.WriteLine(S, mLineNo, OutLine)
         S.Close()
         S.Dispose()
         NetErrors &= NetError
@@ -427,7 +427,7 @@ lv2next:
         Dim NetName As String = ""
         Dim NetError As String = ""
         Dim PinLineNo As Integer
-        Dim EmptyNet As Boolean
+        Dim FirstNode As Boolean
         Dim VL As Integer
         Dim NetFnd As Integer = 0
         Dim pnc As Integer = 0
@@ -474,8 +474,8 @@ lv2next:
                     NetName = "NET" & NetName
                 End If
                 pnc = 0
-                ' EmptyNet is True only for a net's first node passed to AddNet.
-                EmptyNet = True
+                ' FirstNode is True only for a net's first node passed to AddNet.
+                FirstNode = True
                 GoTo lv2next
             End If
             VL = WTF.SplitString(tl, ",")
@@ -486,8 +486,8 @@ lv2next:
                     ' The node is logged and still added.
                     DBA.AddToET("NODEMM", LineNo, True, "N", WTF.Aray(i), "-", NetError, "E")
                 End If
-                DBA.AddNet(NetName, CompID, PinNo, LineNo, NodeLineNo, tl, NodeLineRec, EmptyNet, NetError)
-                EmptyNet = False
+                DBA.AddNet(NetName, CompID, PinNo, LineNo, NodeLineNo, tl, NodeLineRec, FirstNode, NetError)
+                FirstNode = False
             Next
 lv2next:
         Loop

@@ -184,7 +184,7 @@ l10:
                             ByRef PartErrors As String, ByRef NetHdr As String, ByRef NetErrors As String, ByRef EndHdr As String, ByRef EndErrors As String, _
                             ByRef WireListFile As String, ByRef ProjectName As String)
 
-        Dim tls, projpart As String
+        Dim tls, FileType As String
         Dim LineNo, Spaces As Integer 'counter
         Dim HaveHeader, HavePart, HaveNets, HaveEnd As Boolean
 
@@ -202,12 +202,12 @@ l10:
         Spaces = 0
 
         Dim obr As New StreamReader(filn)
-        projpart = GetFileType(filn, LineNo)
+        FileType = GetFileType(filn, LineNo)
 
         ' The body is parsed only when the file is recognised as Standard, no required
         ' characters are left over and no stray punctuation was found. LoadEnd runs in every
         ' case.
-        If projpart = "" Or needs <> "" Then
+        If FileType = "" Or needs <> "" Then
             DBA.AddToET("IFF", 0, True, "F", "", "", HeaderErrors, "C")
 
             If needs <> "" Then
@@ -327,7 +327,7 @@ l10:
     Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
 
         Dim net, p1, p2, Errors, lnet As String
-        Dim quotes, spaces, nets, ll As Integer
+        Dim quotes, spaces, PinCount, ll As Integer
         Dim tse As Boolean
         net = ""
         p1 = ""
@@ -338,7 +338,7 @@ l10:
         lnet = ""
         ll = 0 'LineNo
         spaces = 0
-        nets = 0
+        PinCount = 0
 
         While Not obr.Peek = -1
             ' On entry tl already holds the line that caused the call, so the first pass
@@ -377,14 +377,14 @@ l10:
                     ' A new .ADD_TER closes the previous net. If exactly one pin was added to
                     ' that net, SNN is logged against its .ADD_TER line (ll, lnet). Rows with
                     ' both fields empty do not count toward nets.
-                    If nets = 1 Then
+                    If PinCount = 1 Then
                         DBA.AddToET("SNN", ll, True, "N", lnet, "", Errors, "I")
                     End If
                     net = WTF.Aray(3)
                     lnet = tl
 
                     ll = LineNo
-                    nets = 0
+                    PinCount = 0
 
                 Else
                     If UCase(WTF.Aray(0)) = ".TER" Then
@@ -428,7 +428,7 @@ l10:
                     DBA.AddEmptyNet(net, ll, lnet, Errors)
                 Else
                     DBA.AddNet(net, p1, p2, LineNo, ll, tl, lnet, True, Errors)
-                    nets += 1
+                    PinCount += 1
                 End If
             End If
 nextline:
@@ -438,7 +438,7 @@ nextline:
         ' for the last net.
         DBA.AddToET("EOFE", LineNo, True, "N", tl, "", Errors, "C")
 endnets:
-        If nets = 1 Then
+        If PinCount = 1 Then
             DBA.AddToET("SNN", ll, True, "N", lnet, "", Errors, "I")
         End If
         NetErrors = NetErrors & Errors

@@ -74,7 +74,7 @@ Public Class VutraxF
         Dim CompRef As String = ""
         Dim line As String = ""
         Dim Pkg As String = ""
-        Dim PartDigitCount As Integer = 0
+        Dim PkgWidth As Integer = 0
         Dim Parterr As String = ""
         line = ""
         WTF.WriteLine(obw, LineNo, line)
@@ -97,11 +97,11 @@ Public Class VutraxF
             Else
                 Pkg = DBA.XPkg
             End If
-            If Len(Pkg) > PartDigitCount Then PartDigitCount = Len(Pkg)
+            If Len(Pkg) > PkgWidth Then PkgWidth = Len(Pkg)
         Next j
         ' Only widths under 10 are widened, to 14, and widths 10 to 13 stay as they are. Example:
         ' widest package "DIP14" (5) gives 14, while widest "SOIC-16-WIDE" (12) stays 12.
-        If PartDigitCount < 10 Then PartDigitCount = 14
+        If PkgWidth < 10 Then PkgWidth = 14
 
         For i = 0 To UBound(ARAP) - 1
             If DBA.DSO Then
@@ -117,7 +117,7 @@ Public Class VutraxF
             ' Each part line is reference, package and a "?" placeholder. The reader expects
             ' exactly these three fields when "?" is present.
             CompRef = WTF.PadRight(ARAP(i).Component, 18)
-            Pkg = WTF.PadRight(Pkg, PartDigitCount)
+            Pkg = WTF.PadRight(Pkg, PkgWidth)
             line = CompRef & Pkg & "?"
             ' LineNo + 1 is the number this line will have once written, so errors point at the
             ' output line.
@@ -142,7 +142,7 @@ Public Class VutraxF
         Dim line As String = ""
         Dim oldnet As String = ""
         Dim NetLen As Integer = 0
-        Dim Linecount As Integer = 0
+        Dim CompWidth As Integer = 0
         Dim PinLen As Integer = 0
         Dim AltPinLen As Integer = 0
         Dim CPLen As Integer = 0
@@ -152,7 +152,7 @@ Public Class VutraxF
         line = ""
         For i = 0 To UBound(ARAN) - 1
             If Len(ARAN(i).Net) > NetLen Then NetLen = Len(ARAN(i).Net)
-            If Len(ARAN(i).Component) > Linecount Then Linecount = Len(ARAN(i).Component)
+            If Len(ARAN(i).Component) > CompWidth Then CompWidth = Len(ARAN(i).Component)
             If Len(ARAN(i).Pin) > PinLen Then PinLen = Len(ARAN(i).Pin)
             If Len(ARAN(i).AltPin) > AltPinLen Then AltPinLen = Len(ARAN(i).AltPin)
         Next i
@@ -162,8 +162,8 @@ Public Class VutraxF
         ' The column must fit a component plus either its Pin or AltPin plus the separating space,
         ' with a minimum of 7. The longest component and the longest pin may come from different
         ' entries. Example: component "U12" (3) and pin "14" (2) give 5 + 1 = 6, raised to 7.
-        If (Linecount + PinLen) > CPLen Then CPLen = (Linecount + PinLen)
-        If (Linecount + AltPinLen) > CPLen Then CPLen = (Linecount + AltPinLen)
+        If (CompWidth + PinLen) > CPLen Then CPLen = (CompWidth + PinLen)
+        If (CompWidth + AltPinLen) > CPLen Then CPLen = (CompWidth + AltPinLen)
         If (CPLen + 1) < 7 Then
             CPLen = 7
         Else
@@ -221,7 +221,7 @@ Public Class VutraxF
         Dim CompRef As String = ""
         Dim ThisPin As String = ""
         Dim writePkg As Boolean = True
-        Dim threePer As Integer = 0
+        Dim PairsOnLine As Integer = 0
         Dim Pkg As String = ""
         Dim Neterr As String = ""
 
@@ -254,19 +254,19 @@ Public Class VutraxF
                 If UCase(ARAN(i).Component) = UCase(CompRef) Then
                     deviceLine = deviceLine & "      " & ThisPin & " " & ARAN(i).Net
                     DBA.CheckCP(ARAN(i).Component, ThisPin, i, LineNo, line, Neterr, ARAN)
-                    threePer = threePer + 1
-                    If threePer = 5 Then
+                    PairsOnLine = PairsOnLine + 1
+                    If PairsOnLine = 5 Then
                         If ARAN(CompCount + 1).Net = ARAN(CompCount).Net Then
                             WTF.WriteLine(obw, LineNo, deviceLine)
                             deviceLine = ""
-                            threePer = 0
+                            PairsOnLine = 0
                         End If
                     End If
                 End If
             Next i
             ' A blank line separates parts but is not written after the last part.
             If deviceLine <> "" Then WTF.WriteLine(obw, LineNo, deviceLine)
-            threePer = 0
+            PairsOnLine = 0
             deviceLine = ""
             If CompCount < UBound(DBA.Parts) - 1 Then WTF.WriteLine(obw, LineNo, deviceLine)
         Next CompCount
@@ -426,7 +426,7 @@ PartsDone:
         Return WTF.ToBool(Parterr)
     End Function
     '-----------------<<  r e a d   p i n l i s t   N e t s  >>-----------------
-    Private Function ReadPinListNets(ByVal obr As StreamReader, ByRef PartErrors As String,
+    Private Function ReadPinListNets(ByVal obr As StreamReader, ByRef NetErrors As String,
                                      ByRef LineNo As Integer, ByRef tl As String) As Boolean
         Dim Neterr As String = ""
         Dim Net As String = ""
@@ -434,7 +434,7 @@ PartsDone:
         Dim NetLine As String = ""
         Dim Component As String = ""
         Dim Pin As String = ""
-        Dim EndMe As Boolean = False
+        Dim NewNet As Boolean = False
         Dim Residue As Integer = 0
         Dim Netcount As Integer = 0
         While obr.Peek() <> -1                   'read the file line by line
@@ -452,7 +452,7 @@ PartsDone:
                     NetLine = tl
                     NetLineNo = LineNo
                     Net = WTF.Aray(1)
-                    EndMe = True
+                    NewNet = True
                     Netcount = 0
                     ' Drops "name" and the net name so pairs start at index 0, as on continuation
                     ' lines, which reuse the last Net.
@@ -472,9 +472,9 @@ PartsDone:
                 For i = 0 To Residue - 1 Step 2
                     Component = WTF.Aray(i)                'get the component
                     Pin = WTF.Aray(i + 1)                  'get the pin
-                    DBA.AddNet(Net, Component, Pin, LineNo, NetLineNo, Pin & " " & Component, NetLine, EndMe, Neterr)
-                    ' EndMe is True only for the first pair after a name line.
-                    EndMe = False
+                    DBA.AddNet(Net, Component, Pin, LineNo, NetLineNo, Pin & " " & Component, NetLine, NewNet, Neterr)
+                    ' NewNet is True only for the first pair after a name line.
+                    NewNet = False
                     Netcount = Netcount + 1
                 Next i
             End If
@@ -482,7 +482,7 @@ PartsDone:
         DBA.AddToET("EOFE", LineNo, True, "C", tl, "", Neterr, "E")  'Got to End of file before end of wires so report it
 NetsDone:
         If Netcount = 1 Then DBA.AddToET("SNN", NetLineNo, True, "N", NetLine, "", Neterr, "I")
-        PartErrors &= Neterr
+        NetErrors &= Neterr
         Return WTF.ToBool(Neterr)
     End Function
     '-----------------<<  r e a d   n e t s  >>-----------------

@@ -189,24 +189,24 @@ ned:    Next Zn
         DBA.LoadEnd(GoodHead, Header, HeaderErrors, GP, PartHeader, PartErrors, True, "", "", GN, NetHdr, NetErrors, True, "", "", 0, "", 0, "", WireListFile, filn, True)
     End Sub
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
-        Dim dud As String = "'", FVal As String = "", HFI As Boolean = False, EFH As Boolean = False
+        Dim tl As String = "'", FVal As String = "", HFI As Boolean = False, EFH As Boolean = False
         Dim esnv As Boolean = False, EPH As Boolean = False, PErrLn As Integer = 0
         Dim ver As Integer = 0, PErrs As String = ""
         Dim reader As StreamReader = New StreamReader(filn)
         While Not reader.Peek() = -1
-            dud = UCase(WTF.ReadLine(reader, ln, False, False)) : If dud = "" Then Continue While Else ver = WTF.SplitString(dud, " ") : If WTF.Aray(0) = "%NET" Then HFI = True
+            tl = UCase(WTF.ReadLine(reader, ln, False, False)) : If tl = "" Then Continue While Else ver = WTF.SplitString(tl, " ") : If WTF.Aray(0) = "%NET" Then HFI = True
             ' A net line with ver tokens has one name "\N\" (2 backslashes) and ver-1 nodes
             ' "\C\-\P\" (4 backslashes and 1 hyphen each). For example, "\GND\ \U1\-\3\ \U2\-\7\"
             ' has 3 tokens, 10 backslashes and 2 hyphens.
-            If EFH = False And HFI = True And EPH = False Then If WTF.LeftStr(WTF.Aray(0), 1) = "\" And WTF.RightStr(WTF.Aray(0), 1) = "\" Then If dud.Split(WTF.BackSlash).Length - 1 = ver * 4 - 2 And dud.Split(WTF.Hyphen).Length - 1 = ver - 1 Then EFH = True
+            If EFH = False And HFI = True And EPH = False Then If WTF.LeftStr(WTF.Aray(0), 1) = "\" And WTF.RightStr(WTF.Aray(0), 1) = "\" Then If tl.Split(WTF.BackSlash).Length - 1 = ver * 4 - 2 And tl.Split(WTF.Hyphen).Length - 1 = ver - 1 Then EFH = True
             If WTF.Aray(0) = "%PART" Then EPH = True
             ' Every token on a part line is "\X\". For example, "\RES\ \R1\ \R2\" has 3 tokens and
             ' 6 backslashes.
-            If esnv = False And EPH = True Then If dud.Split(WTF.BackSlash).Length - 1 = ver * 2 Then esnv = True
+            If esnv = False And EPH = True Then If tl.Split(WTF.BackSlash).Length - 1 = ver * 2 Then esnv = True
             ' Punctuation is checked only after a valid net or part line has been seen, and only
             ' the first offending line is kept.
-            If PErrLn = 0 Then If EFH Or esnv Then If DBA.HasPuncuation(dud, "({[""'=,:;#|!^") = True Then PErrLn = ln : PErrs = DBA.PunctuationErr
-            needs = DBA.NeedsPunctuation(dud, needs)
+            If PErrLn = 0 Then If EFH Or esnv Then If DBA.HasPuncuation(tl, "({[""'=,:;#|!^") = True Then PErrLn = ln : PErrs = DBA.PunctuationErr
+            needs = DBA.NeedsPunctuation(tl, needs)
         End While
         If HFI = True And EFH = True And EPH = True And esnv = True Then FVal = "Standard"
         ' Puts back the error text of the first offending line, so LoadWireList reports that line.
@@ -236,17 +236,17 @@ ned:    Next Zn
     Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean  ' This function reads the netlist data from the file
         Dim errs As String = "", NetNm As String = "", FN As Boolean = True
         Dim CN As String = "", PL As Integer = 0, VS() As String = {"", "", ""}
-        Dim RV As Integer = 0, snn As String = "", SNLine As Integer = 0, SNCount As Integer = 0, Machine As Boolean = False
+        Dim RV As Integer = 0, snn As String = "", SNLine As Integer = 0, SNCount As Integer = 0, IsContinuation As Boolean = False
         While obr.Peek <> -1
             If FN = True Then FN = False Else tl = WTF.ReadLine(obr, LineNo, True, False)
             If tl = "" Then Continue While
             ' A leading "*" marks a continuation line. Its nodes join the current net without
             ' parsing a net name.
-            If WTF.LeftStr(tl, 1) = "*" Then tl = WTF.TrimIt(tl, "*") : Machine = True
+            If WTF.LeftStr(tl, 1) = "*" Then tl = WTF.TrimIt(tl, "*") : IsContinuation = True
             If WTF.LeftStr(tl, 1) = "%" Then Exit While
             RV = WTF.SplitString(tl, " ")
-            If Machine = True Then
-                Machine = False
+            If IsContinuation = True Then
+                IsContinuation = False
             Else
                 PL = WTF.Aray(0).Split(WTF.BackSlash).Length - 1
                 If PL <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", NetNm, "\", errs, "E")
@@ -291,25 +291,25 @@ nod:    End While
         Return WTF.ToBool(errs)
     End Function
     Private Function ReadParts(ByVal obr As StreamReader, ByRef PartErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean  ' This function reads the partlist data from the file
-        Dim PN As String = "", Comp As String = "", PartLength As Integer = 0
+        Dim PN As String = "", Comp As String = "", SlashCount As Integer = 0
         Dim errs As String = "", CPL As Integer = 0, FN As Boolean = True
-        Dim sp As String = "", CP As Boolean = False, Machine As Boolean = False
+        Dim sp As String = "", CP As Boolean = False, IsContinuation As Boolean = False
         While obr.Peek <> -1
             tl = WTF.ReadLine(obr, LineNo, True, False)
             If tl = "" Then Continue While
-            If WTF.LeftStr(tl, 1) = "*" Then tl = Trim(WTF.RightStr(tl, Len(tl) - 1)) : Machine = True
+            If WTF.LeftStr(tl, 1) = "*" Then tl = Trim(WTF.RightStr(tl, Len(tl) - 1)) : IsContinuation = True
             CPL = WTF.SplitString(tl, " ")
-            If Machine = True Then
-                Machine = False
+            If IsContinuation = True Then
+                IsContinuation = False
             Else
                 PN = WTF.Aray(0)
-                PartLength = WTF.Aray(0).Split(WTF.BackSlash).Length - 1
-                If PartLength <> 2 Then DBA.AddToET("PRTBM", LineNo, True, "C", PN, "\", errs, "E")
+                SlashCount = WTF.Aray(0).Split(WTF.BackSlash).Length - 1
+                If SlashCount <> 2 Then DBA.AddToET("PRTBM", LineNo, True, "C", PN, "\", errs, "E")
                 PN = WTF.TrimIt(PN, "\") : For Zn As Integer = 0 To CPL - 1 : WTF.Aray(Zn) = WTF.Aray(Zn + 1) : Next Zn : CPL = WTF.RedimIt(WTF.Aray, CPL - 1)
             End If
             ' CP is True only for the first component on each line, continuation lines included.
             CP = True : For Zh As Integer = 0 To CPL - 1
-                Comp = WTF.Aray(Zh) : PartLength = Comp.Split(WTF.BackSlash).Length - 1 : If PartLength <> 2 Then DBA.AddToET("CBM", LineNo, True, "C", Comp, "\", errs, "E")
+                Comp = WTF.Aray(Zh) : SlashCount = Comp.Split(WTF.BackSlash).Length - 1 : If SlashCount <> 2 Then DBA.AddToET("CBM", LineNo, True, "C", Comp, "\", errs, "E")
                 Comp = WTF.TrimIt(Comp, "\") : DBA.AddComponent(Comp, CP, PN, False, "", False, "", False, "", LineNo, tl, True, errs)
                 CP = False
             Next Zh
