@@ -250,8 +250,8 @@ Public Class EDIF200F
         pl(0).pin(0) = ""
         pl(0).name(0) = ""
         Dim pin(0), name(0), dir(0), ddir(0) As String
-        Dim Pnnm, dirx, xdir, Comp, Erx As String
-        Pnnm = "" : Comp = "" : dirx = "" : xdir = "" : Erx = ""
+        Dim PinNo, dirx, xdir, PinName, Erx As String
+        PinNo = "" : PinName = "" : dirx = "" : xdir = "" : Erx = ""
         Dim x, y As Integer
         ' The loop stops one short of UBound, which matches the trailing empty slot these
         ' arrays carry. pl is built the same way: each new entry is filled first and then one
@@ -335,16 +335,16 @@ Public Class EDIF200F
                 If pl(y).pin(i) <> "" Then
                     Line = "     (port"
                     Call WTF.WriteLine(obw, LineNo, Line)
-                    Pnnm = VB.Trim(pl(y).pin(i))
-                    Comp = VB.Trim(pl(y).name(i))
+                    PinNo = VB.Trim(pl(y).pin(i))
+                    PinName = VB.Trim(pl(y).name(i))
                     dirx = VB.Trim(pl(y).dir(i))
                     ' xdir is read only when dirx is empty, so it is refreshed only then.
                     If dirx = "" Then xdir = VB.Trim(pl(y).ddir(i))
                     ' The "&" prefix is EDIF's escape for identifiers that do not start with a
                     ' letter. Pin "1", for example, becomes "&1". ReadExternalPorts strips it
                     ' again on load.
-                    Line = "      (rename &" & Pnnm & " """ & Comp & """)"
-                    DBA.ChkOutVal("PIN", Pnnm, LineNo, True, "C", Line, Erx)
+                    Line = "      (rename &" & PinNo & " """ & PinName & """)"
+                    DBA.ChkOutVal("PIN", PinNo, LineNo, True, "C", Line, Erx)
                     Call WTF.WriteLine(obw, LineNo, Line)
                     If dirx <> "" Then
                         Line = "      (direction " & dirx & ")"

@@ -124,7 +124,7 @@ Public Class OrCADPCBF
         Dim First As Boolean = True
         Dim PartError As String = ""
         Dim NetError As String = ""
-        Dim Jumper As Boolean = False
+        Dim EmptyNet As Boolean = False
 
         sline = "(PATH,OrCAD()"
         WTF.WriteLine(obw, LineNo, sline)
@@ -171,24 +171,24 @@ Public Class OrCADPCBF
             If tNet <> ARAN(i).Net Then
                 tNet = ARAN(i).Net
                 If DBA.IsEmptyNet(ARAN(i).Component, Pin, i, ARAN) Then
-                    Jumper = True
-                    ' Jumper stays set until the next net starts. With DDEN on, neither the header
+                    EmptyNet = True
+                    ' EmptyNet stays set until the next net starts. With DDEN on, neither the header
                     ' nor any entry of an empty net is written. With DDEN off, the header is
                     ' written and EN logged, but no node lines.
                     If DBA.DDEN Then Continue For
                 Else
-                    Jumper = False
+                    EmptyNet = False
                 End If
 
                 ' The first net has no predecessor to close. Every later net first writes "    )"
                 ' for the one before.
                 If First Then
                     First = False
-                    If Jumper Then
+                    If EmptyNet Then
                         DBA.AddToET("EN", LineNo, True, "N", "", tNet, NetError, "I")
                     End If
                 Else
-                    If Jumper Then
+                    If EmptyNet Then
                         DBA.AddToET("EN", LineNo, True, "N", "", tNet, NetError, "I")
                     End If
                     sline = "    )"
@@ -199,7 +199,7 @@ Public Class OrCADPCBF
                 WTF.WriteLine(obw, LineNo, sline)
             End If
 
-            If Not Jumper Then
+            If Not EmptyNet Then
                 sline = "      " & ARAN(i).Component & vbTab & "," & Pin
                 DBA.CheckCP(ARAN(i).Component, Pin, i, LineNo, sline, NetError, ARAN)
                 WTF.WriteLine(obw, LineNo, sline)
@@ -233,7 +233,7 @@ Public Class OrCADPCBF
         Dim First As Boolean = True
         Dim PartError As String = ""
         Dim NetError As String = ""
-        Dim Jumper As Boolean = False
+        Dim EmptyNet As Boolean = False
         Dim Dir As String
         Dim PinName As String
 
@@ -536,7 +536,7 @@ Public Class OrCADPCBF
         Dim tcnt As Integer = 0
         Dim PartError As String = ""
         Dim NetError As String = ""
-        Dim Jumper As Boolean = False
+        Dim EmptyNet As Boolean = False
 
         sline = "*MASSTECK"
         WTF.WriteLine(obw, LineNo, sline)
@@ -588,15 +588,15 @@ Public Class OrCADPCBF
             If tNet <> ARAN(i).Net Then
                 tNet = ARAN(i).Net
                 If DBA.IsEmptyNet(ARAN(i).Component, Pin, i, ARAN) Then
-                    Jumper = True
+                    EmptyNet = True
                     If DBA.DDEN Then Continue For
                 Else
-                    Jumper = False
+                    EmptyNet = False
                 End If
 
                 If NeedsLine Then
                     NeedsLine = False
-                    If Jumper Then
+                    If EmptyNet Then
                         DBA.AddToET("EN", LineNo, True, "N", "", tNet, NetError, "I")
                     End If
                 Else
@@ -613,7 +613,7 @@ Public Class OrCADPCBF
                     sline = ""
                     WTF.WriteLine(obw, LineNo, sline)
                     WTF.WriteLine(obw, LineNo, sline)
-                    If Jumper Then
+                    If EmptyNet Then
                         DBA.AddToET("EN", LineNo, True, "N", "", tNet, NetError, "I")
                     End If
                 End If
@@ -1480,10 +1480,10 @@ Public Class OrCADPCBF
         Dim NS As Boolean = False
         Dim SNE As Boolean = False
         Dim NSE As Boolean = False
-        Dim PS As Boolean = False
-        Dim PSE As Boolean = False
-        Dim Bus As Boolean = False
-        Dim BusE As Boolean = False
+        Dim GndS As Boolean = False
+        Dim GndE As Boolean = False
+        Dim PwrS As Boolean = False
+        Dim PwrE As Boolean = False
 
         'Temporary variables
         Dim tstr2 As String = ""
@@ -1517,18 +1517,18 @@ Public Class OrCADPCBF
             ElseIf UCase(tl).Contains("END_NETS") Then
                 NSE = True
             ElseIf UCase(tl).Contains("BEGIN_GROUND") Then
-                PS = True
+                GndS = True
             ElseIf UCase(tl).Contains("END_GROUND") Then
-                PSE = True
+                GndE = True
             ElseIf UCase(tl).Contains("BEGIN_POWER") Then
-                Bus = True
+                PwrS = True
             ElseIf UCase(tl).Contains("END_POWER") Then
-                BusE = True
+                PwrE = True
             ElseIf UCase(tl).Contains("BEGIN_E-NETS") Then
                 CS = True
             ElseIf UCase(tl).Contains("END_E-NETS") Then
                 CSE = True
-            ElseIf (NS And Not NSE) Or (PS And Not PSE) Or (Bus And Not BusE) Then
+            ElseIf (NS And Not NSE) Or (GndS And Not GndE) Or (PwrS And Not PwrE) Then
 
                 ' A net line has the form NET1:U1(1:A),R2(2:B). A line without a colon is reported
                 ' and skipped.
@@ -1643,7 +1643,7 @@ Public Class OrCADPCBF
         Dim p1 As Integer = 0
         Dim p2 As Integer = 0
         Dim p3 As Integer = 0
-        Dim margin As Boolean = False
+        Dim NetOpen As Boolean = False
         Dim NetCnt As Integer = 0
         Dim bline As String = ""
         Dim nline As Integer = 0
@@ -1660,7 +1660,7 @@ Public Class OrCADPCBF
             ' NetCnt resets at every net start, so two closing parentheses in a row end the
             ' section: the one after the last net and the one closing NODES.
             If tl = ")" Then 'end of nodes
-                margin = False
+                NetOpen = False
                 NetCnt += 1
                 If NetCnt = 2 Then Exit While
                 Continue While
@@ -1686,14 +1686,14 @@ Public Class OrCADPCBF
             End If
 
             ' A new net closes the previous one. No nodes makes it an empty net, and exactly one
-            ' node a single-node net. If margin is still set, the previous net never got its
+            ' node a single-node net. If NetOpen is still set, the previous net never got its
             ' closing parenthesis.
             If WTF.LeftStr(tl, 1) = "(" And rnum = 1 Then
                 If IsEmptyNet Then DBA.AddEmptyNet(ONetName, nline, bline, tstr)
                 If ncnt = 1 Then DBA.AddToET("SNN", nline, True, "N", bline, "", tstr, "I")
                 ONetName = WTF.TrimIt(tl, "(") : bline = tl : nline = LineNo : NewNet = True : ncnt = 0
-                If margin Then DBA.AddToET("NETBM", LineNo, True, "N", tl, ")", tstr, "E")
-                margin = True
+                If NetOpen Then DBA.AddToET("NETBM", LineNo, True, "N", tl, ")", tstr, "E")
+                NetOpen = True
                 IsEmptyNet = True
                 NetCnt = 0
             Else
@@ -1814,7 +1814,7 @@ Public Class OrCADPCBF
         Dim bline As String = ""
         Dim nline As Integer = 0
         Dim nlines As Boolean = False
-        Dim margin As Boolean = False
+        Dim NetOpen As Boolean = False
 
         While obr.Peek <> -1
             If FirstLine Then FirstLine = False Else tl = WTF.ReadLine(obr, LineNo, True, True)
@@ -1824,14 +1824,14 @@ Public Class OrCADPCBF
             cntn = WTF.SplitString(tl, " ")
             If UCase(WTF.Aray(0)) = "*END" Then Exit While
 
-            ' *NET "NET1" starts a net. margin is set here and cleared by the first node, so
+            ' *NET "NET1" starts a net. NetOpen is set here and cleared by the first node, so
             ' finding it still set at the next header, or at the end, means the previous net had
             ' no nodes.
             If UCase(WTF.Aray(0)) = "*NET" Then
                 'A net name has been found
                 cntn = WTF.RedimIt(WTF.Aray, 2)
-                If margin Then DBA.AddEmptyNet(ONet, nline, bline, tstr)
-                margin = True
+                If NetOpen Then DBA.AddEmptyNet(ONet, nline, bline, tstr)
+                NetOpen = True
 
                 If nCnt = 1 Then DBA.AddToET("SNN", nline, True, "N", bline, "", tstr, "I")
 
@@ -1859,7 +1859,7 @@ Public Class OrCADPCBF
 
                     DBA.AddNet(ONet, Pin, tstr1, LineNo, nline, WTF.Aray(i), bline, nlines, tstr)
 
-                    nlines = False : margin = False
+                    nlines = False : NetOpen = False
 
                     nCnt += 1
                 Next i
@@ -1869,7 +1869,7 @@ Public Class OrCADPCBF
         End While
 
         If nCnt = 1 Then DBA.AddToET("SNN", nline, True, "N", bline, "", tstr, "I")
-        If margin Then DBA.AddEmptyNet(ONet, nline, bline, tstr)
+        If NetOpen Then DBA.AddEmptyNet(ONet, nline, bline, tstr)
 
         NodeErrors &= tstr
 

@@ -28,10 +28,10 @@ namespace PADS_PCBF
         public void SaveWireList(string filn, ref string PartHdr, ref string PartErrors, ref string NetHdr, ref string NetErrors, ref string PartListFile, ref string WireListFile, ref string ProjectName)
 		{
 			DBArrays.DBArrays.Net[] ARAN;
-			bool Xcasi;
+			bool PartsOK;
 			string OldN;
 			int x;
-			string CompErrors, ErrNL, obl;
+			string CompErrors, ErrNL, pin;
 			bool FixNets;
 			StreamWriter obw;
             bool ee;
@@ -48,10 +48,10 @@ namespace PADS_PCBF
 			}
 			x = 1;
 			// 
-			obl = "";
+			pin = "";
 			OldN = "";
 			// 
-			Xcasi = false;
+			PartsOK = false;
 			CompErrors = "";
 			FixNets = false;
 			ErrNL = "";
@@ -101,11 +101,11 @@ namespace PADS_PCBF
 					WTF.WriteLine(obw, ref x, Extended);
 					if (DBA.DSO)
 					{
-						Xcasi = SaveComponents(obw, ref x, ref CompErrors, ref DBA.SortedParts);
+						PartsOK = SaveComponents(obw, ref x, ref CompErrors, ref DBA.SortedParts);
 					}
 					else
 					{
-						Xcasi = SaveComponents(obw, ref x, ref CompErrors, ref DBA.Parts);
+						PartsOK = SaveComponents(obw, ref x, ref CompErrors, ref DBA.Parts);
 					}
                     // 
                 }
@@ -124,11 +124,11 @@ namespace PADS_PCBF
 				loopTo = Information.UBound(ARAN, 1) - 1;
 				for (i = 0; i <= loopTo; i++)
 				{
-					obl = DBA.GetPin(i, ARAN);
+					pin = DBA.GetPin(i, ARAN);
 					// 
 					if (ARAN[i].Net != OldN)
 					{
-						ee = DBA.IsEmptyNet(ARAN[i].Component, obl, i, ARAN);
+						ee = DBA.IsEmptyNet(ARAN[i].Component, pin, i, ARAN);
 						if (ee)
 						{
 							if (DBA.DDEN) continue;
@@ -170,8 +170,8 @@ namespace PADS_PCBF
 					}
 					else
 					{
-						Extended = Extended + ARAN[i].Component + "." + obl + " ";
-						DBA.CheckCP(ARAN[i].Component, obl, i, x, ref Extended, ref NetErrors2, ref ARAN);
+						Extended = Extended + ARAN[i].Component + "." + pin + " ";
+						DBA.CheckCP(ARAN[i].Component, pin, i, x, ref Extended, ref NetErrors2, ref ARAN);
 						NetLen++;
 						if (NetLen == 8)
 						{
@@ -240,22 +240,22 @@ namespace PADS_PCBF
 			}
 			if (DBA.SubOutFileFormat == "PCB")
 			{
-				Xcasi = true;
+				PartsOK = true;
 				PartHdr = "";
 				PartErrors = "";
 			}
 			T2 = "";
-			DBA.SaveEnd(Xcasi, ref PartHdr, ref PartErrors, true, ref ErrNL, ref T2, FixNets, ref NetHdr, ref NetErrors, ref WireListFile, ref filn, true);
+			DBA.SaveEnd(PartsOK, ref PartHdr, ref PartErrors, true, ref ErrNL, ref T2, FixNets, ref NetHdr, ref NetErrors, ref WireListFile, ref filn, true);
 		}
 		public bool SavePartsList(ref string filn, ref string PartHdr, ref string Errors, ref string PartListFile, string ProjectName)
 		{
 			int x;
 			StreamWriter obw;
 			string T2 = "", T3 = "", T4 = "", T5 = "";
-			bool Xcasi;
+			bool PartsOK;
 			string Extended = "";
 			x = 0;
-			Xcasi = false;
+			PartsOK = false;
 			if (Information.UBound(DBA.Parts, 1) == 0)
 			{
 				return false;
@@ -274,19 +274,19 @@ namespace PADS_PCBF
 			WTF.WriteLine(obw, ref x, Extended);
 			if (DBA.DSO)
 			{
-				Xcasi = SaveComponents(obw, ref x, ref Errors, ref DBA.SortedParts);
+				PartsOK = SaveComponents(obw, ref x, ref Errors, ref DBA.SortedParts);
 			}
 			else
 			{
-				Xcasi = SaveComponents(obw, ref x, ref Errors, ref DBA.Parts);
+				PartsOK = SaveComponents(obw, ref x, ref Errors, ref DBA.Parts);
 			}
 			Extended = "*END*";
 			WTF.WriteLine(obw, ref x, Extended);
 			// 
 			obw.Close();
 			obw.Dispose();
-			DBA.SaveEnd(Xcasi, ref PartHdr, ref Errors, true, ref T2, ref T3, true, ref T4, ref T5, ref PartListFile, ref filn, false);
-			return Xcasi;
+			DBA.SaveEnd(PartsOK, ref PartHdr, ref Errors, true, ref T2, ref T3, true, ref T4, ref T5, ref PartListFile, ref filn, false);
+			return PartsOK;
 		}
 		private bool SaveComponents(StreamWriter obw, ref int LineNo, ref string PartErrors, ref DBArrays.DBArrays.Part[] ARAP)
 		{
@@ -1037,7 +1037,7 @@ namespace PADS_PCBF
             key = "";
             keyValues = "";
             attrKey = "";
-            string attrFor = "";
+            string PartValue = "";
 			while (obr.Peek() != -1)
 			{
 				tl = WTF.ReadLine(obr, ref LineNo, true);
@@ -1057,7 +1057,7 @@ namespace PADS_PCBF
 
 				if (Strings.UCase(key) == "\"VALUE\"")
 				{
-					attrFor = keyValues;
+					PartValue = keyValues;
 					int x;
 					int loopTo;
 					loopTo = Information.UBound(DBA.Parts, 1) - 1;
@@ -1065,7 +1065,7 @@ namespace PADS_PCBF
 					{
 						if (DBA.Parts[x].Component == attrKey)
 						{
-							DBA.Parts[x].Value = attrFor;
+							DBA.Parts[x].Value = PartValue;
 							break;
 						}
 					}

@@ -132,8 +132,8 @@ Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Inte
     Dim ptn As String = ""
     Dim preftxt As String = ""
     Dim pkgtxt As String = ""
-    Dim prt As String = ""
-    Dim pkt As String = ""
+    Dim CompCol As String = ""
+    Dim PartCol As String = ""
     Dim ll As Integer = 0
     Dim lp As Integer = 0
     Dim lpk As Integer = 0
@@ -195,15 +195,15 @@ Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Inte
         Else
             preftxt = DBA.XPkg
         End If
-        prt = WTF.PadRight(ARAP(z3).Component, ll)
-        pkt = WTF.PadRight(cmt, lp)
+        CompCol = WTF.PadRight(ARAP(z3).Component, ll)
+        PartCol = WTF.PadRight(cmt, lp)
         pkgtxt = WTF.PadRight(preftxt, lpk)
         ' Without a board datum no units were read, so the placement is written as zero inches on
         ' Top.
         If DBA.BoardDatum.ID = "" Then
-            Line = "{ Comp '" & prt & "' '" & pkt & "' '" & pkgtxt & "' '" & "0.000in" & "' " & "'0.000in" & "' " & "'0.000" & "' '" & "Top" & "' }"
+            Line = "{ Comp '" & CompCol & "' '" & PartCol & "' '" & pkgtxt & "' '" & "0.000in" & "' " & "'0.000in" & "' " & "'0.000" & "' '" & "Top" & "' }"
         Else
-            Line = "{ Comp '" & prt & "' '" & pkt & "' '" & pkgtxt & "' "
+            Line = "{ Comp '" & CompCol & "' '" & PartCol & "' '" & pkgtxt & "' "
             cploc = DBA.GetCompPosition(ARAP(z3).Component)
             If DBA.BoardDatum.ID = "" Or cploc = -1 Or DBA.DoConvert = False Then
                 p1 = 0.0
@@ -434,7 +434,7 @@ Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, 
     Dim cpt1 As Integer
     Dim ETM As String = ""
     Dim net As String = ""
-    Dim EEMM As String = ""
+    Dim NetLine As String = ""
     Dim retb As Boolean = False
     ' ontag starts True so no empty net is reported before the first heading. It turns False at
     ' each heading until a node is added.
@@ -448,7 +448,7 @@ Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, 
     Dim pin As String = ""
     Dim ctl As String = ""
     Dim ctu As Integer = 0
-    Dim str As Boolean = False
+    Dim NewNet As Boolean = False
     Dim strespace As Integer = 0
 
     net = ""
@@ -482,18 +482,18 @@ Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, 
         strespace = WTF.SplitString(tl, " ", False, True, WTF.Aray)
         If UCase(WTF.Aray(0)) = "NET" Then
             If ontag = False Then
-                DBA.AddEmptyNet(net, tagline, EEMM, ETM)
+                DBA.AddEmptyNet(net, tagline, NetLine, ETM)
             End If
             ' A count of exactly one node on the previous net logs a single-node net.
             If ctu = 1 Then
-                DBA.AddToET("SNN", tagline, True, "N", EEMM, "", ETM, "I")
+                DBA.AddToET("SNN", tagline, True, "N", NetLine, "", ETM, "I")
             End If
             ontag = False
             net = WTF.Aray(1)
-            EEMM = tl
+            NetLine = tl
             tagline = LineNo
             ' This marks the next node as the first of its net for AddNet.
-            str = True
+            NewNet = True
             ctu = 0
 
             cti = net.Split(WTF.Apostrophe).Length - 1
@@ -514,8 +514,8 @@ Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, 
             If WTF.GetSplitVals(WTF.Aray(i), part, pin, ".") = False Then
                 DBA.AddToET("NODEMM", LineNo, True, "N", WTF.Aray(i), ".", ETM, "E")
             End If
-            DBA.AddNet(net, part, pin, LineNo, tagline, WTF.Aray(i), EEMM, str, ETM)
-            str = False
+            DBA.AddNet(net, part, pin, LineNo, tagline, WTF.Aray(i), NetLine, NewNet, ETM)
+            NewNet = False
             ontag = True
             ctu = ctu + 1
         Next
@@ -523,10 +523,10 @@ SkipIt:
     Loop
     ' The last net has no following heading, so its single-node and empty checks run here.
     If ctu = 1 Then
-        DBA.AddToET("SNN", tagline, True, "N", EEMM, "", ETM, "I")
+        DBA.AddToET("SNN", tagline, True, "N", NetLine, "", ETM, "I")
     End If
     If ontag = False Then
-        DBA.AddEmptyNet(net, tagline, EEMM, ETM)
+        DBA.AddEmptyNet(net, tagline, NetLine, ETM)
     End If
     NetErrors = NetErrors & ETM
     Return WTF.ToBool(ETM)

@@ -72,7 +72,7 @@ Public Class TinyCADF
     ''' </summary>
     Private Function WriteNets(ByVal obw As System.IO.StreamWriter, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ARAN() As DBArrays.DBArrays.Net) As Boolean
         Dim tl As String = "" : Dim i As Integer = 0 : Dim NetName As String = "" : Dim FirstLoop As Boolean = True : Dim Ln As Integer = 0
-        Dim p As Integer = 0 : Dim tn As String = "" : Dim NetWasEmpty As Boolean = False : Dim Pin As String = "" : Dim Part As String = ""
+        Dim p As Integer = 0 : Dim tn As String = "" : Dim NetWasEmpty As Boolean = False : Dim Pin As String = "" : Dim PinType As String = ""
         Dim Errs As String = ""
         Select Case DBA.SubOutFileFormat
             Case "xml"
@@ -81,9 +81,9 @@ Public Class TinyCADF
                 tl = ""
                 For i = 0 To UBound(ARAN) - 1
                     Pin = DBA.GetPin(i, ARAN)
-                    Part = DBA.GetPinAttribute(i, ARAN)
+                    PinType = DBA.GetPinAttribute(i, ARAN)
                     ' A pin with no attribute gets the TinyCAD Type default.
-                    If Part = "" Then tn = DBA.GetDefault("TinyCAD", "Type") Else tn = Part
+                    If PinType = "" Then tn = DBA.GetDefault("TinyCAD", "Type") Else tn = PinType
                     If NetName <> ARAN(i).Net Then
                         ' A non-empty tl means an element was written since the last net change,
                         ' so the previous <net> is closed here. A net skipped under DDEN leaves tl
@@ -115,7 +115,7 @@ Public Class TinyCADF
                         ' These checks run on the finished line before it is written. Their errors
                         ' are tied to the current LineNo.
                         DBA.CheckCP(ARAN(i).Component, Pin, i, LineNo, tl, Errs, ARAN)
-                        DBA.ChkOutVal("TYPE", Part, tn, LineNo, True, "N", tl, Errs)
+                        DBA.ChkOutVal("TYPE", PinType, tn, LineNo, True, "N", tl, Errs)
                         WTF.WriteLine(obw, LineNo, tl)
                     End If
 Skipline:
@@ -567,7 +567,7 @@ NetsDone:
     ''' file instead logs EOFE.
     ''' </summary>
     Private Function ReadComponents(ByVal obr As System.IO.StreamReader, ByRef PartErrors As String, ByRef LineNo As Integer, ByRef tl As String, ByVal xml As Boolean) As Boolean
-        Dim Part As String = "", NextPart As String = "", Ref As String = "", q As Integer = 0, pt As Boolean = True : Dim fl As String = ""
+        Dim Part As String = "", PkgName As String = "", Ref As String = "", q As Integer = 0, pt As Boolean = True : Dim fl As String = ""
         Dim fv As String = "" : Dim ar As Integer = 0 : Dim tn As String = ""
         Do While obr.Peek <> -1
             If pt Then pt = False Else tl = WTF.ReadLine(obr, LineNo, True, True)
@@ -620,9 +620,9 @@ NetsDone:
                     ' name="Package">0805</attribute>, splitting on > and then < leaves 0805.
                     If UCase(WTF.Aray(0)) = "<ATTRIBUTE" And UCase(WTF.LeftStr(WTF.Aray(1), 15)) = "NAME=""PACKAGE"">" Then
                         If WTF.RightStr(UCase(tl), 12) <> "</ATTRIBUTE>" Then DBA.AddToET("PRTBM", LineNo, True, "C", tl, "</attribute>", tn, "E")
-                        If Not WTF.GetSplitVals(WTF.Aray(1), fl, NextPart, ">") Then DBA.AddToET("BLFMM", LineNo, True, "C", tl, ">", tn, "E")
-                        If Not WTF.GetSplitVals(NextPart, NextPart, fv, "<") Then DBA.AddToET("BLFMM", LineNo, True, "C", tl, "<", tn, "E")
-                        DBA.AddComponentValue(False, Ref, "Pkg", True, NextPart, LineNo, True, "C", tl, tn)
+                        If Not WTF.GetSplitVals(WTF.Aray(1), fl, PkgName, ">") Then DBA.AddToET("BLFMM", LineNo, True, "C", tl, ">", tn, "E")
+                        If Not WTF.GetSplitVals(PkgName, PkgName, fv, "<") Then DBA.AddToET("BLFMM", LineNo, True, "C", tl, "<", tn, "E")
+                        DBA.AddComponentValue(False, Ref, "Pkg", True, PkgName, LineNo, True, "C", tl, tn)
                     End If
                     ' Plain-format options starting with '$ are passed over. Any other option must
                     ' be 'Package'.
@@ -630,9 +630,9 @@ NetsDone:
                         If UCase(WTF.Aray(1)) <> "'PACKAGE'" Then DBA.AddToET("PM", LineNo, True, "C", tl, "'Package'", tn, "E")     'Error 10
                     End If
                     If UCase(WTF.Aray(0)) = "OPTION" And UCase(WTF.Aray(1)) = "'PACKAGE'" Then
-                        If Not WTF.GetSplitVals(tl, fl, NextPart, "=") Then DBA.AddToET("BLFMM", LineNo, True, "C", tl, "=", tn, "E") 'Error # 7
+                        If Not WTF.GetSplitVals(tl, fl, PkgName, "=") Then DBA.AddToET("BLFMM", LineNo, True, "C", tl, "=", tn, "E") 'Error # 7
                         ' The package is attached to the last component read.
-                        DBA.AddComponentValue(False, Ref, "Pkg", True, NextPart, LineNo, True, "C", tl, tn)
+                        DBA.AddComponentValue(False, Ref, "Pkg", True, PkgName, LineNo, True, "C", tl, tn)
                     End If
                 End If
             End If
