@@ -26,7 +26,7 @@ Public Class ExpressPCBF
 	  ByRef WireListFile As String, ByRef ProjectName As String, ByVal Ver As String)
 
 		Dim h As String = ""
-		Dim [Continue] As Boolean = False
+		Dim NetsOK As Boolean = False
 		Dim PrtCont As Boolean = False
 		Dim NetCont As Boolean = False
 		Dim LineNo As Integer = 1
@@ -51,20 +51,20 @@ Public Class ExpressPCBF
 		If DBA.DSO Then
 			PrtCont = WriteParts(obw, LineNo, PartErrors, DBA.SortedParts)
 			NetCont = WriteNetTable(obw, LineNo, NetErrors, DBA.SortedNets)
-			[Continue] = WriteNets(obw, LineNo, NetErrors, DBA.SortedParts, DBA.SortedNets)
+			NetsOK = WriteNets(obw, LineNo, NetErrors, DBA.SortedParts, DBA.SortedNets)
 		Else
 			PrtCont = WriteParts(obw, LineNo, PartErrors, DBA.Parts)
 			NetCont = WriteNetTable(obw, LineNo, NetErrors, DBA.Nets)
-			[Continue] = WriteNets(obw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
+			NetsOK = WriteNets(obw, LineNo, NetErrors, DBA.Parts, DBA.Nets)
 		End If
 
 		obw.Close()
 		obw.Dispose()
 		' The net result needs both the name table and the connection table to succeed; PrtCont is
 		' passed separately.
-		[Continue] = NetCont And [Continue]
+		NetsOK = NetCont And NetsOK
 
-		Call DBA.SaveEnd(PrtCont, PartHdr, PartErrors, True, "", "", [Continue], NetHdr, NetErrors, WireListFile, filn, True)
+		Call DBA.SaveEnd(PrtCont, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, WireListFile, filn, True)
 
 	End Sub
 
@@ -369,9 +369,9 @@ Public Class ExpressPCBF
 	Private Function ReadParts(ByVal obr As StreamReader, ByRef tl As String,
 	  ByRef LineNo As Integer, ByRef PartErrors As String) As Boolean
 
-		Dim Pt As String = ""
+		Dim Comp As String = ""
+		Dim PartName As String = ""
 		Dim Pkg As String = ""
-		Dim Libn As String = ""
 		Dim CharCnt As Integer = 0
 		Dim Errors As String = ""
 		Dim NameOK As Boolean = False
@@ -397,25 +397,25 @@ Public Class ExpressPCBF
 					End If
 				Next i
 			End If
-			Pt = WTF.Aray(0)
-			Pkg = WTF.Aray(1)
-			Libn = WTF.Aray(2)
-			CharCnt = Pt.Split(WTF.Quote).Length - 1
+			Comp = WTF.Aray(0)
+			PartName = WTF.Aray(1)
+			Pkg = WTF.Aray(2)
+			CharCnt = Comp.Split(WTF.Quote).Length - 1
 			If CharCnt <> 2 Then
-				Call DBA.AddToET("CBM", LineNo, True, "C", Pt, """", Errors, "E")
+				Call DBA.AddToET("CBM", LineNo, True, "C", Comp, """", Errors, "E")
 			End If
-			Pt = WTF.TrimIt(Pt, """")
+			Comp = WTF.TrimIt(Comp, """")
+			CharCnt = PartName.Split(WTF.Quote).Length - 1
+			If CharCnt <> 2 Then
+				Call DBA.AddToET("PRTBM", LineNo, True, "C", PartName, """", Errors, "E")
+			End If
+			PartName = WTF.TrimIt(PartName, """")
 			CharCnt = Pkg.Split(WTF.Quote).Length - 1
 			If CharCnt <> 2 Then
-				Call DBA.AddToET("PRTBM", LineNo, True, "C", Pkg, """", Errors, "E")
+				Call DBA.AddToET("PKGBM", LineNo, True, "C", Pkg, """", Errors, "E")
 			End If
 			Pkg = WTF.TrimIt(Pkg, """")
-			CharCnt = Libn.Split(WTF.Quote).Length - 1
-			If CharCnt <> 2 Then
-				Call DBA.AddToET("PKGBM", LineNo, True, "C", Libn, """", Errors, "E")
-			End If
-			Libn = WTF.TrimIt(Libn, """")
-			Call DBA.AddComponent(Pt, True, Pkg, True, Libn, False, "", False,
+			Call DBA.AddComponent(Comp, True, PartName, True, Pkg, False, "", False,
 			  "", LineNo, tl, True, Errors)
 		Loop
 

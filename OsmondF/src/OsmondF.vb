@@ -427,7 +427,7 @@ goback2:
         Dim CompVal As String = ""
         Dim XRef As String = ""
         Dim PartErr As String = ""
-        Dim ALTypePrt As Boolean = False
+        Dim IsWireList As Boolean = False
         Dim ShtVal1 As Boolean = False
         Dim CompOpen As Integer = 0
         Dim CompClose As Integer = 0
@@ -449,14 +449,14 @@ goback2:
         CompOpen = 0
         CompClose = 0
 
-        ALTypePrt = False
-        If WTF.LeftStr(Mode, 2) = "WL" Then ALTypePrt = True
+        IsWireList = False
+        If WTF.LeftStr(Mode, 2) = "WL" Then IsWireList = True
         CPart = WTF.Aray(1)
         ShtVal1 = True
         CompOpen = tl.Split(WTF.OpenCurleyBracket).Length - 1
         CompClose = tl.Split(WTF.CloseCurleyBracket).Length - 1
         If CompOpen <> CompClose Or CompOpen < 1 Or CompOpen > 2 Or CompClose < 1 Or CompClose > 2 Then
-            DBA.AddToET("PRTBM", LineNo, ALTypePrt, "C", tl, "", PartErr, "C")
+            DBA.AddToET("PRTBM", LineNo, IsWireList, "C", tl, "", PartErr, "C")
             GoTo goback2
         End If
         tl = tl.Replace(Chr(123), "")
@@ -469,7 +469,7 @@ goback2:
                 ' The value must sit between exactly two quotes. The two GetSplitVals calls take
                 ' the text between them, whether the value comes before or after Loc.
                 If tl.Split(WTF.Quote).Length - 1 <> 2 Then
-                    DBA.AddToET("VALMM", LineNo, ALTypePrt, "C", tl, """", PartErr, "E")
+                    DBA.AddToET("VALMM", LineNo, IsWireList, "C", tl, """", PartErr, "E")
                 Else
                     ' Value is PL: Part Name Value Value String?  Value "Value String" Loc { }               ' GET CompName i.e R45
                     WTF.GetSplitVals(tl, PrevCompx, PrevCompy, """")
@@ -540,7 +540,7 @@ goback2:
             End With
             ReDim Preserve DBA.CompPosition(UBound(DBA.CompPosition) + 1)
         End If
-        DBA.AddComponent(CompName, ShtVal1, CPart, False, "", False, "", False, CompVal, LineNo, tl, ALTypePrt, PartErr)
+        DBA.AddComponent(CompName, ShtVal1, CPart, False, "", False, "", False, CompVal, LineNo, tl, IsWireList, PartErr)
 goback2:
         PartErrors = PartErrors + PartErr
 

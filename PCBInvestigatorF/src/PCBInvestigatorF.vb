@@ -76,7 +76,7 @@ Public Class PCBInvestigatorF
         Dim Part As String = ""
         Dim Pkg As String = ""
         Dim Line As String = ""
-        Dim PartCount As Integer = 0
+        Dim PinCount As Integer = 0
         Dim ALPC(0) As String
         Dim ALPN(0) As String
         Dim ALPL(0) As String
@@ -111,13 +111,13 @@ Public Class PCBInvestigatorF
             Line = Format(I, "") & "," & ARAP(I).Component & ","
             DBA.GetPinList(ARAP(I).Component, ALPC, ALPN, ALPL, ALPP)
             ' UBound of the pin list is the pin count, since its last slot is a spare.
-            PartCount = UBound(ALPC)
-            Line = Line & Pkg & "," & Format(PartCount, "") & "," & Part & ","
+            PinCount = UBound(ALPC)
+            Line = Line & Pkg & "," & Format(PinCount, "") & "," & Part & ","
             ' These eleven fixed values fill fields 5 to 15.
             Line = Line & "0,0,0,0,0,0,0,0,True,False,False,"
             Line = Line & Partskey & ",,,"
             WTF.WriteLine(obw, LineNo, Line)
-            PartCount = PartCount + 1
+            PinCount = PinCount + 1
         Next
         PartErrors = PartErrors & ET
         Return WTF.ToBool(ET)
@@ -136,7 +136,7 @@ Public Class PCBInvestigatorF
         Dim Middle As String = ""
         Dim ET As String = ""
         Dim MaxLenNet As Integer = 0
-        Dim NetLoc As Boolean = False
+        Dim EmptyNet As Boolean = False
         Dim MaxLenComp As Integer = 0
         Dim MaxLenPin As Integer = 0
         For I = 0 To UBound(ARAN) - 1
@@ -198,20 +198,20 @@ Public Class PCBInvestigatorF
                 If DBA.DDEN = False Then
                     DBA.AddToET("EN", LineNo, True, "N", Line, ARAN(I).Net, ET, "I")
                     Pin = WTF.PadRight("", MaxLenPin)
-                    NetLoc = True
+                    EmptyNet = True
                     Middle = Default3Line
                 Else
                     Continue For
                 End If
             Else
-                NetLoc = False
+                EmptyNet = False
                 Middle = BottomLine
             End If
             Line = Net & Comp & Pin & Middle
             WTF.WriteLine(obw, LineNo, Line)
             ' This checks the stored pin, not the padded one. The error is put against LineNo - 1,
             ' the line just written.
-            If IsNumeric(DBA.GetPin(I, ARAN)) = False And NetLoc = False Then
+            If IsNumeric(DBA.GetPin(I, ARAN)) = False And EmptyNet = False Then
                 DBA.AddToET("PINNN", LineNo - 1, True, "N", Line, Pin, ET, "E")
             End If
         Next
@@ -229,7 +229,7 @@ Public Class PCBInvestigatorF
         Dim Pin As String = ""
         Dim ET As String = ""
         Dim NetCount As Integer = 0
-        Dim NetLoc As Boolean = False
+        Dim EmptyNet As Boolean = False
         Dim PNetCt As Integer = 0
         Dim Firstime As Boolean = True
         Dim Part As String = ""
@@ -239,7 +239,7 @@ Public Class PCBInvestigatorF
         Do While 1 = 1
             PNetCt = 0
             NetCount = 0
-            NetLoc = False
+            EmptyNet = False
             PNET = ""
             Line = ""
             For I = 0 To UBound(ARAN) - 1
@@ -258,9 +258,9 @@ Public Class PCBInvestigatorF
                     End If
                     PNET = ARAN(I).Net
                     PNetCt = 0
-                    NetLoc = False
+                    EmptyNet = False
                     If DBA.IsEmptyNet(ARAN(I).Component, Pin, I, ARAN) = True Then
-                        NetLoc = True
+                        EmptyNet = True
                         PNetCt = 0
                         If DBA.DDEN = True Then
                             Line = ""
@@ -271,7 +271,7 @@ Public Class PCBInvestigatorF
                     Else
                         PNetCt = 0
                     End If
-                    If NetLoc = True Then
+                    If EmptyNet = True Then
                         If Firstime = True Then
                             Line = Format(NetCount, "") & "," & PNET & ", sub1"
                         ElseIf InStr(UCase(PNET), "$NONE$") = 0 Then
@@ -314,7 +314,7 @@ Public Class PCBInvestigatorF
                         ' CheckForNone.
                         If ARAN(I + 1).Net = PNET Then Line = ","
                     End If
-                    If NetLoc = False Then
+                    If EmptyNet = False Then
                         Call DBA.ChkOutVal("C", ARAN(I).Component, LineNo, True, "N", Line, ET)
                         Call DBA.ChkOutVal("PIN", Pin, LineNo, True, "N", Line, ET)
                     End If
@@ -328,7 +328,7 @@ Public Class PCBInvestigatorF
                 End If
 GoOn:
             Next I
-            If NetLoc = True Then
+            If EmptyNet = True Then
                 If DBA.DDEN = False Then
                     If Firstime = True Then
                         Line = Format(NetCount, "") & "," & PNET & ", sub1"
@@ -410,7 +410,7 @@ GoOn:
         Dim Line As String = ""
         Dim LineNo As Integer = 0
         Dim Filves As Integer = 0
-        Dim Netkey As String = ""
+        Dim NetErrs As String = ""
         Dim Netet As String = ""
         Dim GoodNet As Boolean = False
         ' Earlier nets are cleared before detection, so a rejected file also leaves the net list
@@ -437,15 +437,15 @@ GoOn:
                 Select Case fft
                     Case "CSV"
                         NetHeader = True
-                        GoodNet = ReadCSVNets(ibr, Line, LineNo, Netkey, ProjectName)
+                        GoodNet = ReadCSVNets(ibr, Line, LineNo, NetErrs, ProjectName)
                     Case "IPC"
                         NetHeader = True
-                        GoodNet = ReadIPCNets(ibr, Line, LineNo, Netkey, ProjectName)
+                        GoodNet = ReadIPCNets(ibr, Line, LineNo, NetErrs, ProjectName)
                 End Select
                 ' A load that stores no nets is treated as failed even if no errors were reported.
                 If UBound(DBA.Nets) = 0 Then GoodNet = False
                 HeaderErrors = HeaderErrors & Netet
-                NetErrors = NetErrors & Netkey
+                NetErrors = NetErrors & NetErrs
             End If
         End If
         ibr.Close()
@@ -564,7 +564,7 @@ JustER:
     End Function
     Private Function ReadCSVNets(ByVal obr As StreamReader, ByRef tl As String, ByRef LineNo As Integer, ByRef NetErrors As String, ByRef ProjectName As String) As Boolean
         Dim Netp As String = ""
-        Dim Netc As String = ""
+        Dim Comp As String = ""
         Dim Dpin As String = ""
         Dim past As String = ""
         Dim Netet As String = ""
@@ -622,12 +622,12 @@ JustER:
                 Subk = 3
             End If
             For I = Subk To Nmp - 1
-                If WTF.GetSplitVals(WTF.Aray(I), Netc, Dpin, "-") = False Then
+                If WTF.GetSplitVals(WTF.Aray(I), Comp, Dpin, "-") = False Then
                     DBA.AddToET("NODEMM", LineNo, True, "N", WTF.Aray(I), "-", Netet, "E")
                 End If
                 If EN = True Then
-                    WTF.GetSplitVals(Netc, Netc, Placetog, "_")
-                    WTF.GetSplitVals(Netc, Netc, past, "-")
+                    WTF.GetSplitVals(Comp, Comp, Placetog, "_")
+                    WTF.GetSplitVals(Comp, Comp, past, "-")
                 End If
 
                 ' If the pin still holds an inner dash that is not at the end, the text before it
@@ -638,14 +638,14 @@ JustER:
                         past = Lpng : Dpin = Placetog
                     End If
                 End If
-                If DBA.ComponentIndex(Netc, DBA.Parts) = -1 Then
-                    DBA.AddComponent(Netc, False, past, False, "", False, "", False, "", LineNo, tl, True, Netet)
+                If DBA.ComponentIndex(Comp, DBA.Parts) = -1 Then
+                    DBA.AddComponent(Comp, False, past, False, "", False, "", False, "", LineNo, tl, True, Netet)
                 End If
                 ' A duplicate node is neither added nor counted, so a net that repeats one node
                 ' counts as single-node. AddNet is True only for the first node stored in each
                 ' net.
-                If DBA.NodeExists(Netp, Netc, Dpin) = False Then
-                    DBA.AddNet(Netp, Netc, Dpin, LineNo, Netln, tl, Netl, AddNet, Netet)
+                If DBA.NodeExists(Netp, Comp, Dpin) = False Then
+                    DBA.AddNet(Netp, Comp, Dpin, LineNo, Netln, tl, Netl, AddNet, Netet)
                     pnm = pnm + 1
                     AddNet = False
                 End If

@@ -40,7 +40,7 @@ Public Class ProCADF
         Dim LineNo As Integer = 1
         Dim ErrorLines As String = ""
         Dim tl As String = ""
-        Dim Processing As StreamWriter = New StreamWriter(filn)
+        Dim obw As StreamWriter = New StreamWriter(filn)
         Dim NetsOk As String = ""
         Dim PartsOk As Boolean = False
         Dim NetsOKB As Boolean = False
@@ -48,38 +48,38 @@ Public Class ProCADF
         Dim templineno As Integer = 1
         Select Case DBA.SubOutFileFormat
             Case "Generic"
-                WriteGenericHeader(Processing, templineno)
+                WriteGenericHeader(obw, templineno)
                 If DBA.DSO Then
-                    PartsOk = WriteGenericParts(Processing, templineno, PartErrors, DBA.SortedParts)
+                    PartsOk = WriteGenericParts(obw, templineno, PartErrors, DBA.SortedParts)
                     ' Generic pins are listed per part, so the nets writer gets the parts array
                     ' from the same sorted or unsorted set as the nets.
-                    NetsOKB = WriteGenericNets(Processing, templineno, NetErrors, DBA.SortedParts, DBA.SortedNets)
+                    NetsOKB = WriteGenericNets(obw, templineno, NetErrors, DBA.SortedParts, DBA.SortedNets)
                 Else
-                    PartsOk = WriteGenericParts(Processing, templineno, PartErrors, DBA.Parts)
-                    NetsOKB = WriteGenericNets(Processing, templineno, NetErrors, DBA.Parts, DBA.Nets)
+                    PartsOk = WriteGenericParts(obw, templineno, PartErrors, DBA.Parts)
+                    NetsOKB = WriteGenericNets(obw, templineno, NetErrors, DBA.Parts, DBA.Nets)
                 End If
             ' Ratsnest output has no banner or parts section; WriteRatsnestNets writes its own
             ' "$CON" line.
             Case "Ratsnest"
                 PartsOk = True
                 If DBA.DSO Then
-                    NetsOKB = WriteRatsnestNets(Processing, templineno, NetErrors, DBA.SortedNets)
+                    NetsOKB = WriteRatsnestNets(obw, templineno, NetErrors, DBA.SortedNets)
                 Else
-                    NetsOKB = WriteRatsnestNets(Processing, templineno, NetErrors, DBA.Nets)
+                    NetsOKB = WriteRatsnestNets(obw, templineno, NetErrors, DBA.Nets)
                 End If
             Case "Wirelist"
-                WriteWirelistHeader(Processing, templineno)
+                WriteWirelistHeader(obw, templineno)
                 PartsOk = True
                 If DBA.DSO Then
-                    NetsOKB = WriteWirelistNets(Processing, templineno, NetErrors, DBA.SortedNets)
+                    NetsOKB = WriteWirelistNets(obw, templineno, NetErrors, DBA.SortedNets)
                 Else
-                    NetsOKB = WriteWirelistNets(Processing, templineno, NetErrors, DBA.Nets)
+                    NetsOKB = WriteWirelistNets(obw, templineno, NetErrors, DBA.Nets)
                 End If
         End Select
         ' The stream is closed before SaveEnd runs, so the file is complete when SaveEnd receives
         ' its name.
-        Processing.Close()
-        Processing.Dispose()
+        obw.Close()
+        obw.Dispose()
         NetErrors = NetErrors & xerr
         NetsOKB = WTF.ToBool(xerr)
         DBA.SaveEnd(PartsOk, PartHdr, PartErrors, True, "", "", NetsOKB, NetHdr, NetErrors, WireListFile, filn, True)

@@ -362,11 +362,11 @@ NextNet:
         Dim NC As Boolean = True
         Dim op As Boolean = False
         Dim REN As Boolean = True
-        Dim TR As String = "", skp As String = ""
+        Dim TR As String = "", NetLine As String = ""
         Dim sLN As Integer = 0
         Dim tF As Boolean = False
         Dim Add As Boolean = False
-        Dim SUBRP As Boolean = False
+        Dim NewNet As Boolean = False
         Dim NetC As Integer = 0
 
         NCount = WTF.UpdateCount(tl, NCount, "(", ")")
@@ -395,11 +395,11 @@ NextNet:
                     ' NetC counts the nodes of the previous net. Exactly one node is reported as
                     ' SNN at that net's name line.
                     If NetC = 1 Then
-                        DBA.AddToET("SNN", sLN, True, "N", skp, "", TR, "I")
+                        DBA.AddToET("SNN", sLN, True, "N", NetLine, "", TR, "I")
                     End If
-                    ' The line after "(" is taken as the net name. SUBRP is True only for the
+                    ' The line after "(" is taken as the net name. NewNet is True only for the
                     ' first node added to the net.
-                    BN = tl : skp = tl : sLN = LineNo : SUBRP = True : NC = False : NetC = 0
+                    BN = tl : NetLine = tl : sLN = LineNo : NewNet = True : NC = False : NetC = 0
                 End If
                 Do While obr.Peek <> -1
                     tl = WTF.ReadLine(obr, LineNo, True, False)
@@ -417,7 +417,7 @@ NextNet:
                         ' NC stays False until a node is added, so a net closed with no nodes goes
                         ' to AddEmptyNet.
                         If Not NC Then
-                            DBA.AddEmptyNet(BN, sLN, skp, TR)
+                            DBA.AddEmptyNet(BN, sLN, NetLine, TR)
                         End If
                         GoTo Fin
                     Else
@@ -426,8 +426,8 @@ NextNet:
                         If WTF.GetSplitVals(tl, PN, CPinNo, "-") = False Then
                             DBA.AddToET("NODEMM", LineNo, True, "N", tl, "-", TR, "E")
                         End If
-                        DBA.AddNet(BN, PN, CPinNo, LineNo, sLN, tl, skp, SUBRP, TR)
-                        SUBRP = False : NC = True : NetC = NetC + 1
+                        DBA.AddNet(BN, PN, CPinNo, LineNo, sLN, tl, NetLine, NewNet, TR)
+                        NewNet = False : NC = True : NetC = NetC + 1
                     End If
                 Loop
             End If
@@ -435,7 +435,7 @@ Fin:
         Loop
         ' Catches a one-node last net, which no later "(" would report.
         If NetC = 1 Then
-            DBA.AddToET("SNN", sLN, True, "N", skp, "", TR, "I")
+            DBA.AddToET("SNN", sLN, True, "N", NetLine, "", TR, "I")
         End If
         NetErrors = NetErrors & TR
         ReadNets = WTF.ToBool(TR)
@@ -453,10 +453,10 @@ Fin:
         Dim AddPart As Boolean = True
         Dim FinO As Boolean = False
         Dim PartP As String = ""
-        Dim PrtNote As String = ""
+        Dim Errs As String = ""
         Dim PartT As String = ""
         Dim SPT As Boolean = False
-        fno = 7 : UseCallerLine = True : PrtNote = ""
+        fno = 7 : UseCallerLine = True : Errs = ""
         Do While obr.Peek <> -1
             If Not UseCallerLine Then
                 tl = WTF.ReadLine(obr, LineNo, True, False)
@@ -471,13 +471,13 @@ Fin:
                 ' AddPart and FinO track bracket pairing: a second "[" without "]", or a "]"
                 ' without "[", is recorded as CMM.
                 If Not AddPart Then
-                    DBA.AddToET("CMM", LineNo, True, "C", tl, "]", PrtNote, "E")
+                    DBA.AddToET("CMM", LineNo, True, "C", tl, "]", Errs, "E")
                 End If
                 FinO = True : AddPart = False : fno = 0
                 GoTo NextLine
             ElseIf tl = "]" Then
                 If Not FinO Then
-                    DBA.AddToET("CMM", LineNo, True, "C", tl, "[", PrtNote, "E")
+                    DBA.AddToET("CMM", LineNo, True, "C", tl, "[", Errs, "E")
                 End If
                 FinO = False : AddPart = True : fno = 0
                 GoTo NextLine
@@ -499,23 +499,23 @@ Fin:
                 Case 0
                     comp = tl
                     fno = fno + 1 : AddPart = False
-                    DBA.AddComponent(comp, False, "", False, "", False, "", False, "", LineNo, tl, True, PrtNote)
+                    DBA.AddComponent(comp, False, "", False, "", False, "", False, "", LineNo, tl, True, Errs)
                 Case 1
                     PKG = tl
                     fno = fno + 1 : AddPart = False
-                    DBA.AddComponentValue(False, comp, "Pkg", True, PKG, LineNo, True, "C", tl, PrtNote)
+                    DBA.AddComponentValue(False, comp, "Pkg", True, PKG, LineNo, True, "C", tl, Errs)
                 Case 2
                     PartP = tl
                     fno = fno + 1 : AddPart = False
-                    DBA.AddComponentValue(False, comp, "Prt", SPT, PartP, LineNo, True, "C", tl, PrtNote)
+                    DBA.AddComponentValue(False, comp, "Prt", SPT, PartP, LineNo, True, "C", tl, Errs)
             End Select
 NextLine:
         Loop
         ' Reached only when the file ends without any "(" line.
-        DBA.AddToET("EOFE", LineNo, True, "C", tl, "", PrtNote, "C")
+        DBA.AddToET("EOFE", LineNo, True, "C", tl, "", Errs, "C")
 EndRead:
         DBA.SubInFileFormat = FileType
-        PartErrors = PartErrors & PrtNote
-        ReadComponents = WTF.ToBool(PrtNote)
+        PartErrors = PartErrors & Errs
+        ReadComponents = WTF.ToBool(Errs)
     End Function
 End Class
