@@ -7,8 +7,8 @@ Public Class CirCADianDesignerF
 
     ''' <summary>
     ''' NeedsPunctuation updates this on every line from the component section on. LoadWireList
-    ''' rejects the file while it is still non-empty. The field is never reset here, so it carries
-    ''' over between calls.
+    ''' rejects the file while it is still non-empty. GetFileType resets it at the start of each
+    ''' call.
     ''' </summary>
     Private needs As String = "*,.*"
     ''' <summary>
@@ -42,8 +42,8 @@ Public Class CirCADianDesignerF
 
         strg = "(*CirCADian Designer Version 3.5 (" & ProjectName & ")"
         WTF.WriteLine(obw, LN, strg)
-        ' "h:m tt" does not pad minutes, so five past nine in the evening prints "9:5 PM".
-        strg = "*Created: " & Format(Now, "ddMMMyyyy") & "  " & Format(Now, "h:m tt")
+        ' "h:mm tt" pads minutes, so five past nine in the evening prints "9:05 PM".
+        strg = "*Created: " & Format(Now, "ddMMMyyyy") & "  " & Format(Now, "h:mm tt")
         WTF.WriteLine(obw, LN, strg)
         strg = ""
         WTF.WriteLine(obw, LN, strg)
@@ -84,6 +84,7 @@ Public Class CirCADianDesignerF
         For ind = 0 To UBound(ARAN) - 1
             pin = DBA.GetPin(ind, ARAN)
             If ARAN(ind).Net <> TNet Then
+                TNet = ARAN(ind).Net
                 If DBA.IsEmptyNet(ARAN(ind).Component, pin, ind, ARAN) Then
                     If DBA.DDEN Then
                         TotEmpty = True
@@ -244,6 +245,7 @@ FileTypeIsBad:
         Dim FileOpen As System.IO.StreamReader
 
         FileOpen = New System.IO.StreamReader(filn)
+        needs = "*,.*"
         While FileOpen.Peek <> -1
 
             CurrentLine = UCase(WTF.ReadLine(FileOpen, ln, False, False))
