@@ -130,6 +130,7 @@ endi:
         Dim hasCon As Boolean = False
         Dim pCount As Integer = 0
         Dim pinCount As Integer = 0
+        needs = ":."
         While obr.Peek <> -1 'Find File type
             ' Upper-cased so "Name:" and "Pins:" match in any case.
             iline = UCase(WTF.ReadLine(obr, ln, False, False))
