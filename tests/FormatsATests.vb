@@ -10,7 +10,8 @@ Public Class FormatsATests
 
     ' Mode|Sub|Class|parts sort of Cases.12 (! even without DSO)|nets sort (R RealPCB, C Comp, Pin)|Carries|Detect|
     ' why not through the program. Carries: P K L V part fields, N net names, E empty nets, # components renumbered.
-    ' "cut": the demo cut drops the end marker the reader needs; "dialog": Open asks for the part list in a window.
+    ' "cut": the demo cut drops the end marker the reader needs; "dialog": Open asks for the part list in a window;
+    ' "edit": after the why, edits made by hand to the written file, "old>new" split by ";" (~ a line break).
     Private Shared ReadOnly Table() As String = {
         "CirCADianDesigner||CirCADianDesignerF|Part,Comp||PVNE|Standard|cut", "Pad2Pad||Pad2PadF|||NE|Standard|",
         "FreePCB||FreePCBF|||NE|Standard|", "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard|", "JumboCAD||JumboCADF|Part, Lib, Comp||PLNE|Standard|cut",
@@ -31,7 +32,8 @@ Public Class FormatsATests
         "Scicards|Formatted|ScicardsF|Pkg, Part, Comp||PKNE|Formatted|", "Scicards|Standard|ScicardsF|Pkg, Part, Comp||PKNE|Standard|",
         "Unknown||UnknownF||||Standard|", "KiCad||KiCadF|Pkg, Lib, Comp|C|KLVN|EESchema|", "Tango|Period|TangoF|Pkg, Part, Comp||PKNE|Period|",
         "Tango|Comma|TangoF|Pkg, Part, Comp||PKNE|Comma|", "Tango|Hyphen|TangoF|Pkg, Part, Comp||PKNE|Hyphen|",
-        "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard|"}
+        "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard|",
+        "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard|edit|$CCF{>$CCF{~"}
 
     Public Shared Iterator Function ThroughProgram() As IEnumerable(Of Object())
         For Each r In Table
@@ -158,6 +160,11 @@ Public Class FormatsATests
         Dim m = Activator.CreateInstance(Ty) : m.SetDB(W) : m.SetWTF(WTF)
         Run(m, "SaveWireList", fn & ".net", SaveTexts)
         Run(m, "SavePartsList", fn & ".prt", SaveTexts)
+        If f.Length > 8 Then
+            For Each e In f(8).Replace("~", vbLf).Split(";"c)
+                File.WriteAllText(fn & ".net", File.ReadAllText(fn & ".net").Replace(e.Split(">"c)(0), e.Split(">"c)(1)))
+            Next
+        End If
         If SaveTexts.Contains(" EN ") Then Assert.Contains("EN Empty net [SPARE]", SaveTexts)
 
         Dim R = NewDBA() : R.DSO = DSO

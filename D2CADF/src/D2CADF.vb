@@ -187,6 +187,7 @@ Public Class D2CADF
     Function GetFileType(filn As String, ByRef ln As Integer) As String
         Dim ret As String = "", chk As String = "", Header As Boolean = False, Parts As Boolean = False, Nets As Boolean = False, Seperator As Boolean = False, Terminator As Boolean = False, Quote As Boolean = False, Dash As Boolean = False, ErrorFound As Boolean = False, IsStandard As Boolean = False, punctpos As Integer = 0, punctRecError As String = ""
         Dim obr As New System.IO.StreamReader(filn)
+        needs = "${}:,;:()"
         Do While obr.Peek <> -1
             chk = UCase(WTF.ReadLine(obr, ln, False, False))
             If chk = "" Then
@@ -227,7 +228,6 @@ Public Class D2CADF
         Do While obr.Peek <> -1
             tl = WTF.ReadLine(obr, LineNo, True, False)
             Pcount = WTF.UpdateCount(tl, Pcount, "{", "}")
-            If tl = "" Then Return True
             If tl = "" Then
             Else
                 If UCase(tl) = "$CCF{" Or UCase(tl) = "$ECF{" Then
