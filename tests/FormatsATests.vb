@@ -215,6 +215,14 @@ Public Class FormatsATests
     End Sub
 
     <Fact>
+    Public Sub McCADReadsAPartListOfOnePart()
+        Dim R = NewDBA(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_Mc.prt"), x = ""
+        File.WriteAllText(fn, "PART List" & vbCrLf & "RES" & vbTab & "R1" & vbTab & vbTab & vbTab & "R0805" & vbCrLf)
+        Made(Of McCADF.McCADF)(R).LoadPartList(fn, x, x, x, x, x)
+        Assert.Equal("R1 RES R0805", PartsOf(R, "PK"))
+    End Sub
+
+    <Fact>
     Public Sub Layo1PCBChecksThePartNotThePackage()
         Dim W = Sample(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_L1.CMP"), PH = "", PE = "", x = ""
         W.OutXref(0).Part = ""

@@ -14,8 +14,8 @@ Public Class McCADF
     Dim WTF As WTFunctions.Functions
     Dim DBA As DBArrays.DBArrays
     ''' <summary>
-    ''' This is state shared between GetFileType and LoadWireList, and it carries over from one call
-    ''' to the next.
+    ''' This is state shared between GetFileType and LoadWireList. GetFileType resets it at the start
+    ''' of each call.
     ''' </summary>
     Dim needs As String = ":/."
     Public Sub New()
@@ -247,6 +247,7 @@ Public Class McCADF
     End Sub
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         GetFileType = ""
+        needs = ":/."
         Dim tl As String = ""
         Dim NumberFound As Boolean = False
         Dim DesignFound As Boolean = False
@@ -317,7 +318,7 @@ Public Class McCADF
         Dim ct As Integer = 0
         ' The parts list is replaced, not appended to.
         DBA.Parts = New DBArrays.DBArrays.Part(0) {}
-        Do While obr.Peek() <> -1
+        Do While ChkHeader Or obr.Peek() <> -1
             ' The first pass uses the line the caller already read.
             If ChkHeader Then
                 ChkHeader = False
@@ -361,7 +362,7 @@ Public Class McCADF
             If tl = "" Then
             ElseIf UCase(tl) = "NET LIST" Then
             ElseIf UCase(tl) = "/END." Then
-                GoTo skipout
+                Exit Do
             Else
                 ' Spaces are removed before splitting, so a name such as "NET 1" is read as NET1.
                 tl = tl.Replace(" ", "")
@@ -406,9 +407,8 @@ Public Class McCADF
                 End If
             End If
         Loop
-        ' This checks the last net when the file ends. The /END. jump goes past this line.
+        ' This checks the last net when the file ends or the /END. marker is read.
         If PinCtr = 1 Then DBA.AddToET("SNN", NetLineNo, True, "N", NetLine, "", ErrText, "I")
-skipout:
         NetErrors = NetErrors & ErrText
         Return WTF.ToBool(ErrText)
     End Function
