@@ -33,7 +33,8 @@ Public Class FormatsATests
         "Unknown||UnknownF||||Standard|", "KiCad||KiCadF|Pkg, Lib, Comp|C|KLVN|EESchema|", "Tango|Period|TangoF|Pkg, Part, Comp||PKNE|Period|",
         "Tango|Comma|TangoF|Pkg, Part, Comp||PKNE|Comma|", "Tango|Hyphen|TangoF|Pkg, Part, Comp||PKNE|Hyphen|",
         "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard|",
-        "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard|edit|$CCF{>$CCF{~"}
+        "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard|edit|$CCF{>$CCF{~",
+        "Intergraph||IntergraphF|Part, Comp||PNE|Standard|edit|%NET>%net;~*>~~*"}
 
     Public Shared Iterator Function ThroughProgram() As IEnumerable(Of Object())
         For Each r In Table

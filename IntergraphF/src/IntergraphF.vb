@@ -193,6 +193,7 @@ NextNet:
             Exit Sub
         End If
         obr = New StreamReader(filn)
+        needs = "%-$"
         TargetType = GetFileType(filn, ln)
         ' An empty type means GetFileType did not see all of "%NET", "$" and a line passing the
         ' hyphen test; the file is then only reported, not parsed.
@@ -262,7 +263,7 @@ NextNet:
                 End If
                 ' The hyphen count must equal the number of fields after the first, e.g. "GND U1-1
                 ' U2-3" has three fields and two hyphens.
-                If TempLine.Split(WTF.Hyphen).Length - 1 = NumOfParams - 1 Then
+                If NumOfParams > 1 AndAlso TempLine.Split(WTF.Hyphen).Length - 1 = NumOfParams - 1 Then
                     NetError = True 'This does not have to beat % sign at the beginning of the header, but needs to have the - in it.
                 End If
                 If TempLine = "$" Then
@@ -297,7 +298,7 @@ NextNet:
         Do While obr.Peek <> -1
             tl = WTF.ReadLine(obr, LineNo, False, False)
             If tl = "" Then
-            ElseIf tl = "%NET" Then
+            ElseIf Trim(UCase(tl)) = "%NET" Then
                 GoTo PartsDone
             Else
                 ErrorNum = WTF.SplitString(tl, " ")
@@ -343,6 +344,7 @@ PartsDone:
             tl = WTF.ReadLine(obr, LineNo, False, False)
             If tl = "$" Then
                 Exit Do
+            ElseIf Trim(tl) = "" Then
             Else
                 NumOfTotalItems = WTF.SplitString(tl, " ")
                 If Not WTF.LeftStr(tl, 1) = "*" Then
