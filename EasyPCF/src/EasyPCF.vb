@@ -256,6 +256,7 @@ Public Class EasyPCF
         Dim PuncLine As Integer = 0
         Dim PuncErr As String = ""
         Dim sr As New StreamReader(filn)
+        needs = Chr(34) + "."
 
         Do While sr.Peek <> -1
             LineData = UCase(WTF.ReadLine(sr, ln, False, False))
