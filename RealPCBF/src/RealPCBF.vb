@@ -204,6 +204,7 @@ Public Class RealPCBF
 
         ' ln comes back as the first punctuation error line, or the last line read. It is used in
         ' the messages below and reset to 0 before reading.
+        needs = ","""
         Ftype = GetFileType(filn, ln)
         'Files may be renamed, so types might be wrong
         'Test for proper file type, and no punctuation errors
@@ -393,6 +394,7 @@ Public Class RealPCBF
                     Pin = WTF.Aray(2)
                     Net = WTF.TrimIt(WTF.Aray(3), """")
                     'find net type 
+                    Code = ""
                     For I = 0 To UBound(Nets) - 1
                         If Net = Nets(I).Net Then
                             ' Pin and net type are joined, e.g. pin 2 on a net of type "Power"
