@@ -48,6 +48,7 @@ Public Class AlgorexF
             Nts = DBA.Nets
         End If
         obw = New StreamWriter(filn)
+        Try
         l = ""
         s = ""
         tl = ""
@@ -94,8 +95,10 @@ skip:
             If np <> "" Then WTF.WriteLine(obw, ld, np)
             np = ""
         Next j
+        Finally
         obw.Close()
         obw.Dispose()
+        End Try
         NetErrors = NetErrors & tl
         Erepl = WTF.ToBool(tl)
         DBA.SaveEnd(True, "", "", True, "", "", Erepl, NetHdr, NetErrors, WireListFile, filn, True)
@@ -154,6 +157,7 @@ EndLoadWirelist:
         Dim sp As Integer = 0
         ln = 0
         irr = ""
+        needs = "()-,"
         Dim obr As StreamReader = New StreamReader(filn)
         frm = ""
         Etype = ""
