@@ -34,7 +34,8 @@ Public Class FormatsATests
         "Tango|Comma|TangoF|Pkg, Part, Comp||PKNE|Comma|", "Tango|Hyphen|TangoF|Pkg, Part, Comp||PKNE|Hyphen|",
         "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard|",
         "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard|edit|$CCF{>$CCF{~",
-        "Intergraph||IntergraphF|Part, Comp||PNE|Standard|edit|%NET>%net;~*>~~*"}
+        "Intergraph||IntergraphF|Part, Comp||PNE|Standard|edit|%NET>%net;~*>~~*",
+        "Dash||DashF|Pkg, Comp||KNE|Standard|edit|(SIG>(sig"}
 
     Public Shared Iterator Function ThroughProgram() As IEnumerable(Of Object())
         For Each r In Table

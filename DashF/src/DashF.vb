@@ -296,13 +296,13 @@ Public Class DashF
             PCount = WTF.UpdateCount(tLine, PCount, "(", ")")
             '************************************************************************************************************
             'HEADER CONTENT
-            If InStr(tLine, "NETLIST") > 0 Then tHasHeader = ReadHeader(obr, HeaderErrors, ObLineCounter, PCount, tLine)
+            If InStr(UCase(tLine), "NETLIST") > 0 Then tHasHeader = ReadHeader(obr, HeaderErrors, ObLineCounter, PCount, tLine)
             '************************************************************************************************************
             'COMPONENT CONTENT
             If InStr(UCase(tLine), "(SYM") > 0 Then tHasPart = ReadComponents(obr, PartErrors, ObLineCounter, PCount, tLine)
             '************************************************************************************************************
             'NET CONTENT
-            If InStr(tLine, "(SIG") > 0 Then tHasNet = ReadNets(obr, NetErrors, ObLineCounter, PCount, tLine)
+            If InStr(UCase(tLine), "(SIG") > 0 Then tHasNet = ReadNets(obr, NetErrors, ObLineCounter, PCount, tLine)
             '************************************************************************************************************
             'finished scanning nets
         End While
@@ -336,6 +336,7 @@ NotDone:
         Dim PartOk As Boolean = False
         Dim PosOk As Boolean = False
         Dim SizeOK As Boolean = False
+        needs = "(),-"
 
 
         Dim obr As StreamReader = New StreamReader(filn)
