@@ -158,6 +158,7 @@ Public Class BSchF
         FoundEnd = False
         ibr = New StreamReader(filn)
 
+        needs = "!;."
         gft = GetFileType(filn, ln)
         If gft = "" Or needs <> "" Then
             DBA.AddToET("IFF", 0, True, "F", "", "", HeaderErrors, "C")
@@ -181,7 +182,7 @@ Public Class BSchF
                     ' nets are read at once.
                     If Trim(UCase(WTF.Aray(0))) = "$PACKAGES" Then FoundPart = ReadComponents(ibr, PartErrors, ln, tl)
                     If Trim(UCase(tl)) = "$NETS" Then FoundNode = ReadNets(ibr, NetErrors, ln, tl)
-                    If Trim(UCase(tl)) = "$END" Then FoundEnd = ReadNets(ibr, NetErrors, ln, tl)
+                    If Trim(UCase(tl)) = "$END" Then FoundEnd = True
                 Loop
             End If
         End If
@@ -322,6 +323,8 @@ Public Class BSchF
                 Case Else
                     Dev = ""
                     Pkg = ""
+                    Part = ""
+                    LongSyntax = False
                     DBA.AddToET("PCE", LineNo, True, "C", tl, "", Err, "E")
             End Select
             If LongSyntax = True Then
