@@ -132,6 +132,7 @@ Public Class DKMagicF
         Dim FileType As String
 
 
+        needs = "[]-,"
         FileType = GetFileType(filn, LineNo)
         ' A file with no net-shaped line, or still missing required punctuation, is rejected
         ' before any nets are read.
