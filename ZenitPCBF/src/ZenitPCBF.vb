@@ -274,6 +274,7 @@ EndIt:
         ep = False
         Dim ln1 As Integer = 0
         cnt = 0
+        needs = "*;:."
         ibr = New StreamReader(filn)
         While ibr.Peek() <> -1
             tl = UCase(WTF.ReadLine(ibr, ln, False, False))
