@@ -106,6 +106,7 @@ Public Class CaseF
         Dim ob As New StreamReader(filn)
         ' GetFileType opens its own reader, so ob still starts at the top of the file. ln comes
         ' back as the first punctuation error line, or else as the count of lines read.
+        needs = "=;[]()"
         Dim FT As String = GetFileType(filn, ln)
 
         If FT = "" Or needs <> "" Then
