@@ -201,6 +201,7 @@ Public Class BoardMakerF
         Dim CL As String = ""
 
         Dim ibr As System.IO.StreamReader = New System.IO.StreamReader(filn)
+        needs = "[](),"
         While ibr.Peek <> -1
             tl = UCase(WTF.ReadLine(ibr, ln, True, False))
             If tl = "" Then
