@@ -268,6 +268,7 @@ SkipIt:
         Dim tti As String = ""
         Dim ijk As Integer = 0
         Dim ValueChanged As Boolean = False
+        needs = "=<>""/"
         OBR = New System.IO.StreamReader(filn)
         Do While OBR.Peek <> -1
             ' Upper-cased so that tag and attribute tests ignore case.
