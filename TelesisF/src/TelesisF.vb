@@ -235,6 +235,7 @@ Cont:
         HasEnd = False
         Dim UTL As Integer = 0
         Dim LostLn As Integer = 0
+        needs = Chr(36) & Chr(33) & Chr(59) & Chr(46)
         Dim ibr As IO.StreamReader = New IO.StreamReader(filn)
         While ibr.Peek() <> -1
             tl = UCase(WTF.ReadLine(ibr, ln, False, False))
