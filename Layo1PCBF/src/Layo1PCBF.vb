@@ -13,8 +13,8 @@ Public Class Layo1PCBF
     Private DBA As New DBArrays.DBArrays
     ''' <summary>
     ''' Starts as the apostrophe and hyphen. GetFileType passes it through NeedsPunctuation line by
-    ''' line, and LoadWireList treats any text left afterwards as a format error. The field keeps
-    ''' its value between calls.
+    ''' line, and LoadWireList treats any text left afterwards as a format error. GetFileType
+    ''' resets it at the start of each scan.
     ''' </summary>
     Private needs As String = ChrW(39) & ChrW(45)
 
@@ -366,6 +366,7 @@ noPartData:
         Dim LineND As Integer = 0
 
         Dim readLine As New IO.StreamReader(filn)
+        needs = ChrW(39) & ChrW(45)
         Do While readLine.Peek <> -1
             lline = UCase(WTF.ReadLine(readLine, ln, False, False))
 
