@@ -229,6 +229,7 @@ Public Class AppliconF
         Dim ErrLine As Integer = 0
         Dim ErrSt As String = ""
         Dim ibr As New StreamReader(filn)
+        needs = "#*"
         Do Until ibr.Peek = -1
             UOline = UCase(WTF.ReadLine(ibr, ln, False, False))
             If UOline = "" Then Continue Do
