@@ -136,7 +136,7 @@ Public Class MsgMain
         Dim vs As String
         Dim ec As String
         errcodestart = 0
-        Lend = 0
+        Lend = Len(MsgTxt.Text) + 1
         ec = ""
         vs = ""
 
@@ -162,7 +162,7 @@ Public Class MsgMain
                     End If
                 Next
  
-                For i = pos To Len(MsgTxt.Text) - 1
+                For i = pos + 1 To Len(MsgTxt.Text)
 
                     vs = Mid(MsgTxt.Text, i, 1)
 
@@ -189,6 +189,7 @@ L1:
 
         Dim s As Integer = MsgTxt.GetFirstCharIndexOfCurrentLine()
         Dim l As Integer = MsgTxt.GetLineFromCharIndex(s)
+        If l >= MsgTxt.Lines.Length Then Exit Sub
         Dim sl As String = MsgTxt.Lines(l)
         Dim p As Integer = InStr(sl, "- Line ")
         If p = 0 Then p = InStr(sl, "* Line ")
@@ -199,7 +200,7 @@ L1:
             GotoLineNumber.Text = ""
             ' Spaces were turned into "*", so a leading "- " is sent as "-*", followed by the
             ' value after "Line ".
-            GotoLineNumber.Text = Mid(sl, 1, 2) & Format(Val(Mid(sl, p + 7, Len(sl) - p - 7)), "")
+            GotoLineNumber.Text = Mid(sl, 1, 2) & Format(Val(Mid(sl, p + 7, Len(sl) - p - 6)), "")
         End If
 
     End Sub
@@ -318,7 +319,7 @@ L1:
 
                             ' The loop resumes past the coloured run, so the same marker is not
                             ' found again.
-                            linecount = i
+                            linecount = i - 1
                             Exit For
                         End If
                     Next i
