@@ -126,6 +126,7 @@ Public Class ECADF
         Dim ValidList As Boolean = False, errln As Integer = 0, srt As String = "", endv As String = "", PunctError As String = "", logerr As Boolean = False, pu As Integer = 0, lnv As String = ""
         Dim ibr As New System.IO.StreamReader(filn)
         GetFileType = ""
+        needs = ":,-."
         Do While ibr.Peek() <> -1
             lnv = UCase(WTF.ReadLine(ibr, ln, False, False))
             If lnv = "" Then
