@@ -241,4 +241,12 @@ Public Class FormatsATests
         Assert.Equal("NET2", R.Nets(2).Net)
         Assert.Equal("", R.Nets(2).Component)
     End Sub
+
+    <Fact>
+    Public Sub MentorHyphenSplitsNodesAtTheHyphenAfterANetNameWithAPeriod()
+        Dim R = NewDBA(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_MeHy.net"), x = ""
+        File.WriteAllText(fn, "NET 'V3.3' U1-3 R2-1" & vbCrLf)
+        Run(Made(Of MentorF.MentorF)(R), "LoadWireList", fn, x)
+        Assert.Equal("V3.3:R2.1,U1.3", NetsOf(R, "N"))
+    End Sub
 End Class

@@ -275,6 +275,7 @@ NextNet:    FirstNet = False
 
         Dim erral As Boolean = False
 
+        needs = "'-."
         Dim obr As New System.IO.StreamReader(filn)
         Dim ln2 As Integer = 0
         While (obr.Peek() <> -1)
@@ -472,12 +473,12 @@ nextpart:
                 ln2 = WTF.RedimDown(WTF.Aray, 2)
             End If
 
-            ' The separator is fixed by the first line that reaches here, including any quoted net
-            ' name in it. A period wins if that line holds both.
+            ' The separator is fixed by the first node token that reaches here. A period wins if
+            ' that token holds both.
             If Delim = "" Then
-                TC = InStr(tl, "-")
+                TC = InStr(WTF.Aray(0), "-")
                 If TC > 0 Then Delim = "-"
-                TC = InStr(tl, ".")
+                TC = InStr(WTF.Aray(0), ".")
                 If TC > 0 Then Delim = "."
             End If
 
