@@ -167,6 +167,7 @@ Public Class XLDesigner
         tnt = 0
         ErrFileLN = 0
         ErrStr = ""
+        needs = "$.()"
         ' ******************************************************************************************************************************
         Do Until IBR.Peek() = -1
             tsk = UCase(WTF.ReadLine(IBR, ln, False, False))
