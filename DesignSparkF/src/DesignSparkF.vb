@@ -205,6 +205,7 @@ Public Class DesignSparkF
         Dim pe As String = ""
         Dim ibr As IO.StreamReader
 
+        needs = Chr(34) & "."
         ibr = New IO.StreamReader(filn)
         Do Until ibr.Peek = -1
             ' Upper-cased so keyword and field checks ignore case.
