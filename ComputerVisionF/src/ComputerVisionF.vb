@@ -66,8 +66,8 @@ Public Class ComputerVisionF
                     If DBA.DDEN Then
                         CMP = ""
                     Else
-                        DBA.AddToET("EN", LineNo, True, "N", CMP, NETX, err, "I")
                         CMP = Format(SPN, "0000") & " " & NETX
+                        DBA.AddToET("EN", LineNo, True, "N", CMP, NETX, err, "I")
                         SPN = SPN + 1
                     End If
                     GoTo NX
@@ -138,6 +138,7 @@ NX:
         Dim stlnet As Boolean = False
         Dim SpL As Integer = 0
         Dim PErr As String = ""
+        needs = "-"
         Dim ir As System.IO.StreamReader = New System.IO.StreamReader(filn)
         Do While ir.Peek <> -1
             tl = UCase(WTF.ReadLine(ir, ln))
@@ -176,6 +177,7 @@ NX:
             If tl = "" Then
             ElseIf WTF.LeftStr(tl, 1) = " " Then
                 sa = WTF.SplitString(Trim(tl))
+                a = 0
                 sa = WTF.RedimIt(WTF.Aray, sa + 2)
                 ' The shift runs from the top down so that no entry is overwritten before it has
                 ' moved. The first connection then lands at index 2, as on numbered lines.
@@ -195,14 +197,14 @@ NX:
                 ' read as unnamed.
                 If a > 0 Then NETX2 = ""
                 ' A numbered line with exactly one connection is reported as information only.
-                If sa = 3 Then
+                If sa = If(a > 0, 2, 3) Then
                     DBA.AddToET("SNN", LineNo, True, "N", tl, "", err, "I")
-                ElseIf sa = 2 Then
+                ElseIf sa = If(a > 0, 1, 2) Then
                     DBA.AddEmptyNet(NETX2, LineNo, tl, err)
                     GoTo NX
                 End If
             End If
-            For XX As Integer = 2 To sa - 1
+            For XX As Integer = If(a > 0, 1, 2) To sa - 1
                 If Not WTF.GetSplitVals(WTF.Aray(XX), NETX, comp, "-") Then DBA.AddToET("NODEMM", LineNo, True, "N", tl, "-", err, "E")
                 DBA.AddNet(NETX2, NETX, comp, LineNo, LineNo, WTF.Aray(XX), tl, setnt1, err)
                 ' setnt1 is True only for the first connection of a numbered line.
