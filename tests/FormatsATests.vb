@@ -249,4 +249,13 @@ Public Class FormatsATests
         Run(Made(Of MentorF.MentorF)(R), "LoadWireList", fn, x)
         Assert.Equal("V3.3:R2.1,U1.3", NetsOf(R, "N"))
     End Sub
+
+    <Fact>
+    Public Sub ScicardsWritesALongPinWhole()
+        Dim W = Sample(), R = NewDBA(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_ScPin"), x = ""
+        W.Nets(0).Pin = "A10B" : W.SubOutFileFormat = "Standard" : W.DSO = False
+        Run(Made(Of ScicardsF.ScicardsF)(W), "SaveWireList", fn, x)
+        Run(Made(Of ScicardsF.ScicardsF)(R), "LoadWireList", fn, x)
+        Assert.Equal("A10B", R.Nets(0).Pin)
+    End Sub
 End Class

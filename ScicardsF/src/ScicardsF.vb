@@ -63,7 +63,7 @@ Public Class ScicardsF
         NetLen = NetLen + 2               'Allow 2 spaces between Designator & Pin 
         P = P + 1
         If NetLen < 10 Then NetLen = 10
-        ' P is always 3 here, so each pin is right-aligned in 3 columns. "5" becomes "  5".
+        ' P is always 3 here, so each shorter pin is right-aligned in 3 columns. "5" becomes "  5".
         If P < 3 Then P = 3
 
         zTmp = "NET LIST"
@@ -123,7 +123,7 @@ Public Class ScicardsF
             Else
                 tmp = WTF.LeftStr(ARAN(SNN1).Component & Space(NetLen), NetLen)
             End If
-            zTmp = zTmp & lsep & tmp & lsep & WTF.RightStr(Space(P) & pinn, P)
+            zTmp = zTmp & lsep & tmp & lsep & WTF.RightStr(Space(P) & pinn, Math.Max(P, Len(pinn)))
             DBA.CheckCP(ARAN(SNN1).Component, pinn, SNN1, LineNo, zTmp, ErrText, ARAN)
 
             ln1 = ln1 + 1
@@ -300,6 +300,7 @@ Public Class ScicardsF
         Dim PLn As Integer = 0
         Dim Bad As String = ""
 
+        needs = "$"
         SF = New System.IO.StreamReader(filn)   'Tests to see if the file is correct
 
         Do Until SF.Peek = -1
@@ -461,6 +462,7 @@ AgainB2:
             If WTF.LeftStr(tl, 1) = " " Then
                 tl = Trim(tl)
                 pn = WTF.SplitString(tl, " ", False, False, WTF.Aray)
+                SP = False
             Else
                 pn = WTF.SplitString(tl, " ")
                 ' An unindented line marks the first line of a component.
