@@ -30,7 +30,7 @@ Public Class FormatsATests
         "Mentor|Period|MentorF|Part, Pkg, Comp||PKNE|Period|dialog", "XLDesigner||XLDesignerF.XLDesigner|Part, Pkg, Val, Comp||PKVNE|Standard|",
         "DesignSpark||DesignSparkF|Part, Pkg, Comp||PKNE|Standard|", "ComputerVision||ComputerVisionF|||NE|Standard|",
         "Scicards|Formatted|ScicardsF|Pkg, Part, Comp||PKNE|Formatted|", "Scicards|Standard|ScicardsF|Pkg, Part, Comp||PKNE|Standard|",
-        "Unknown||UnknownF||||Standard|", "KiCad||KiCadF|Pkg, Lib, Comp|C|KLVN|EESchema|", "Tango|Period|TangoF|Pkg, Part, Comp||PKNE|Period|",
+        "Unknown||UnknownF||||Standard|", "KiCad||KiCadF|Pkg, Lib, Comp|C|KLVN|EESchema|cut", "Tango|Period|TangoF|Pkg, Part, Comp||PKNE|Period|",
         "Tango|Comma|TangoF|Pkg, Part, Comp||PKNE|Comma|", "Tango|Hyphen|TangoF|Pkg, Part, Comp||PKNE|Hyphen|",
         "GenericPCB||GenericPCBF|!Part, Pkg, Val, Comp||PKVNE|Standard|",
         "D2CAD||D2CADF|!Pkg, Comp||KNE|Standard|edit|$CCF{>$CCF{~",

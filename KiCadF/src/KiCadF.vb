@@ -185,6 +185,7 @@ Public Class KiCadF
         Dim org As Boolean = False
         Dim lno As Integer = 0
         Dim Errs As String = ""
+        needs = "#(){}=*"
         Dim SR As StreamReader = New StreamReader(filn)
         While SR.Peek <> -1
             tl = UCase(WTF.ReadLine(SR, ln, False, False))
