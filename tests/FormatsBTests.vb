@@ -169,6 +169,18 @@ Public Class FormatsBTests
         Assert.Contains("R2  R0402 ", ProgramHarness.PartsText())
     End Sub
 
+    ''' <summary>A blank line within a net, or a part line short of its fields, loses nothing else of the file.</summary>
+    <Theory>
+    <InlineData("Tango", "Period", "R2.2", "R2.2" & vbLf)>
+    Public Sub AnOddLineLosesNothingElse(Mode As String, SubOut As String, Find As String, Put As String)
+        ProgramHarness.LoadSample()
+        Dim Nets = ProgramHarness.NetsText(), filn = ProgramHarness.Save(Mode, SubOut, "net") & ".full", x = ""
+        GetType(Vars).GetField(UCase(Mode) & "_F").GetValue(Nothing).SaveWireList(filn, x, x, x, x, x, x)
+        File.WriteAllText(filn, File.ReadAllText(filn).Replace(Find, Put))
+        ProgramHarness.Open(Mode, filn)
+        Assert.Equal(Nets, ProgramHarness.NetsText())
+    End Sub
+
     <Theory, InlineData("CADint", "Part", "Values"), InlineData("ProCAD", "Generic", "Components")>
     Public Sub DefaultsTheWriterUsedAreReportedUnderTheirHeading(Mode As String, SubOut As String, Heading As String)
         ProgramHarness.LoadSample()

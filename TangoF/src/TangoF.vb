@@ -18,20 +18,25 @@ Public Class TangoF
         Dim ln As Integer = 1
         Dim b As Boolean = True
         Dim bp As Boolean = True '1.0
+        Dim lc As Integer = 0
 
         obw = New StreamWriter(filn)
         ' Components are written before nets because ReadComponents stops at the first "(".
         If DBA.DSO Then
             bp = WriteComponents(obw, ln, PartErrors, DBA.SortedParts) '1.0
+            lc = ln
             b = WriteNets(obw, ln, NetErrors, DBA.SortedNets)
         Else
             bp = WriteComponents(obw, ln, PartErrors, DBA.Parts) '1.0
+            lc = ln
             b = WriteNets(obw, ln, NetErrors, DBA.Nets)
         End If
 
-        ' Closes the last net opened by WriteNets. It is written even when no net was output.
-        le = ")"
-        WTF.WriteLine(obw, ln, le)
+        ' Closes the last net opened by WriteNets. It is written only when a net was output.
+        If Not ln = lc Then
+            le = ")"
+            WTF.WriteLine(obw, ln, le)
+        End If
         obw.Close()
         obw.Dispose()
 
@@ -240,6 +245,7 @@ Public Class TangoF
         Dim SeenPeriod As Boolean = False '05 02 2014
         Dim obr2 As Boolean = False '05 02 2014
 
+        needs = "[](),.-"
         obrr = New StreamReader(filn)
         Do Until obrr.Peek = -1 '4.2.25
             l = UCase(WTF.ReadLine(obrr, ln, False, False))
@@ -377,10 +383,11 @@ Public Class TangoF
                 Do While Not obr.Peek = -1
                     tl = WTF.ReadLine(obr, LineNo, True, False)
                     Pcount = WTF.UpdateCount(tl, Pcount, "(", ")")
-                    ' A blank line ends only the inner loop. The outer loop reads on and stays in
-                    ' the same net.
+                    ' A blank line or a comment is skipped, and reading stays in the same net.
                     If tl = "" Then 'Continue to next line
-                        Exit Do
+                        Continue Do
+                    ElseIf WTF.LeftStr(tl, 1) = "*" Then 'Skip comments
+                        Continue Do
                     ElseIf tl = ")" Then ' End of current net
                         If Not obs Then
                             DBA.AddToET("CBM", LineNo, True, "N", tl, "(", s, "E")
