@@ -248,6 +248,7 @@ Public Class PCBAartistF
     MAtch = False
     NOpunct = 0
     PunctError = ""
+    needs = Chr(34) & "."
 
     Dim ibr As New StreamReader(filn)
     Do While ibr.Peek <> -1
