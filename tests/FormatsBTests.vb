@@ -159,6 +159,27 @@ Public Class FormatsBTests
         If Fields.Trim("N"c, "#"c, "T"c) <> "" Then Assert.Subset(GotParts, Parts)
     End Sub
 
+    ''' <summary>A net of seven pins before the next, and nets named by number only: the module's own uncut file reads back whole.</summary>
+    <Theory>
+    <InlineData("Allegro", "Long", "")>
+    <InlineData("Allegro", "Short", "")>
+    Public Sub FullLinesAndNumberedNetsReadBackWhole(Mode As String, SubOut As String, Prefix As String)
+        ProgramHarness.LoadSample()
+        ReDim Vars.DBA.Nets(0)
+        Dim e = "", x = ""
+        For Each n In {"1 C1.2", "1 R2.2", "1 U1.1", "1 U1.2", "1 U1.4", "1 U1.5", "1 U1.6", "2 R1.2", "2 R2.1", "2 U1.3", "3 C1.1", "3 R1.1", "3 U1.8"}
+            Dim p = n.Split(" "c, "."c)
+            Vars.DBA.AddNet(p(0), p(1), p(2), 5, 5, n, n, True, e)
+        Next
+        Dim Nets = ProgramHarness.NetsText().Select(Function(n) Prefix & n).ToList(), filn = ProgramHarness.Save(Mode, SubOut, "net") & ".full"
+        GetType(Vars).GetField(UCase(Mode).Replace("LL", "L") & "_F").GetValue(Nothing).SaveWireList(filn, x, x, x, x, x, x)
+        ' Opened without the checks that follow a load, which ask about the parts a wrong read names.
+        Vars.InMode = Mode
+        Cases._Main.OpenWireList(filn, True, False)
+        Assert.Equal(Nets, ProgramHarness.NetsText())
+        Assert.Contains(Mode & "." & SubOut, ProgramHarness.Detected(filn))
+    End Sub
+
     ''' <summary>PADS 4/5 parts: a line without "@" names its own package, whatever the line before.</summary>
     <Fact>
     Public Sub PADS_PartLineWithoutAt_IsAPackageOnly()

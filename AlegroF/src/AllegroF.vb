@@ -8,8 +8,8 @@ Public Class AllegroF
     Private DBA As DBArrays.DBArrays
     Private needs As String
     Public Sub New()
-        ' Punctuation every wire list must contain. It is set only here, and GetFileType
-        ' rewrites it from each scanned line.
+        ' Punctuation every wire list must contain. GetFileType sets it again at the start of
+        ' each scan and rewrites it from each scanned line.
         Me.needs = "!;$.'"
     End Sub
     ''' <summary>
@@ -108,9 +108,9 @@ Public Class AllegroF
             DBA.ChkOutVal("C", ARAN(i).Component, LineNo, True, "N", tl, ErrText)
             DBA.ChkOutVal("PIN", Pin, LineNo, True, "N", tl, ErrText)
             NoOfWires += 1
-            ' Seven pins per line, then " ," and a four-space continuation line. Example: 15
-            ' pins give lines of 7, 7 and 1. NoOfWires is reset only when a new net starts.
-            If NoOfWires = 7 Then
+            ' Seven pins per line, then " ," and a four-space continuation line if the net goes
+            ' on. Example: 15 pins give lines of 7, 7 and 1, and 7 pins give one line.
+            If NoOfWires = 7 AndAlso i < UBound(ARAN) - 1 AndAlso ARAN(i + 1).Net = LastNet Then
                 tl = tl & " ,"
                 WTF.WriteLine(obw, LineNo, tl)
                 tl = "    "
@@ -148,7 +148,7 @@ Public Class AllegroF
             If DBA.SubOutFileFormat = "Long" Then
                 ' Consecutive parts sharing Part, Package and Value form one line "'Pkg' !
                 ' 'pn' ! 'Val' ; C1 C2 ...", so the input order decides the grouping.
-                If (CP <> ARAP(PartNo).Part) Or (CPL <> ARAP(PartNo).Package) Or (CPV <> ARAP(PartNo).Value) Then
+                If FirstTime Or (CP <> ARAP(PartNo).Part) Or (CPL <> ARAP(PartNo).Package) Or (CPV <> ARAP(PartNo).Value) Then
                     CP = ARAP(PartNo).Part
                     CPL = ARAP(PartNo).Package
                     CPV = ARAP(PartNo).Value
@@ -308,10 +308,12 @@ Public Class AllegroF
         NetNoPart = False
         LongPointer = 0
         Point = ""
+        needs = "!;$.'"
         obr = New StreamReader(filn)
         While (obr.Peek() <> -1)
             tl = UCase(WTF.ReadLine(obr, ln, False, False))
             If tl = "" Then Continue While
+            If WTF.LeftStr(tl, 1) = "*" Then Continue While
             If tl = "$PACKAGES" Then _
                 Part = True
             If Part And (NetNoPart = False) And _
