@@ -193,6 +193,7 @@ Public Class FormatsBTests
     ''' <summary>A blank line within a net, or a part line short of its fields, loses nothing else of the file.</summary>
     <Theory>
     <InlineData("Tango", "Period", "R2.2", "R2.2" & vbLf)>
+    <InlineData("Altium", "", "R2-2", "R2-2" & vbLf)>
     Public Sub AnOddLineLosesNothingElse(Mode As String, SubOut As String, Find As String, Put As String)
         ProgramHarness.LoadSample()
         Dim Nets = ProgramHarness.NetsText(), filn = ProgramHarness.Save(Mode, SubOut, "net") & ".full", x = ""

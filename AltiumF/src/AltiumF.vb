@@ -114,7 +114,7 @@ Public Class AltiumF
         Next
 
         TextLine = ")"
-        If FirstLine = False Then
+        If FirstLine = False And Not NetHold Then
             WTF.WriteLine(obw, LineNo, TextLine)
         End If
 
@@ -151,6 +151,7 @@ Public Class AltiumF
 
             PinNo = DBA.GetPin(i, ARAN)
 
+            FirstLine = False
             If DBA.IsEmptyNet(ARAN(i).Component, PinNo, i, ARAN) Then
                 If DBA.DDEN Then
                     FirstLine = False
@@ -507,6 +508,7 @@ ExitFunction:
         Dim StartCount As Integer = 0
 
         Dim ibf As New StreamReader(filn)
+        needs = "[]()-"
 
         Do While ibf.Peek <> -1
 
@@ -726,6 +728,7 @@ ExitFunction:
         Dim MyComponent As String = ""
         Dim LPinNo As String = ""
         Dim EndNetFound As Boolean = True
+        Dim HoldLine As Boolean = False
         Dim SplitCount As Integer = 0
         Dim StartCount As Integer = 0
 
@@ -776,17 +779,27 @@ ExitFunction:
                 ReadBack = True
                 GetChkRead = False
                 SplitCount = 0
+                HoldLine = False
             End If
 
-            Do While obr.Peek <> -1
+            Do While HoldLine Or obr.Peek <> -1
 
-                tl = WTF.ReadLine(obr, LineNo, 1, 0)
-                NCount = WTF.UpdateCount(tl, NCount, "(", ")")
+                If Not HoldLine Then
+                    tl = WTF.ReadLine(obr, LineNo, 1, 0)
+                    NCount = WTF.UpdateCount(tl, NCount, "(", ")")
+                End If
+                HoldLine = False
 
                 ' A blank line ends the node loop but not the net. EndNetFound stays False until
-                ' ")" is read.
+                ' ")" is read. The line after the blank is read by the outer loop and, unless it
+                ' starts a net, is examined here first.
                 If tl = "" Then
+                    HoldLine = True
                     Exit Do
+                End If
+
+                If WTF.LeftStr(tl, 1) = "*" Then
+                    Continue Do
                 End If
 
                 If tl = ")" Then
