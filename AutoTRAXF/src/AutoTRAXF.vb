@@ -203,7 +203,7 @@ SkipEmptyNet:
 
     Private Sub WriteDEXHeader(ByVal obw As StreamWriter, ByRef LineNo As Integer)
         Dim XText As String = ""
-        XText = "<?xml version=" & Chr(34) & "1.0" & Chr(34) & " encoding=" & Chr(34) & "utf-16" & Chr(34) & "?>" : WTF.WriteLine(obw, LineNo, XText)
+        XText = "<?xml version=" & Chr(34) & "1.0" & Chr(34) & " encoding=" & Chr(34) & "utf-8" & Chr(34) & "?>" : WTF.WriteLine(obw, LineNo, XText)
         XText = "<!--AutoTRAX Design Express netlist-->" : WTF.WriteLine(obw, LineNo, XText)
         XText = "<!--Created on " & Format(Now(), "dddd, MMMM dd, yyyy") & " at " & Format(Now, "long time") & " GMT-->" : WTF.WriteLine(obw, LineNo, XText)
         XText = "<DEXNetList>" : WTF.WriteLine(obw, LineNo, XText)
@@ -477,6 +477,7 @@ SkipEmptyNet:
         Dim HasValue As Boolean = False
         Dim NoofAraElements As Integer = 0, lwno As Integer = 0
         Dim Errtyp As String = ""
+        needs = "" & Chr(&H2F) & Chr(&H28) & Chr(&H29) & Chr(&H3C) & Chr(&H3E) & Chr(&H3D) & Chr(&H22)
         Dim obr As StreamReader = New StreamReader(filn)
         While obr.Peek <> -1
             XText = UCase(WTF.ReadLine(obr, ln, True, True))
