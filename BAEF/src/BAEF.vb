@@ -296,6 +296,7 @@ NextNet:
         HasASt = False
         End1 = False
         obr = New StreamReader(filn)
+        Try
         filetype = GetFileType(filn, ln)
 
         ' A type of "" or any needs left over means the format check failed. tl is still empty
@@ -334,8 +335,10 @@ NextLine:
             Loop
         End If
 
-        obr.Close()
-        obr.Dispose()
+        Finally
+            obr.Close()
+            obr.Dispose()
+        End Try
 
         'Save
         DBA.LoadEnd(Found, _
@@ -381,6 +384,7 @@ NextLine:
         Dim ibr As StreamReader
 
         'Open netlist file
+        needs = "/;.="
         ibr = New StreamReader(filn)
         Do While ibr.Peek() <> -1
             Head1 = UCase(WTF.ReadLine(ibr, ln, True, False))
@@ -673,7 +677,11 @@ NetDone:
         StartNote = InStr(tl, "/*")
         If StartNote > 0 Then
             EndNote = InStr(tl, "*/")
-            tl = WTF.LeftStr(tl, StartNote - 1) & WTF.RightStr(tl, Len(tl) - EndNote - 1)
+            If EndNote = 0 Then
+                tl = WTF.LeftStr(tl, StartNote - 1)
+            Else
+                tl = WTF.LeftStr(tl, StartNote - 1) & WTF.RightStr(tl, Len(tl) - EndNote - 1)
+            End If
         End If
 
     End Sub
