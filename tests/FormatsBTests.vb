@@ -163,6 +163,7 @@ Public Class FormatsBTests
     <Theory>
     <InlineData("Allegro", "Long", "")>
     <InlineData("Allegro", "Short", "")>
+    <InlineData("Cadnetix", "Nodes", "NODE")>
     Public Sub FullLinesAndNumberedNetsReadBackWhole(Mode As String, SubOut As String, Prefix As String)
         ProgramHarness.LoadSample()
         ReDim Vars.DBA.Nets(0)

@@ -373,7 +373,7 @@ SkipIC:
                 If tl = "NET LIST" Then
                     IND = True
                 End If
-                If WTF.Aray(0) = "NODENAME" Then
+                If WTF.Aray(0) = "NODENAME" Or WTF.Aray(0) = "NODE" Then
                     [IN] = True
                 End If
                 If WTF.Aray(0) = "NN" Then
@@ -394,7 +394,7 @@ SkipIC:
         End While
 
         ' A file is "Nets" when it has an ID line and NN net headers. It is "Nodes" when it has no
-        ' ID line but has NODENAME headers and a "$" somewhere. The IDL test keeps the two from
+        ' ID line but has NODE or NODENAME headers and a "$" somewhere. The IDL test keeps the two from
         ' both matching.
         If IFL And IDL And IEL And IND And INOD Then
             GetFileType = "Nets"
