@@ -195,6 +195,7 @@ Public Class FormatsBTests
     <Theory>
     <InlineData("Tango", "Period", "R2.2", "R2.2" & vbLf)>
     <InlineData("Altium", "", "R2-2", "R2-2" & vbLf)>
+    <InlineData("Cadvance", "", "={RES,T, 0.000, 0.000, 0.0}", "={RES}")>
     Public Sub AnOddLineLosesNothingElse(Mode As String, SubOut As String, Find As String, Put As String)
         ProgramHarness.LoadSample()
         Dim Nets = ProgramHarness.NetsText(), filn = ProgramHarness.Save(Mode, SubOut, "net") & ".full", x = ""

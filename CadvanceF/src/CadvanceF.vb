@@ -26,9 +26,14 @@ Public Class CadvanceF
         Dim PartsOK As Boolean = False
         Dim NetsOK As Boolean = False
 
-        ' The board datum ID goes in the header brackets, with MM used when it is empty.
+        Try
+        ' The board datum ID goes in the header brackets, with MM used when it is empty. When
+        ' coordinates are converted, the converted units go in the brackets instead.
         If DBA.BoardDatum.ID = "" Then
             Line = "$NET_LIST [MM] {"
+        ElseIf DBA.DoConvert And Not ((UCase(DBA.BoardDatum.ID) = "I" And UCase(DBA.OutputUnits) = "INCH") _
+        Or (UCase(DBA.BoardDatum.ID) = "MM" And UCase(DBA.OutputUnits) = "MM")) Then
+            If UCase(DBA.BoardDatum.ID) = "I" Then Line = "$NET_LIST [MM] {" Else Line = "$NET_LIST [I] {"
         Else
             Line = "$NET_LIST [" & DBA.BoardDatum.ID & "] {"
         End If
@@ -44,9 +49,11 @@ Public Class CadvanceF
 
         Line = "}"
         WTF.WriteLine(obw, lcnt, Line)
+        Finally
         ' The file is closed before SaveEnd is called with its name.
         obw.Close()
         obw.Dispose()
+        End Try
         DBA.SaveEnd(PartsOK, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, WireListFile, filn, True)
     End Sub
 
@@ -227,6 +234,7 @@ Public Class CadvanceF
 
         'determine file format and load input stream
         ibr = New StreamReader(filn)
+        Try
         Kind = GetFileType(filn, LineNo)
         ' needs starts as the full required punctuation set, and GetFileType passes it through
         ' NeedsPunctuation for every line. The load goes ahead only if it comes back empty.
@@ -272,8 +280,10 @@ EOFA:
 
         ' HasEOF is set only when the last line read is exactly "}".
         If tl = "}" Then HasEOF = True
+        Finally
         ibr.Close()
         ibr.Dispose()
+        End Try
 
         DBA.LoadEnd(HasHeader, Header, HeaderErrors, HasComponents, PartHdr, PartErrors, True, "", "", HasNET, NetHdr, NetErrors, HasEOF, EndHdr, EndErrors, PCount, "()", 0, "", WireListFile, filn, True)
 
@@ -290,7 +300,9 @@ EOFA:
         Dim PuncPass As Integer = 0
         Dim tPunc As String = ""
         Dim ibr As New StreamReader(filn)
+        needs = "${},[]=;.-"
 
+        Try
         While ibr.Peek() <> -1
             tL = UCase(WTF.ReadLine(ibr, ln, False, False))
             If tL = "" Then GoTo EOFA
@@ -342,8 +354,10 @@ EOFA:
             DBA.PunctuationErr = tPunc
         End If
 
+        Finally
         ibr.Close()
         ibr.Dispose()
+        End Try
         Return FileType
     End Function
 
@@ -525,14 +539,17 @@ EOFD:
             With DBA
                 h = UBound(.CompPosition)
                 .CompPosition(h).side = WTF.Aray(1)
-                x = WTF.Aray(2) : .CompPosition(h).x1 = Format(x, "0.0000")
-                y = WTF.Aray(3) : .CompPosition(h).y1 = Format(y, "0.0000")
+                If Not Double.TryParse(WTF.Aray(2), x) Then x = 0.0
+                .CompPosition(h).x1 = Format(x, "0.0000")
+                If Not Double.TryParse(WTF.Aray(3), y) Then y = 0.0
+                .CompPosition(h).y1 = Format(y, "0.0000")
                 ' The second corner is set equal to the first, so each placement is stored as a
                 ' single point.
                 .CompPosition(h).x2 = .CompPosition(h).x1
                 .CompPosition(h).y2 = .CompPosition(h).y1
 
-                r = WTF.Aray(4) : .CompPosition(h).Rot = Format(r, "0.0000")
+                If Not Double.TryParse(WTF.Aray(4), r) Then r = 0.0
+                .CompPosition(h).Rot = Format(r, "0.0000")
                 .CompPosition(h).pin1 = "1" : .CompPosition(h).pinlast = "1"
                 ' Growing the array after each component keeps an unfilled slot at the end. The
                 ' next component's UBound therefore points at that empty slot, never at a filled
