@@ -10,7 +10,7 @@ Public Class CalayF
     Private DBA As DBArrays.DBArrays
     ''' <summary>
     ''' Kept as a field so LoadWireList can read what GetFileType left in it. It is only reassigned
-    ''' inside GetFileType, never reset to this starting value.
+    ''' inside GetFileType, which resets it to this starting value before each scan.
     ''' </summary>
     Dim needs As String = "'(;/:#" ' punctuation still needed, reported with IFFN
     Public Function SetDB(ByVal DBX As DBArrays.DBArrays) As Boolean
@@ -263,9 +263,9 @@ Public Class CalayF
         If NetEmpty Then
             LineText = LineText & " ;"
         Else
-            LineText = LineText & ";"
+            If LineText <> "" Then LineText = LineText & ";"
         End If
-        WTF.WriteLine(obw, LineNo, LineText)
+        If LineText <> "" Then WTF.WriteLine(obw, LineNo, LineText)
         NetErrors = NetErrors & ET
 
         Return WTF.ToBool(ET)
@@ -331,9 +331,9 @@ Public Class CalayF
         If NetEmpty Then
             LineText = LineText & " ;"
         Else
-            LineText = LineText & ";"
+            If LineText <> "" Then LineText = LineText & ";"
         End If
-        WTF.WriteLine(obw, LineNo, LineText)
+        If LineText <> "" Then WTF.WriteLine(obw, LineNo, LineText)
         NetErrors = NetErrors & ET
         Return WTF.ToBool(ET)
     End Function
@@ -457,6 +457,7 @@ Public Class CalayF
         Dim LineNum As Integer = 0
         Dim PunctErr As String = ""  '  written to error message with line number
         Dim xsav As Boolean = False
+        needs = "'(;/:#"
 
         Dim obr As StreamReader = New StreamReader(filn)
         While obr.Peek <> -1
