@@ -51,7 +51,7 @@ Public Class FormatsBTests
     <InlineData("Calay", "NetNumber", "net", "NetNumber", "PK", "PL")>
     <InlineData("CIRCAD", "Lay", "net", "Lay", "PKNT", "")>
     <InlineData("CIRCAD", "Sch", "net", "Sch", "PKNT", "")>
-    <InlineData("CR", "2000", "net", "2000", "N", "")>
+    <InlineData("CR", "2000", "net", "2000", "NT", "")>
     <InlineData("CR", "3000", "net", "3000/5000CCF/8000CCF", "KN", "")>
     <InlineData("CR", "5000BD", "net", "5000BD/8000NDF", "KVN", "")>
     <InlineData("CR", "5000CCF", "net", "3000/5000CCF/8000CCF", "KN", "")>

@@ -11,8 +11,8 @@ Public Class CRF
     ''' <summary>
     ''' Punctuation a wire list may still need. GetFileType passes it through
     ''' DBA.NeedsPunctuation line by line, then through WTF.ReplaceNull for the format it
-    ''' matched. LoadWireList rejects the file whenever anything is left in it. Because it is a
-    ''' field, it keeps its value between calls on the same instance.
+    ''' matched. LoadWireList rejects the file whenever anything is left in it. GetFileType
+    ''' sets it back to this full set at the start of each scan.
     ''' </summary>
     Private needs As String = Chr(45) & "," & Chr(36) + Chr(123) & Chr(125) & ":;" & Chr(40) & Chr(41) + Chr(34)
 #Region "   Public Subs ----------------------------------------------------------"
@@ -271,7 +271,7 @@ Bot2:
                     ' The field order must match the slots ReadNets reads back for OTHER
                     ' files: 0 net, 2 package, 3 value, 4 component, 5 pin.
                     PinList = Chr(34) + ARAN(i).Net + Chr(34) + " :  : "
-                    PinList = PinList + Chr(34) + Package + Chr(34) + " : " + Chr(34) + DBA.GetCompValue(ARAN(i).Component) + Chr(34) + " : "
+                    PinList = PinList + Chr(34) + Package + Chr(34) + " : " + Chr(34) + CompValue + Chr(34) + " : "
                     PinList = PinList + Chr(34) + ARAN(i).Component + Chr(34) + " : "
                     PinList = PinList + Chr(34) + pin + Chr(34) + " :::: PACKAGESYMBOL;"
                     If Not IsWrote Then
@@ -508,6 +508,7 @@ EndNet:
         Dim HasQuote As Boolean = False, HasDash As Boolean = False
         Dim HasCCF As Boolean = False, HasECF As Boolean = False, HasNETSection As Boolean = False
         Dim iff As Integer = 0, IFFerror As String = ""
+        Needs = Chr(45) & "," & Chr(36) + Chr(123) & Chr(125) & ":;" & Chr(40) & Chr(41) + Chr(34)
 
         'Determine file type
         While TypeLine.Peek <> -1
