@@ -1,4 +1,5 @@
 Imports Microsoft.VisualBasic.FileIO.FileSystem
+Imports System.Text.RegularExpressions
 
 Partial Public Class DBArrays
 
@@ -243,7 +244,7 @@ Partial Public Class DBArrays
 
     Tsort = ""
     ' Sort requests naming Comp are sent to the padded key column C, not the raw name.
-    By = By.Replace("Comp", "C")
+    By = Regex.Replace(By, "\bComp\b", "C")
 
     t.Columns.Add("Comp", GetType(String))
     t.Columns.Add("CompType", GetType(String))
@@ -316,8 +317,8 @@ Partial Public Class DBArrays
 
     Tsort = ""
     ' Pin and Comp in the sort text are sent to the padded key columns P and C.
-    By = By.Replace("Pin", "P")
-    By = By.Replace("Comp", "C")
+    By = Regex.Replace(By, "\bPin\b", "P")
+    By = Regex.Replace(By, "\bComp\b", "C")
 
     t.Columns.Add("Net", GetType(String))
     t.Columns.Add("Comp", GetType(String))
@@ -336,7 +337,7 @@ Partial Public Class DBArrays
         Pin = Right(Space(16) & GetPin(MyIndex, ARA), 16)
         C = GetComponentType(ARA(MyIndex).Component)
         Tc = ARA(MyIndex).Component.Replace(C, "")
-        If Tc = "" Then GoTo skipadd
+        If Tc = "" Then Comp = C : GoTo skipadd
         Tc = "        " & Tc
         Start = Tc.Length - 8
         Tc = Tc.Substring(Start, 8)
