@@ -459,7 +459,8 @@ NextXrefEntry:
                                 ByRef NewNet As Boolean, ByRef Errors As String)
 
         If Net = "" And NewNet Then
-            AddToET("NETNM", LineNo, True, "N", tl, "", Errors, "C")
+            AddToET("NETNM", NetLineNumber, True, "N", NetLine, "", Errors, "C")
+            NewNet = False
             Exit Sub
         End If
 
@@ -510,6 +511,8 @@ NextXrefEntry:
                     Nets(I).AltPin = ""
                     Nets(I).PinName = ""
                     Nets(I).AltPinName = ""
+                    Nets(I).LineNo = LineNo
+                    Nets(I).tl = tl
                 End If
                 Exit Sub
             End If
