@@ -205,6 +205,18 @@ Public Class FormatsBTests
         Assert.Equal(Nets, ProgramHarness.NetsText())
     End Sub
 
+    ''' <summary>Eagle Wrl: Pad is the last heading, so pads longer than the word still read whole.</summary>
+    <Fact>
+    Public Sub Eagle_Wrl_LongPadsReadWhole()
+        ProgramHarness.LoadSample()
+        Dim D = Vars.DBA, filn = Path.Combine(ProgramHarness.WorkDir, "pads.wrl"), x = "", p = "P"
+        D.Nets(0).Pin = "A12" : D.SubOutFileFormat = "Wrl" : D.SortNets("Net, Comp, Pin", D.Nets)
+        Vars.EAGLE_F.SaveWireList(filn, x, x, x, p)
+        Cases._Main.ClearAll()
+        Vars.EAGLE_F.LoadWireList(filn, x, x, x, x, x, x, p)
+        Assert.Contains("GND C1.A12", ProgramHarness.NetsText())
+    End Sub
+
     <Theory, InlineData("CADint", "Part", "Values"), InlineData("ProCAD", "Generic", "Components")>
     Public Sub DefaultsTheWriterUsedAreReportedUnderTheirHeading(Mode As String, SubOut As String, Heading As String)
         ProgramHarness.LoadSample()

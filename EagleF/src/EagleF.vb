@@ -3,8 +3,8 @@ Public Class EagleF
     Dim DBA As DBArrays.DBArrays
     ''' <summary>
     ''' needs holds the net-script punctuation (apostrophe, backslash, semicolon). LoadWireList
-    ''' refuses to read the file while it is non-empty. It is an instance field, so whatever
-    ''' GetFileType leaves in it carries into later loads on this instance.
+    ''' refuses to read the file while it is non-empty. It is an instance field, and GetFileType
+    ''' restores it to all three marks at the start of each call.
     ''' </summary>
     Dim needs As String = "'\" & ";"
 
@@ -50,7 +50,7 @@ Public Class EagleF
             If DBA.XPart = "" Then DBA.XPart = DBA.GetDefault("Eagle", "Part")
             If Len(DBA.XPart) > DevLen Then DevLen = Len(DBA.XPart)
         Next q
-        If CompLen < 9 Then CompLen = 7
+        If CompLen < 7 Then CompLen = 7
         ' Minimum widths keep heading words such as Package and Library inside their columns. The
         ' +2 below leaves two spaces between columns.
         If ValLen < 13 Then ValLen = 13
@@ -147,7 +147,6 @@ Public Class EagleF
             Else
                 stXp = ARAP(q).Value
             End If
-            DBA.ChkOutVal("C", ARAP(q).Component, LineNo, False, "C", st, et)
             If DBA.SubOutFileFormat = "Wrl" Then
                 st = WTF.PadRight(ARAP(q).Component, CompLen) & _
                 WTF.PadRight(stXp, ValLen) & WTF.PadRight(stXpk, PkgLen) & _
@@ -186,6 +185,7 @@ Public Class EagleF
                 WTF.PadRight(stXpk, PkgLen) & WTF.PadRight(stXe, LibLen) & "1"
                 DBA.ChkOutVal("PRT", DBA.XPart, stXh, LineNo, False, "C", st, et)
             End If
+            DBA.ChkOutVal("C", ARAP(q).Component, LineNo, False, "C", st, et)
             DBA.ChkOutVal("PKG", DBA.XPkg, stXpk, LineNo, False, "C", st, et)
             DBA.ChkOutVal("LIB", DBA.XLib, stXe, LineNo, False, "C", st, et)
             WTF.WriteLine(obw, LineNo, st)
@@ -699,6 +699,7 @@ SkpEN:
         Dim pcd As Boolean = False
         Dim pln As Integer = 0
         Dim pm As String = ""
+        needs = "'\" & ";"
         Do While obr.Peek <> -1
             fl = UCase(WTF.ReadLine(obr, ln, False, False))
             If fl = "" Then Continue Do
@@ -809,7 +810,7 @@ SkpEN:
                     If PinCol > 0 Then
                         PinLen = PinCol - Pin
                     Else
-                        ' Without a PIN heading, the pad column runs to the end of the heading
+                        ' Without a PIN heading, the pad column runs to the end of each
                         ' line.
                         PinLen = Len(tl) - Pin
                     End If
@@ -840,6 +841,7 @@ SkpEN:
                 StLn = 0
             End If
             comv = Trim(Mid(tl, Pad, PadLen))
+            If PinCol = 0 Then PinLen = Len(tl)
             padv = Trim(Mid(tl, Pin, PinLen))
             If PinCol > 0 Then
                 pinv = Trim(Mid(tl, PinCol, SheetLen))
