@@ -217,6 +217,23 @@ Public Class FormatsBTests
         Assert.Contains("GND C1.A12", ProgramHarness.NetsText())
     End Sub
 
+    ''' <summary>EDWin: the board outline and part positions, written after the nets, read back as such.</summary>
+    <Fact>
+    Public Sub EDWin_BoardDatumAndPositionsReadBack()
+        ProgramHarness.LoadSample()
+        Dim D = Vars.DBA, Nets = ProgramHarness.NetsText(), filn = Path.Combine(ProgramHarness.WorkDir, "datum.wrl"), x = "", p = "P"
+        D.BoardDatum.ID = "I" : D.BoardDatum.x = "0" : D.BoardDatum.y = "0" : D.OutputUnits = "Inch"
+        ReDim D.CompPosition(1)
+        D.CompPosition(0) = New DBArrays.DBArrays.CompPos With {.comp = "R1", .x1 = "1.5", .y1 = "0.25", .x2 = "1.6", .y2 = "0.3", .side = "T"}
+        D.GetBoardVertex() : D.SortParts("Comp", False) : D.SortNets("Net, Comp, Pin", D.Nets)
+        Vars.EDWIN_F.SaveWireList(filn, x, x, x, x, x, x, x, p, "", "EDWin")
+        Cases._Main.ClearAll() : D.ClearBoardDatum() : ReDim D.CompPosition(0)
+        Vars.EDWIN_F.LoadWireList(filn, x, x, x, x, x, x, x, x, x, x, x, p, "EDWin")
+        Assert.Equal(Nets, ProgramHarness.NetsText())
+        Assert.Equal("I", D.BoardDatum.ID) : Assert.NotEqual(0, UBound(D.BoardVertex))
+        Assert.Equal("R1", D.CompPosition(0).comp)
+    End Sub
+
     <Theory, InlineData("CADint", "Part", "Values"), InlineData("ProCAD", "Generic", "Components")>
     Public Sub DefaultsTheWriterUsedAreReportedUnderTheirHeading(Mode As String, SubOut As String, Heading As String)
         ProgramHarness.LoadSample()

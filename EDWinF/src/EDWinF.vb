@@ -48,6 +48,7 @@ Public Class EDWinF
         LineNo = 1
         ' The StreamWriter creates or overwrites filn.
         Dim obw = New System.IO.StreamWriter(filn)
+        Try
         ' The same shape LoadWireList parses, for example "(PATH,BOARD(MAINHIER)".
         s = "(" & "PATH," & ProjectName & "(" & "MAINHIER)"
         WTF.WriteLine(obw, LineNo, s)
@@ -76,6 +77,7 @@ Public Class EDWinF
             End If
         End If
         s = ")"
+        WTF.WriteLine(obw, LineNo, s)
         ' WriteBoardDatum converts both coordinates with CDbl, so both must be present.
         If DBA.BoardDatum.x <> "" And DBA.BoardDatum.y <> "" Then
             WriteBoardDatum(obw, LineNo)
@@ -83,13 +85,14 @@ Public Class EDWinF
         ' Every array built here keeps one empty slot at the end (ReDim(0), then ReDim Preserve +1
         ' after each entry), so UBound equals the entry count and the loops stop at UBound - 1.
         If UBound(DBA.CompPosition) > 0 Then WriteCompPosition(obw, LineNo)
-        WTF.WriteLine(obw, LineNo, s)
         ' The reader compares the text after this comma with the project name from the PATH
         ' header.
         s = ")" & "," & ProjectName
         WTF.WriteLine(obw, LineNo, s)
-        obw.Close()
-        obw.Dispose()
+        Finally
+            obw.Close()
+            obw.Dispose()
+        End Try
 
         'Write the Errors and Part values, if requested.
         If GenMode = "EEDesigner" Then VAdded = True
@@ -160,6 +163,8 @@ Public Class EDWinF
                 WTF.WriteLine(obw, LineNo, s)
             End If
         Next i
+        s = ")"
+        WTF.WriteLine(obw, LineNo, s)
     End Sub
 
     'Write out the Board Datum - Write it into the new file...
@@ -497,7 +502,7 @@ SkipWrite:
             End If
 
             'compositions
-            If UCase(tl).Contains("(COMPPOSITIONS,") Then
+            If UCase(tl).Contains("(COMPPOSITION") Then
                 ReadCompPositions(obr, NetErrors, LineNo, PCount)
             End If
 
@@ -553,6 +558,7 @@ CloseFile:
         Dim Board As Boolean = False
         Dim Cnt As Integer = 0
         Dim err As String = ""
+        needs = "(),"
 
         'open the schematic file
         Dim obr = New System.IO.StreamReader(filn)
