@@ -7,7 +7,7 @@ Public Class ExpressPCBF
 	Dim DBA As DBArrays.DBArrays
 	Dim NetNames() As String
 	''' <summary>
-	''' Kept between loads and never reset here. GetFileType passes it through NeedsPunctuation for
+	''' Reset at the start of each GetFileType pass. GetFileType passes it through NeedsPunctuation for
 	''' every line after the part table header, and LoadWireList rejects the file while it is
 	''' non-empty. It starts as one double-quote character.
 	''' </summary>
@@ -85,9 +85,10 @@ Public Class ExpressPCBF
 
 		For i As Integer = 0 To UBound(ARAN) - 1
 			If ARAN(i).Net <> Netnm Then
-				' With DDEN set, a net whose first entry has neither pin nor component gets no
+				' With DDEN set, a net whose only entry has neither pin nor component gets no
 				' name row and no net number.
-				If DBA.GetPin(i, ARAN) = "" And ARAN(i).Component = "" And DBA.DDEN Then
+				If DBA.GetPin(i, ARAN) = "" And ARAN(i).Component = "" And DBA.DDEN _
+				  And ARAN(i + 1).Net <> ARAN(i).Net Then
 					Continue For
 				End If
 				Netnm = ARAN(i).Net
@@ -289,6 +290,7 @@ Public Class ExpressPCBF
 		Dim iBr As StreamReader
 
 		GetFileType = ""
+		needs = """"
 
 		iBr = New StreamReader(filn)
 		Do While iBr.Peek() <> -1
@@ -562,7 +564,7 @@ Public Class ExpressPCBF
 				End If
 				' Keeps the ArgH lookup below in range. An index equal to UBound hits the empty
 				' slot and is reported again further down.
-				If NetsCt > UBound(ArgH) Then
+				If NetsCt < 0 Or NetsCt > UBound(ArgH) Then
 					Call DBA.AddToET("NETIE", LineNo, True, "N", tl, Format(NetsCt, ""), Errors, "E")
 					Netts = ""
 					Continue Do
