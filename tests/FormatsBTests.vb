@@ -70,7 +70,7 @@ Public Class FormatsBTests
     <InlineData("OrCAD", "Capture", "net", "Capture", "KN", "")>
     <InlineData("OrCAD", "Wirelist", "net", "Wirelist", "KVN", "")>
     <InlineData("OrCAD", "Netlist", "net", "Netlist", "KN", "")>
-    <InlineData("OrCAD", "iscf", "iscf", "iscf", "PVN", "")>
+    <InlineData("OrCAD", "iscf", "iscf", "iscf", "PKVN", "")>
     <InlineData("OrCAD", "MAX", "asc", "MAX", "PKN", "")>
     <InlineData("OrCAD", "PCBII", "net", "PCBII", "KVN", "")>
     <InlineData("Osmond", "", "net", "Standard", "PVN", "")>

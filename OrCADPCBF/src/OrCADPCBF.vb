@@ -22,8 +22,8 @@ Public Class OrCADPCBF
 
     ''' <summary>
     ''' GetFileType rewrites this through NeedsPunctuation and ReplaceNull, and LoadWireList rejects
-    ''' the file while it is non-empty. It is instance state, so its value carries over from one
-    ''' GetFileType call to the next.
+    ''' the file while it is non-empty. It is instance state, and GetFileType sets it back to this
+    ''' full set at the start of each call.
     ''' </summary>
     Private needs As String = "#(),*""=.{}<>[]"
 
@@ -276,9 +276,9 @@ Public Class OrCADPCBF
                 Pkg = DBA.XPkg
             End If
 
-            ' The layout is Reference:Part,,Package,,Value, e.g. U1:7400,,DIP14,,74HC00.
+            ' The layout is Reference:Part,,,Package,Value, e.g. U1:7400,,,DIP14,74HC00.
             ' ReadiscfComponents reads fields 0, 3 and 4 after the colon.
-            sline = ARAP(i).Component & ":" & Part & ",," & Pkg & ",," & ARAP(i).Value
+            sline = ARAP(i).Component & ":" & Part & ",,," & Pkg & "," & ARAP(i).Value
 
             DBA.ChkOutVal("C", ARAP(i).Component, LineNo, True, "C", sline, PartError)
             DBA.ChkOutVal("PRT", DBA.XPart, Part, LineNo, True, "C", sline, PartError)
@@ -328,7 +328,8 @@ Public Class OrCADPCBF
 
             ' The trailing comma is swapped for the closing parenthesis, so
             ' U1((1:1:IN),(2:CLK:IN), becomes U1((1:1:IN),(2:CLK:IN)).
-            sline = WTF.LeftStr(sline, Len(sline) - 1) & ")"
+            If WTF.RightStr(sline, 1) = "," Then sline = WTF.LeftStr(sline, Len(sline) - 1)
+            sline = sline & ")"
             WTF.WriteLine(obw, LineNo, sline)
         Next
         sline = "END_COMPPINS"
@@ -403,7 +404,7 @@ Public Class OrCADPCBF
                         PinName = DBA.GetPinName(i, ARAN)
                         If PinName = "" Then
                             PinName = Pin
-                            DBA.AddToET("PINNMDU", LineNo, True, "N", sline, PinName, NetErrors, "I")
+                            DBA.AddToET("PINNMDU", LineNo, True, "N", sline, PinName, NetError, "I")
                         End If
 
                         ' Each node adds U1(1:A), so net NET1 builds NET1:U1(1:A),R2(2:B), before
@@ -454,7 +455,7 @@ Public Class OrCADPCBF
                 PinName = DBA.GetPinName(i, DBA.Nets1)
                 If PinName = "" Then
                     PinName = Pin
-                    DBA.AddToET("PINNMDU", LineNo, True, "N", sline, PinName, NetErrors, "I")
+                    DBA.AddToET("PINNMDU", LineNo, True, "N", sline, PinName, NetError, "I")
                 End If
                 sline = sline & DBA.Nets1(i).Component & "(" & Pin & ":" & PinName & "),"
 
@@ -502,7 +503,7 @@ Public Class OrCADPCBF
                 PinName = DBA.GetPinName(i, DBA.Nets2)
                 If PinName = "" Then
                     PinName = Pin
-                    DBA.AddToET("PINNMDU", LineNo, True, "N", sline, PinName, NetErrors, "I")
+                    DBA.AddToET("PINNMDU", LineNo, True, "N", sline, PinName, NetError, "I")
                 End If
 
                 sline = sline & DBA.Nets2(i).Component & "(" & Pin & ":" & PinName & "),"
@@ -876,7 +877,7 @@ Public Class OrCADPCBF
             Part = WTF.PadRight(Part, 30)
             Comp = WTF.PadRight(ARAP(i).Component, 10)
 
-            sline = Part & Comp & DBA.XPkg
+            sline = Part & Comp & Pkg
 
             DBA.ChkOutVal("VAL", ARAP(i).Value, Trim(Part), LineNo, True, "C", sline, PartError)
             DBA.ChkOutVal("C", ARAP(i).Component, LineNo, True, "C", sline, PartError)
@@ -1015,6 +1016,7 @@ Public Class OrCADPCBF
         Dim Section As Integer = 0
 
         ifile = New StreamReader(filn)
+        Try
 
         ' GetFileType reads the file through its own reader and advances LineNo. ifile is still at
         ' the start, and LineNo is reset to 0 before loading.
@@ -1091,8 +1093,10 @@ Public Class OrCADPCBF
             End If
         End If
 
-        ifile.Close()
-        ifile.Dispose()
+        Finally
+            ifile.Close()
+            ifile.Dispose()
+        End Try
 
 
         DBA.LoadEnd(HeaderOK, Header, HeaderErrors, CompSectionOK, PartHdr, PartErrors, True, "", "", NetSectionOK, NetHdr, NetErrors, EndSectionOK, EndHdr, _
@@ -1148,6 +1152,7 @@ Public Class OrCADPCBF
 
         Dim ifile As StreamReader
 
+        needs = "#(),*""=.{}<>[]"
         ifile = New StreamReader(filn)
         Do While ifile.Peek <> -1
             UCline = UCase(WTF.ReadLine(ifile, ln, False, False))
@@ -1417,7 +1422,7 @@ Public Class OrCADPCBF
                     Continue While
                 End If
 
-                ' A property line laid out as U1:7400,,DIP14,,74HC00 yields Part from field 0, Pkg
+                ' A property line laid out as U1:7400,,,DIP14,74HC00 yields Part from field 0, Pkg
                 ' from field 3 and Val from field 4 after the colon. Fewer than four fields is
                 ' flagged, and RedimIt sizes the list to five before fields 3 and 4 are read.
                 cntp = WTF.SplitString(tstr, ",")
@@ -1433,10 +1438,10 @@ Public Class OrCADPCBF
 
             If NS And Not NSE Then
                 ' A pin line has the form U1((1:1:IN),(2:CLK:IN)). It splits at the first "(" into
-                ' the reference and a comma list of pin entries.
+                ' the reference and a comma list of pin entries. U1() is a part with no pins.
                 If Not WTF.GetSplitVals(tl, Comp, tstr, "(") Then
                     DBA.AddToET("CMM", LineNo, True, "C", tl, "(", tlt, "E")
-                Else
+                ElseIf tstr <> ")" Then
                     cntp = WTF.SplitString(tstr, ",")
 
                     For i As Integer = 0 To cntp - 1
