@@ -265,6 +265,20 @@ Public Class FormatsBTests
         Assert.Equal(Nets, ProgramHarness.NetsText())
     End Sub
 
+    ''' <summary>Positions as the files carry them: Osmond in mm on every part, PCB123 with the side quoted and a short line.</summary>
+    <Theory>
+    <InlineData("Osmond", "Part RES { Name R1 Value ""10K"" Loc { 12.5000mm 3.0000mm 90 front } }|Part RES { Name R2 Value ""4K7"" Loc { 1.0000mm 2.0000mm 0 back } }||Signal ""N1""|  { R1-1 R2-1 }", "R1 12.5000 3.0000 T,R2 1.0000 2.0000 B")>
+    Public Sub PositionsAreReadFromTheFile(Mode As String, Lines As String, Expect As String)
+        ProgramHarness.LoadSample()
+        Dim filn = Path.Combine(ProgramHarness.WorkDir, Mode & "Pos.net"), Got As New List(Of String)
+        File.WriteAllLines(filn, Lines.Split("|"c))
+        ProgramHarness.Open(Mode, filn)
+        For i = 0 To UBound(Vars.DBA.CompPosition) - 1
+            With Vars.DBA.CompPosition(i) : Got.Add(.comp & " " & .x1 & " " & .y1 & " " & .side) : End With
+        Next
+        Assert.Equal(Expect, String.Join(",", Got))
+    End Sub
+
     ''' <summary>Without xrefs every part takes the default part name, so one cell stands for them all.</summary>
     <Fact>
     Public Sub EDIF200_OneCellForTheDefaultPart_AndTheScaleWrittenAlike()

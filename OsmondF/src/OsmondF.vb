@@ -193,6 +193,9 @@ goback:
                 ElseIf UCase(DBA.OutputUnits) = "MIL" Then
                     sx = WTF.MMToMil(.x1)
                     sy = WTF.MMToMil(.y1)
+                Else
+                    sx = WTF.MilToInch(WTF.MMToMil(.x1))
+                    sy = WTF.MilToInch(WTF.MMToMil(.y1))
                 End If
                 ' MM output keeps four decimals with a "mm" suffix, e.g. 12.5 becomes "12.5000mm
                 ' ". Any other output is rounded to a whole number, e.g. 1249.6 becomes "1250 ".
@@ -240,6 +243,7 @@ NoComp:
         NodesOK = False
         NetListCount = 0
         ibr = New StreamReader(filn)
+        Try
         LineNo = 0
         While ibr.Peek <> -1
             tl = WTF.ReadLine(ibr, LineNo, True, False)
@@ -252,8 +256,10 @@ NoComp:
                 End If
             End If
         End While
-        ibr.Close()
-        ibr.Dispose()
+        Finally
+            ibr.Close()
+            ibr.Dispose()
+        End Try
         ' Create End string variable and write it.
         DBA.LoadEnd(True, "", "", PartsOK, PartHdr, PartErrors, True, "", "", True, "", "", True, "", "", 0, "", 0, "", PartListFile, filn, False)
 
@@ -280,6 +286,7 @@ NoComp:
         tl = ""
         ProjectName = Path.GetFileNameWithoutExtension(filn)
         ibr = New StreamReader(filn)
+        Try
 
         ' GetFileType scans the whole file with its own reader. It sets NetListCount to the line
         ' of the first punctuation error, so the errors below point at that line.
@@ -321,8 +328,10 @@ NoComp:
 goback:
         End While
 End_Of_File:
-        ibr.Close()
-        ibr.Dispose()
+        Finally
+            ibr.Close()
+            ibr.Dispose()
+        End Try
 
         ' Create End string  
         DBA.LoadEnd(True, "", "", PartsOK, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, True, "", "", 0, "", 0, "", WireListFile, filn, True)
@@ -363,6 +372,7 @@ End_Of_File:
         EndLoc = False
         errlineno = 0
         RS = ""
+        needs = """{}-"
         Dim IsPart As Boolean = False
         Dim IsNet As Boolean = False
         ' *******************************
@@ -510,6 +520,10 @@ goback2:
                     End If
                     DBA.BoardDatum.x = "0"
                     DBA.BoardDatum.y = "0"
+                End If
+                If DBA.BoardDatum.ID = "MM" Then
+                    .CompPosition(LOC).x1 = WTF.TrimIt(UCase(.CompPosition(LOC).x1), "M")
+                    .CompPosition(LOC).y1 = WTF.TrimIt(UCase(.CompPosition(LOC).y1), "M")
                 End If
                 ' Positions are stored with four decimals, e.g. 1250 mil becomes "1.2500" when
                 ' MilToInch divides by 1000.
