@@ -209,6 +209,7 @@ Private Function WriteComponents(ByVal obw As StreamWriter, ByRef LineNo As Inte
                 p1 = 0.0
                 p2 = 0.0
                 rot = 0.0
+                t = "in"
             Else
                 With DBA
                     If UCase(DBA.BoardDatum.ID) = "I" And UCase(DBA.OutputUnits) = "INCH" Or UCase(DBA.BoardDatum.ID) = "MM" And UCase(DBA.OutputUnits) = "MM" Then
@@ -307,6 +308,7 @@ Public Sub LoadWireList(ByVal filn As String, ByRef Header As String, ByRef Head
     Dim NetsOK As Boolean = False
     Dim ibr As StreamReader
     ibr = New StreamReader(filn)
+    Try
     ftyp = GetFileType(filn, lno)
     ' An unrecognised file type or leftover required punctuation rejects the file before any
     ' parsing. tl is still empty here.
@@ -358,8 +360,10 @@ Skipp:
             Loop
         End If
     End If
+    Finally
     ibr.Close()
     ibr.Dispose()
+    End Try
     DBA.LoadEnd(fdhead, Header, HeaderErrors, PartsOK, PartHdr, PartErrors, True, "", "", NetsOK, NetHdr, NetErrors, True, "", "", pc, "()", 0, "", WireListFile, filn, True)
 End Sub
 Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
@@ -371,6 +375,7 @@ Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
     Dim fih As Integer = 0
     Dim puncerr As String = ""
     sReader = New StreamReader(filn)
+    needs = "{}'."
 
     DCB = False
     DNT = False
@@ -401,7 +406,7 @@ Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
         If iffpt = False Then
             ' In a node line each quoted pair holds one period. For example, 'U1.3' 'R2.1' has 4
             ' apostrophes and 2 periods.
-            If (tline.Split(WTF.Apostrophe).Length - 1) \ 2 = (tline.Split(WTF.Period).Length - 1) Then
+            If (tline.Split(WTF.Apostrophe).Length - 1) > 0 AndAlso (tline.Split(WTF.Apostrophe).Length - 1) \ 2 = (tline.Split(WTF.Period).Length - 1) Then
                 iffpt = True
             End If
         End If
@@ -471,8 +476,8 @@ Private Function ReadNets(ByVal obr As StreamReader, ByRef NetErrors As String, 
         If InStr(UCase(tl), "{COMP") > 0 Or InStr(UCase(tl), "{NET") > 0 Then
             tl = tl.Replace("{", "{ ")
         End If
-        cti = InStr(UCase(tl), "NET")
-        If cti > 0 Then
+        cti = InStr(UCase(Trim(tl.Replace("{", " "))) & " ", "NET ")
+        If cti = 1 Then
             If WTF.LeftStr(tl, 1) <> "{" Then
                 DBA.AddToET("BLFBM", LineNo, True, "N", tl, "{", ETM, "I")
             Else
@@ -601,6 +606,11 @@ Private Function ReadComponents(ByVal obr As StreamReader, ByRef PartErrors As S
         If strespace < 8 Then
             strespace = WTF.RedimIt(WTF.Aray, 10)
             DBA.AddToET("PCE", LineNo, True, "C", tl, "", ETM, "E")
+            For k As Integer = 4 To 6
+                If WTF.Aray(k) = "" Then
+                    WTF.Aray(k) = "0"
+                End If
+            Next
         End If
         If UCase(WTF.Aray(0)) <> "COMP" Then
             DBA.AddToET("BLFMM", LineNo, True, "C", tl, "Comp", ETM, "C")
@@ -636,6 +646,7 @@ Private Function ReadComponents(ByVal obr As StreamReader, ByRef PartErrors As S
             .CompPosition(mspace).x1 = .CompPosition(mspace).x1.Replace(CStr(WTF.Apostrophe), "")
             .CompPosition(mspace).y1 = .CompPosition(mspace).y1.Replace(CStr(WTF.Apostrophe), "")
             .CompPosition(mspace).Rot = .CompPosition(mspace).Rot.Replace(CStr(WTF.Apostrophe), "")
+            .CompPosition(mspace).side = .CompPosition(mspace).side.Replace(CStr(WTF.Apostrophe), "")
             ' Units come from the first component's x field only, and later components are assumed
             ' to match. A value with no recognised suffix is treated as millimetres.
             If DBA.BoardDatum.ID = "" Then
