@@ -280,6 +280,16 @@ Public Class FormatsBTests
         Assert.Equal(Expect, String.Join(",", Got))
     End Sub
 
+    ''' <summary>PCBInvestigator CSV: a net whose tenth node is its last writes each node once.</summary>
+    <Fact>
+    Public Sub PCBInvestigator_TenNodeNet_WritesEachNodeOnce()
+        ProgramHarness.LoadSample()
+        Dim e = ""
+        For p = 11 To 20 : Vars.DBA.AddNet("N9", "U1", CStr(p), 5, 5, "", "", True, e) : Next
+        Dim Lines = File.ReadAllLines(ProgramHarness.Save("PCBInvestigator", "CSV", "csv"))
+        Assert.Single(Lines, Function(l) l.Contains("U1-12,"))
+    End Sub
+
     ''' <summary>Without xrefs every part takes the default part name, so one cell stands for them all.</summary>
     <Fact>
     Public Sub EDIF200_OneCellForTheDefaultPart_AndTheScaleWrittenAlike()

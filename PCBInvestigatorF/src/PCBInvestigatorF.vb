@@ -106,9 +106,9 @@ Public Class PCBInvestigatorF
                 Pkg = DBA.XPkg
             End If
             Partskey = ARAP(I).Value
+            Line = Format(I, "") & "," & ARAP(I).Component & ","
             DBA.ChkOutVal("C", ARAP(I).Component, LineNo, False, "C", Line, ET)
             DBA.ChkOutVal("PKG", DBA.XPkg, Pkg, LineNo, False, "C", Line, ET)
-            Line = Format(I, "") & "," & ARAP(I).Component & ","
             DBA.GetPinList(ARAP(I).Component, ALPC, ALPN, ALPL, ALPP)
             ' UBound of the pin list is the pin count, since its last slot is a spare.
             PinCount = UBound(ALPC)
@@ -309,10 +309,8 @@ Public Class PCBInvestigatorF
                         If Line <> "" Then
                             WTF.WriteLine(obw, LineNo, Line)
                         End If
-                        ' I + 1 never passes UBound because every loop stops at UBound - 1. The
-                        ' net arrays keep one spare slot at the end, filled and then grown as in
-                        ' CheckForNone.
-                        If ARAN(I + 1).Net = PNET Then Line = ","
+                        ' The current node always goes on the new continuation line.
+                        Line = ","
                     End If
                     If EmptyNet = False Then
                         Call DBA.ChkOutVal("C", ARAN(I).Component, LineNo, True, "N", Line, ET)
@@ -475,6 +473,7 @@ GoOn:
         Dim FT As String = ""
         Dim ct As Integer = 0
         Dim NDPK As String = ""
+        needs = ",-+"
         ibr = New StreamReader(filn)
         Do While ibr.Peek <> -1
             Line = UCase(WTF.ReadLine(ibr, ln, False, False))
