@@ -178,8 +178,8 @@ NextNet:
                 End If
                 Mline = "DESIGNATOR"
                 WTF.WriteLine(obw, LineNo, Mline)
-                DBA.ChkOutVal("C", ARAP(i).Component, LineNo, True, "C", Mline, TR)
                 Mline = ARAP(i).Component
+                DBA.ChkOutVal("C", ARAP(i).Component, LineNo, True, "C", Mline, TR)
                 WTF.WriteLine(obw, LineNo, Mline)
                 Mline = "FOOTPRINT"
                 WTF.WriteLine(obw, LineNo, Mline)
@@ -289,6 +289,7 @@ NextNet:
         Dim PuncLine As Integer = 0
         Dim WWErr As Boolean = False
         obr = New System.IO.StreamReader(filn)
+        needs = "[]()-"
         Do While obr.Peek <> -1
             tl = UCase(WTF.ReadLine(obr, ln, False, False))
             If tl = "" Then
@@ -329,6 +330,8 @@ NextNet:
                         PuncLine = ln
                         PuncError = DBA.PunctuationErr
                     End If
+                End If
+                If PCS Then
                     needs = DBA.NeedsPunctuation(tl, needs)
                 End If
             End If
