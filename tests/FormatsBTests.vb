@@ -234,6 +234,17 @@ Public Class FormatsBTests
         Assert.Equal("R1", D.CompPosition(0).comp)
     End Sub
 
+    ''' <summary>A single net on the last line of a TinyCAD file.</summary>
+    <Theory>
+    <InlineData("TinyCAD", "COMPONENT 'R1' = RES|COMPONENT 'R2' = RES|NET 'N9' = (R1,2),(R2,1)")>
+    Public Sub HandWrittenFile_ReadsItsNets(Mode As String, Text As String)
+        ProgramHarness.LoadSample()
+        Dim filn = Path.Combine(ProgramHarness.WorkDir, "hand." & Mode)
+        File.WriteAllLines(filn, Text.Split("|"c))
+        ProgramHarness.Open(Mode, filn)
+        Assert.Contains("N9 R1.2", ProgramHarness.NetsText())
+    End Sub
+
     <Theory, InlineData("CADint", "Part", "Values"), InlineData("ProCAD", "Generic", "Components")>
     Public Sub DefaultsTheWriterUsedAreReportedUnderTheirHeading(Mode As String, SubOut As String, Heading As String)
         ProgramHarness.LoadSample()

@@ -322,6 +322,7 @@ SkipNet:
         Dim net As Boolean = False : Dim attribute As Boolean = False
         Dim SplitVal As Integer = 0
         Dim eln As String = ""
+        needs = ";=',()<>""/"
         obr = New System.IO.StreamReader(filn)
         ' Is File Standard?
         Do While obr.Peek <> -1
@@ -418,7 +419,7 @@ SkipNet:
         Dim pv As String = "" : Dim en As String = "" : Dim el As Integer = 0 : Dim WasEmpty As Boolean = False
         Dim sp As Integer = 0 : Dim Np As String = "" : Dim it As Integer = 0 : Dim vl As String = "" : Dim count As Integer = 0
         Dim Errs As String = ""
-        Do While obr.Peek <> -1
+        Do While FirstLine Or obr.Peek <> -1
             If FirstLine Then
                 FirstLine = False
             Else
@@ -489,6 +490,7 @@ SkipNet:
                             en = tl
                             el = LineNo
                             NetFound = True
+                            NoEndNet = True
                             count = 0
                         End If
                     ElseIf UCase(WTF.Aray(0)) = "<PIN" Then
@@ -602,7 +604,7 @@ NetsDone:
                     Part = WTF.TrimIt(Part, ">")
                     DBA.AddComponent(Ref, True, Part, False, "", False, "", False, "", LineNo, tl, True, tn)
                 Else
-                    If WTF.Aray(0) = "COMPONENT" Then  ' Assume Second Line is always a component definition
+                    If UCase(WTF.Aray(0)) = "COMPONENT" Then  ' Assume Second Line is always a component definition
                         ' Padding lets a short COMPONENT line still be read. Ref must have exactly
                         ' two apostrophes, as in 'R1'.
                         If ar < 4 Then
