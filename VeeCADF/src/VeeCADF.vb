@@ -104,10 +104,11 @@ Public Class VeeCADF
                 lastnet = ARAN(pp).Net
                 sline = lastnet
                 If DBA.IsEmptyNet(ARAN(pp).Component, Pin, pp, ARAN) Then
-                    ' With DDEN set, an empty net is dropped entirely. Otherwise it is reported,
-                    ' and SaveEN keeps its nodes out of the file.
+                    ' With DDEN set, an empty net is dropped entirely. Otherwise it is reported.
+                    ' Either way SaveEN keeps its nodes out of the file.
                     If DBA.DDEN Then
                         sline = ""
+                        SaveEN = True
                         Continue For
                     Else
                         DBA.AddToET("EN", LineNo, True, "N", "", lastnet, Errs, "I")
@@ -206,6 +207,7 @@ Public Class VeeCADF
         Dim fndnode As Boolean = False
         Dim nfields As Integer = 0
         Dim Lastln As Integer = 0
+        needs = ",-"
         Dim obr As New System.IO.StreamReader(filn)
         Do While obr.Peek <> -1
             ' Upper-cased for detection only; the readers below keep the original case.
