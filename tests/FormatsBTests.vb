@@ -234,9 +234,10 @@ Public Class FormatsBTests
         Assert.Equal("R1", D.CompPosition(0).comp)
     End Sub
 
-    ''' <summary>A single net on the last line of a TinyCAD file.</summary>
+    ''' <summary>A single net on the last line of a TinyCAD file; Visula parts that carry only a package, as its writer writes them.</summary>
     <Theory>
     <InlineData("TinyCAD", "COMPONENT 'R1' = RES|COMPONENT 'R2' = RES|NET 'N9' = (R1,2),(R2,1)")>
+    <InlineData("Visula", ".HEA|.ADD_COM ""R1"" ""0805""|.ADD_COM ""R2"" ""0805""||.ADD_TER ""R1"" ""2"" ""N9""|.TER     ""R2"" ""1""||.END")>
     Public Sub HandWrittenFile_ReadsItsNets(Mode As String, Text As String)
         ProgramHarness.LoadSample()
         Dim filn = Path.Combine(ProgramHarness.WorkDir, "hand." & Mode)

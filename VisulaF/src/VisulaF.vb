@@ -10,7 +10,7 @@ Public Class VisulaF
     ''' <summary>
     ''' These are characters the file must contain. GetFileType passes this value through
     ''' NeedsPunctuation for every non-blank line, and LoadWireList rejects the file if anything
-    ''' is left. Nothing in this class sets it back to its starting value between loads.
+    ''' is left. GetFileType sets it back to its starting value at the start of each scan.
     ''' </summary>
     Dim needs As String = ".""_"
 
@@ -280,6 +280,7 @@ l10:
         spaces = 0
         fnos = 0
         errs = ""
+        needs = ".""_"
         obr = New StreamReader(filn)
         While Not obr.Peek = -1
             rec = UCase(WTF.ReadLine(obr, ln, False, False))
@@ -288,11 +289,11 @@ l10:
             Else
                 spaces = WTF.SplitString(rec, " ")
                 If rec = ".HEA" Then r1 = True
-                ' Only a four-token line with exactly six quote characters counts as a
-                ' well-formed marker, e.g. .ADD_COM "R1" "RES" "RES". A file whose .ADD_COM
-                ' lines all have three tokens is not recognised as Standard.
-                If WTF.Aray(0) = ".ADD_COM" And spaces = 4 And Not r3 Then
-                    If rec.Split(WTF.Quote).Length - 1 = 6 Then r3 = True
+                ' Only a four-token line with exactly six quote characters, or a three-token
+                ' .ADD_COM line with exactly four, counts as a well-formed marker, e.g.
+                ' .ADD_COM "R1" "RES" "RES" or .ADD_COM "R1" "0805".
+                If WTF.Aray(0) = ".ADD_COM" And (spaces = 4 Or spaces = 3) And Not r3 Then
+                    If rec.Split(WTF.Quote).Length - 1 = 2 * spaces - 2 Then r3 = True
                 End If
                 If WTF.Aray(0) = ".ADD_TER" And spaces = 4 And Not r4 Then
                     If rec.Split(WTF.Quote).Length - 1 = 6 Then r4 = True
@@ -300,7 +301,7 @@ l10:
                 If rec = ".END" Then r5 = True
                 ' Only the first line with listed punctuation is kept, and fnos = 0 means none
                 ' has been found yet.
-                If fnos = 0 And DBA.HasPuncuation(rec, "({['+,:;#*|!^") Then
+                If fnos = 0 And WTF.LeftStr(rec, 1) <> "*" AndAlso DBA.HasPuncuation(rec, "({['+,:;#*|!^") Then
                     fnos = ln
                     errs = DBA.PunctuationErr
                 End If
@@ -400,7 +401,7 @@ l10:
                             p2 = WTF.Aray(1)
                         Else
                             DBA.AddToET("PCE", LineNo, True, "N", tl, "", Errors, "E")
-                            DBA.AddToET("PCE", LineNo, True, "N", tl, "", Errors, "E")
+                            GoTo nextline
                         End If
                     End If
                 End If
@@ -523,13 +524,13 @@ endnets:
                 pkg = WTF.TrimIt(pkg, Chr(34))
 
             Else
-                If part.Split(WTF.Quote).Length - 1 <> 2 Then  ' part does not equal 2 quotes
+                If xtrs <> 2 And part.Split(WTF.Quote).Length - 1 <> 2 Then  ' part does not equal 2 quotes
                     DBA.AddToET("PRTBM", LineNo, True, "C", tl, Chr(34), ErrorMessage, "E")
                 End If
                 part = WTF.TrimIt(part, Chr(34))
 
                 If xtrs < 3 Then
-                    DBA.AddToET("PCE", LineNo, True, "N", tl, "", ErrorMessage, ErrorMessage)
+                    If xtrs <> 2 Then DBA.AddToET("PCE", LineNo, True, "C", tl, "", ErrorMessage, "E")
                     WTF.RedimIt(WTF.Aray, 3)
                 End If
 
