@@ -96,7 +96,6 @@ Public Class AutoDetect
         ' (258,144).
         pl.Y = CInt(b.Top + (b.Height / 2))
         pl.X = CInt(b.Left + (b.Width / 2))
-        Cursor.Position = PointToScreen(pl)
         b.Select()
 
 
@@ -108,6 +107,7 @@ Public Class AutoDetect
             Top = AutoDetectTop
             Left = AutoDetectLeft
         End If
+        Cursor.Position = PointToScreen(pl)
 
     End Sub
 
