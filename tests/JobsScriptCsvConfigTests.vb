@@ -144,6 +144,23 @@ Public Class JobsScriptCsvConfigTests
         Assert.Equal("V-", Vars.DBA.Nets(0).PinName)
     End Sub
 
+    ''' <summary>A net list without header (a two-node net is no single-node net), a part list row shorter than its columns.</summary>
+    <Fact>
+    Public Sub Csv_NoNetHeader_ShortPartRow_ReadWhole()
+        ProgramHarness.LoadSample()
+        File.WriteAllLines(Wd("nohdr.csv"), {"N9,R1,2", "N9,R2,1"})
+        File.WriteAllLines(Wd("nohdrp.csv"), {"Comp,Part,Pkg,Lib,Val", "R1,RES,R0603", "R2,RES,R0603,,4K7"})
+        Dim c = Cases._CSVInOut
+        Answer(GetType(CSVInOut).GetField("_Fopen", NP).GetValue(c), Wd("nohdr.csv"), Wd("nohdrp.csv"))
+        Modal(c, AddressOf Cases._Main.DoDoImportCSVFile, Sub()
+            Click(c, "DefaultBton") : CType(Ctl(c, "NLHeader"), CheckBox).Checked = False : Click(c, "AutoDetect")
+            c.NH(1).SelectedIndex = 2 : c.NH(2).SelectedIndex = 3 : c.PH(1).SelectedIndex = 2 : c.PH(4).SelectedIndex = 5
+            Click(c, "ExecuteBton")
+        End Sub)
+        Assert.Contains("R2 RES  4K7", ProgramHarness.PartsText("PV"))
+        Assert.DoesNotContain("SNN", Vars.NetErrors)
+    End Sub
+
     <Fact>
     Public Sub Csv_SavedSetup_LoadsBackItsColumns()
         ProgramHarness.Start()

@@ -216,11 +216,13 @@ Public Class CSVInOut
                 tl = tl.Replace("""", "")
 
                 NumWrote = WTF.SplitString(tl, ",", False, True, WTF.Aray)
-                ' Rows with fewer than three entries are logged as PCE and padded to three before
-                ' mapping.
+                ' Rows with fewer than three entries are logged as PCE. Short rows are padded to
+                ' at least three and to the column count before mapping.
                 If NumWrote < 3 Then
                     DBA.AddToET("PCE", LineNo, True, "N", tl, "", ETLin, "E")
-                    NumWrote = WTF.RedimIt(WTF.Aray, 3)
+                    NumWrote = WTF.RedimIt(WTF.Aray, Math.Max(3, Item0))
+                ElseIf NumWrote < Item0 Then
+                    NumWrote = WTF.RedimIt(WTF.Aray, Item0)
                 End If
 
                 ' Flags and values are cleared per row so nothing carries over from the previous
@@ -260,6 +262,8 @@ Public Class CSVInOut
                 DBA.AddComponent(Component, PFI, Part, KFI, Pkg, LFI, [Lib], VFI, Val, LineNo, tl, False, ETLin)
             End If
         End While
+        ibr.Close()
+        ibr.Dispose()
 
         PartErrors &= ETLin
         ' The load counts as good only when no error text was added while reading this file.
@@ -363,7 +367,7 @@ Public Class CSVInOut
                     DBA.AddNet(Netname, CompName, Pin, SGN, PName, LineNo, ConnIndx, tl, PinAttr, Newn, Headers)
                 End If
 
-                If LineNo = 2 Then
+                If ConnNo = -1 Then
                     NNm = Netname
                     CMP = CompName
                     Cn = Pin
@@ -981,9 +985,9 @@ Over:
             For CC = 1 To UBound(PLIndx) - 1
                 PH(CC - 1).SelectedIndex = CInt(PLIndx(CC))
                 If ImportCSV = True Then
-                    PLXIn(CC).Indx = CInt(PLIndx(CC))
+                    PLXIn(CC - 1).Indx = CInt(PLIndx(CC))
                 Else
-                    PLXOut(CC).Indx = CInt(PLIndx(CC))
+                    PLXOut(CC - 1).Indx = CInt(PLIndx(CC))
                 End If
             Next
         End If
@@ -993,9 +997,9 @@ Over:
             For CC = 1 To UBound(PLTexts) - 1
                 PT(CC - 1).Text = PLTexts(CC)
                 If ImportCSV = True Then
-                    PLXIn(CC).Txt = PLTexts(CC)
+                    PLXIn(CC - 1).Txt = PLTexts(CC)
                 Else
-                    PLXOut(CC).Txt = PLTexts(CC)
+                    PLXOut(CC - 1).Txt = PLTexts(CC)
                 End If
             Next
         End If
@@ -1003,9 +1007,9 @@ Over:
             For CC = 1 To UBound(NLIndx) - 1
                 NH(CC - 1).SelectedIndex = CInt(NLIndx(CC))
                 If ImportCSV = True Then
-                    NLXIn(CC).Indx = CInt(NLIndx(CC))
+                    NLXIn(CC - 1).Indx = CInt(NLIndx(CC))
                 Else
-                    NLXOut(CC).Indx = CInt(NLIndx(CC))
+                    NLXOut(CC - 1).Indx = CInt(NLIndx(CC))
                 End If
             Next
         End If
@@ -1013,9 +1017,9 @@ Over:
             For CC = 1 To UBound(NLTexts) - 1
                 NT(CC - 1).Text = NLTexts(CC)
                 If ImportCSV = True Then
-                    NLXIn(CC).Txt = NLTexts(CC)
+                    NLXIn(CC - 1).Txt = NLTexts(CC)
                 Else
-                    NLXOut(CC).Txt = NLTexts(CC)
+                    NLXOut(CC - 1).Txt = NLTexts(CC)
                 End If
             Next
         End If
@@ -1099,6 +1103,8 @@ Over:
                 If PH(P).SelectedIndex = 0 Then
                     If AddQuotes.Checked = True Then
                         If P = 0 Then tl &= """""" Else tl &= ","""""
+                    Else
+                        If P = 0 Then tl &= "" Else tl &= ","
                     End If
                 Else
                     If AddQuotes.Checked = True Then
@@ -1230,6 +1236,8 @@ Over:
                 If NH(P).SelectedIndex = 0 Then
                     If AddQuotes.Checked = True Then
                         If P = 0 Then tl &= """""" Else tl &= ","""""
+                    Else
+                        If P = 0 Then tl &= "" Else tl &= ","
                     End If
                 Else
                     If AddQuotes.Checked = True Then
@@ -1259,6 +1267,8 @@ Over:
                     KeepNetName = True
                     DBA.AddToET("EN", LineNo, True, "N", "", ARAN(C).Net, Headers, "I")
                 End If
+            Else
+                KeepNetName = False
             End If
 
             tl = ""
