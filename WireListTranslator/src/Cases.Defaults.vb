@@ -13,12 +13,12 @@ Partial Module Cases
         ' below.
         If GenMode = "CSV" And DBA.SubOutFileFormat = "" Then
         ElseIf GenMode = "Eagle" And DBA.SubOutFileFormat = "Net" Then
-        ElseIf GenMode = "EDIF2000" And DBA.SubOutFileFormat = "" Then
+        ElseIf GenMode = "EDIF200" And DBA.SubOutFileFormat = "" Then
         ElseIf GenMode = "Fritzing" And (DBA.SubOutFileFormat = "Board" Or DBA.SubOutFileFormat = "Schematic") Then
         ElseIf GenMode = "Unknown" And DBA.SubOutFileFormat = "" Then
-        ElseIf GenMode = "ORCAD" And DBA.SubOutFileFormat = "iscf" Then
+        ElseIf GenMode = "OrCAD" And DBA.SubOutFileFormat = "iscf" Then
         ElseIf GenMode = "Scripting" And DBA.SubOutFileFormat = "" Then
-        ElseIf GenMode = "Ultiboard" And (DBA.SubOutFileFormat = "6-10" Or DBA.SubOutFileFormat = "6-11") Then
+        ElseIf GenMode = "Ultiboard" And (DBA.SubOutFileFormat = "6-10" Or DBA.SubOutFileFormat = "11-14") Then
         Else : DBA.HasPinNamesOut = False : Exit Sub
         End If
         DBA.HasPinNamesOut = True
