@@ -86,11 +86,11 @@ Partial Module Cases
             End If
 
             If .XL.Rows(Row).Cells(3).Style.BackColor = Color.White Then
-                BCol = 3
+                ECol = 3
             ElseIf .XL.Rows(Row).Cells(2).Style.BackColor = Color.White Then
-                BCol = 2
+                ECol = 2
             ElseIf .XL.Rows(Row).Cells(1).Style.BackColor = Color.White Then
-                BCol = 1
+                ECol = 1
             End If
 
             ' Only columns 1 to 3 are searched. A click left of BCol moves the current cell to the
