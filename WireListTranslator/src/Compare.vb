@@ -103,8 +103,9 @@ Public Class Compare
 
 
    Private Sub CompType1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CompType1.MouseDoubleClick
-      ' UpdateLists reads the old type from Vars.InVal, so it must be set before the call. An item
-      ' must be selected; the blank filler rows give "".
+      ' UpdateLists reads the old type from Vars.InVal, so it must be set before the call. With no item
+      ' selected, or a blank filler row (""), nothing is done.
+      If CompType1.SelectedItem Is Nothing OrElse CompType1.SelectedItem.ToString = "" Then Exit Sub
       Vars.InVal = CompType1.SelectedItem.ToString
 
       Dim sPrmt As String = "Enter New Component Type"
@@ -265,6 +266,7 @@ NX2:
       UpdateComment()
    End Sub
    Private Sub CompType2_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CompType2.MouseDoubleClick
+      If CompType2.SelectedItem Is Nothing OrElse CompType2.SelectedItem.ToString = "" Then Exit Sub
       Vars.InVal = CompType2.SelectedItem.ToString
 
       Dim sPrmt As String = "Enter New Component Type"
@@ -1490,7 +1492,7 @@ NO2:
       nc2 &= vbCrLf
 
       If Not CTL1.GetUpperBound(0) = CTL2.GetUpperBound(0) Then
-         AddCerror("Component Type Count Mismatch : " & Format(CTL1.GetUpperBound(0) - 1, "") & " <> " & Format(CTL2.GetUpperBound(0) - 1, "") & vbCrLf, Cerrors)
+         AddCerror("Component Type Count Mismatch : " & Format(CTL1.GetUpperBound(0), "") & " <> " & Format(CTL2.GetUpperBound(0), "") & vbCrLf, Cerrors)
       Else
          ' Entries are compared by index, and CTL lists are in order of first appearance. Both
          ' lists must hold the same types in the same order to pass.
