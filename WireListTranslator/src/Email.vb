@@ -58,7 +58,7 @@ Public Class Email
             .Title = "Attach File Format"
             Dim U As System.Windows.Forms.DialogResult = .ShowDialog
             If U = System.Windows.Forms.DialogResult.Cancel Then
-                Me.Close()
+                Exit Sub
             End If
             Attach = .FileNames
             For I = 0 To UBound(Attach)
@@ -101,6 +101,7 @@ Skip:
         M.To.Clear()
         M.To.Add("formats@vendor.example")
         M.From = New System.Net.Mail.MailAddress("noreply@vendor.example")
+        M.ReplyToList.Add(New System.Net.Mail.MailAddress(EAddress.Text, EName.Text))
         M.Body = EMessage.Text
         Message = "Your email was successfully sent to Example Software."
         ' With no files UBound(EList) is 0, so A gets no elements and nothing is attached.
@@ -132,6 +133,10 @@ NormalEnd:
                     A(J).Dispose()
                 End If
             Next
+        End If
+        M.Dispose()
+        If Client IsNot Nothing Then
+            Client.Dispose()
         End If
         Me.Cursor = Cursors.Default
         MsgBox(Message, I, Title)
