@@ -113,6 +113,24 @@ Public Class JobsMainTests
         Cases._LM.Hide()
     End Sub
 
+    ''' <summary>Part List > Modify to Instances: the first part's new name I1, still held by a later
+    ''' part, takes none of that part's nets along when it is renamed in turn.</summary>
+    <Fact>
+    Public Sub ModifyToInstances_KeepsEachPartsNets()
+        ProgramHarness.LoadSample()
+        Dim e As String = ""
+        Vars.DBA.AddComponent("I1", False, "RES", False, "R0603", False, "", False, "1K", 5, "", True, "")
+        Vars.DBA.AddNet("N9", "I1", "1", 9, 9, "", "", True, e)
+        Dim NetsOf = Function(c As String) Vars.DBA.Nets.Where(Function(n) n.Component = c).Select(Function(n) n.Net).ToArray()
+        Dim FirstNets = NetsOf(Vars.DBA.Parts(0).Component)
+        Cases._Main.SST.SelectedIndex = 1 : Application.DoEvents()
+        Using EmailTests.Later(Sub() Application.OpenForms(Application.OpenForms.Count - 1).AcceptButton.PerformClick())
+            Run("DoModifyComponentTypeToInstance_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.Equal(FirstNets, NetsOf("I1"))
+        Assert.Equal({"N9"}, NetsOf("I" & UBound(Vars.DBA.Parts)))
+    End Sub
+
     ''' <summary>Generate recounts the empty nets, so Tools > Remove Empty Nets stays offered.</summary>
     <Fact>
     Public Sub RemoveEmptyNets_StaysOfferedAfterGenerate()

@@ -41,6 +41,7 @@ Partial Public Class Main
                     ' Drop leading characters until the first one is a digit, so only the numeric
                     ' part of the old name is kept; e.g. "RES12" retyped as "R" becomes "R12".
                     Do
+                        If comp = "" Then Exit Do
                         If WTF.LeftStr(comp, 1) >= "0" And WTF.LeftStr(comp, 1) <= "9" Then Exit Do
                         comp = WTF.RightStr(comp, Len(comp) - 1)
                     Loop
@@ -147,6 +148,7 @@ Partial Public Class Main
         response = MsgBox(msg, style, title)
         If response = MsgBoxResult.No Then Exit Sub
         Dim pi, pn As Integer
+        Dim mk(UBound(DBA.Nets)) As Boolean
         With DBA
             For pi = 0 To UBound(.Parts) - 1
                 cmp = .Parts(pi).Component
@@ -155,7 +157,7 @@ Partial Public Class Main
                 .Parts(pi).Component = icmp
                 .Parts(pi).CompType = "I"
                 For pn = 0 To UBound(.Nets) - 1
-                    If .Nets(pn).Component = cmp Then .Nets(pn).Component = icmp
+                    If Not mk(pn) AndAlso .Nets(pn).Component = cmp Then .Nets(pn).Component = icmp : mk(pn) = True
                 Next pn
             Next pi
         End With
@@ -218,14 +220,14 @@ Partial Public Class Main
         ' lno is 1-based as typed; ln below is the 0-based index into Lines.
         lno = CInt(res)
         If lno < 1 Then Return
-        If lno >= InNet.Lines.Count And OpenErrors = True Then Return       'if line number is greater than number of lines
+        If lno >= InNet.Lines.Count And (OpenErrors = True Or SST.SelectedIndex = 0) Then Return       'if line number is greater than number of lines
         If lno >= OutNet.Lines.Count And OpenErrors = False And SST.SelectedIndex = 4 Then Return           '  in grid, don't process - exit
         If lno >= OutPart.Lines.Count And OpenErrors = False And SST.SelectedIndex = 5 Then Return      '  36 to display 35 lines
         ln = lno - 1
         Select Case SST.SelectedIndex
-            Case 0 : InNet.SelectionStart = InNet.Find(InNet.Lines(ln)) : InNet.SelectionLength = 0
-            Case 4 : OutNet.SelectionStart = OutNet.Find(OutNet.Lines(ln)) : OutNet.SelectionLength = 0
-            Case 5 : OutPart.SelectionStart = OutPart.Find(OutPart.Lines(ln)) : OutPart.SelectionLength = 0
+            Case 0 : InNet.SelectionStart = InNet.GetFirstCharIndexFromLine(ln) : InNet.SelectionLength = 0
+            Case 4 : OutNet.SelectionStart = OutNet.GetFirstCharIndexFromLine(ln) : OutNet.SelectionLength = 0
+            Case 5 : OutPart.SelectionStart = OutPart.GetFirstCharIndexFromLine(ln) : OutPart.SelectionLength = 0
         End Select
     End Sub
 #End Region
@@ -253,8 +255,8 @@ Partial Public Class Main
             Case Else : GotoLineNumber1 = UCase(WTF.LeftStr(s, 2))     'first 2 characters removed below
         End Select
 
-        ' Only WL and PL check that the rest is numeric; for other prefixes a non-numeric rest
-        ' makes CInt fail below, which ends the handler through the error jump.
+        ' WL and PL check that the rest is numeric here; for other prefixes it is checked before
+        ' the display is changed below.
         s = WTF.RightStr(s, Len(s) - 2)
         Select Case GotoLineNumber1
             Case "WL"
@@ -295,6 +297,7 @@ Partial Public Class Main
 
         ' Any prefix other than WL puts the input box back on the part file if the net file is
         ' showing.
+        If IsNumeric(s) = False Then Exit Sub
         If GotoLineNumber1 <> "WL" Then
             DBA.InFilnIsNet = False
             If DBA.InFilnIsNetLoaded Then                'if yes, reload netfile
@@ -517,6 +520,7 @@ Partial Public Class Main
             title = "Unused Part Removal"
             response = "There are no Unused Parts:" & vbCrLf
             style = MsgBoxStyle.Information
+            MsgBox(response, style, title)
         End If
         UpdateEnables()
     End Sub
