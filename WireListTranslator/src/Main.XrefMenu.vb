@@ -193,7 +193,7 @@ Partial Public Class Main
             t = "**Filtered by Xref Type"
             sw.WriteLine(t)
             sw.WriteLine()
-            t = "**XRef|Type|Value=" & Me.XL.Columns(1).HeaderText & "|" & Me.XL.Columns(2).HeaderText & "|" & Me.XL.Columns(3).HeaderText
+            t = "**XRef|Type=" & Me.XL.Columns(1).HeaderText & "|" & Me.XL.Columns(2).HeaderText & "|" & Me.XL.Columns(3).HeaderText
             sw.WriteLine(t)
         ElseIf DBA.DCTI And DBA.DEPI Then
             t = "**Output Format: " & GenMode
