@@ -160,15 +160,19 @@ Public Class JobsProjectXrefTests
     Public Sub AltPins_CreatedListLoadsBackIntoTheGridAndTheOutput()
         ProgramHarness.Start()
         Dim filn = Wd("bga.net"), list = Wd("bga_XTV_XRef.txt")
-        File.WriteAllLines(filn, {"*TITLE bga", "*PARTS", "", "BGA4 BGA BGA4 U1", "RES R0603 10K R1", "", "*NETS", "", "GND U1-A1 R1-1", "VCC U1-B1 R1-2"})
+        File.WriteAllLines(filn, {"*TITLE bga", "*PARTS", "", "BGA4 BGA BGA4 U1", "BGA4 BGA BGA4 X1", "BGA9 BGA BGA9 U2", "RES R0603 10K R1", "", "*NETS", "", "GND U1-A1 R1-1 X1-A1 U2-A1", "VCC U1-B1 R1-2"})
         ProgramHarness.Open("GenericPCB", filn)
         DBA.DEPI = False : DBA.DCTI = False
         _Main.SST.SelectedIndex = 1 : Application.DoEvents()
         Click("DoMenu3GenXrefPkg_Click")
         Run("UpdateNetList", "U1", "A1", "5", "")
+        Run("UpdateNetList", "X1", "A1", "5", "")
         _Main.SST.SelectedIndex = 3 : Application.DoEvents()
         Click("DoXrefCreateList_Click")
         Assert.Contains("BGA4|BGA||U|A1=5", File.ReadAllLines(list))
+        ' The same part and pin under another type gets its own line, and each line fills only
+        ' the rows of its own part.
+        Assert.Contains("BGA4|BGA||X|A1=5", File.ReadAllLines(list))
         ProgramHarness.Open("GenericPCB", filn)
         Assert.Equal("", _Main.NL.Rows(0).Cells(3).Value)
         _Main.SST.SelectedIndex = 1 : Application.DoEvents()
@@ -177,6 +181,8 @@ Public Class JobsProjectXrefTests
         Answer(_Main.FOpen, list)
         _Main.DoLoadAltPinFile.PerformClick() : Application.DoEvents()
         Assert.Equal("5", _Main.NL.Rows(0).Cells(3).Value)
+        Dim AltOf = Function(c As String) _Main.NL.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value) = c).Cells(3).Value
+        Assert.Equal({"5", ""}, {AltOf("X1"), AltOf("U2")})
         Assert.False(DBA.DEPI Or DBA.DCTI)
         Assert.Contains("U1-5", File.ReadAllText(ProgramHarness.Save("GenericPCB", "", "net")))
         ProgramHarness.Saved()

@@ -19,6 +19,8 @@ Partial Public Class Main
         tmp = "**Alternate Pin List"
         obw.WriteLine(tmp)
 
+        ' The loader below reads alternate pin lines in the XT layout only, so that layout is
+        ' written whatever the Xref list type.
         FMAT = "XT"
         Select Case UCase(FMAT)
             Case "XTV"
@@ -133,16 +135,17 @@ Partial Public Class Main
 
                         'if a pin of the part is used for a particular refdes it is not added again to the file
                         If UCase(.SortedAltPins(i).Type) = vTyp And UCase(.SortedAltPins(i).Part) = vPrevUPart And UCase(.SortedAltPins(i).Package) = vPkg And UCase(.SortedAltPins(i).Library) = vLibr Then
-                            ' A pin already written for this part, package and library is skipped.
-                            ' Each pin then appears only once per group, even when several
+                            ' A pin already written for this part, package, library and type is
+                            ' skipped. Each pin then appears only once per group, even when several
                             ' components use the same part.
                             If PinNotUsed(.SortedAltPins(i).Part, .SortedAltPins(i).Package, .SortedAltPins(i).Library, .SortedAltPins(i).Type, .SortedAltPins(i).Pin, FMAT) Then
                                 tmp = .SortedAltPins(i).Part & "|" & .SortedAltPins(i).Package & "|" & .SortedAltPins(i).Library & "|" & .SortedAltPins(i).Type & "|" & .SortedAltPins(i).Pin & "=" & .SortedAltPins(i).AltPin
                                 obw.WriteLine(tmp)
                                 Dim cnt As Integer = UBound(UsedPins)
-                                UsedPins(cnt).Part = vPrevUPart
-                                UsedPins(cnt).Pkg = vPkg
-                                UsedPins(cnt).Libr = vLibr
+                                UsedPins(cnt).Part = .SortedAltPins(i).Part
+                                UsedPins(cnt).Pkg = .SortedAltPins(i).Package
+                                UsedPins(cnt).Libr = .SortedAltPins(i).Library
+                                UsedPins(cnt).Typ = .SortedAltPins(i).Type
                                 UsedPins(cnt).Pin = DBA.SortedAltPins(i).Pin
                                 ReDim Preserve UsedPins(UBound(UsedPins) + 1)
                             End If
@@ -176,9 +179,9 @@ Partial Public Class Main
                                 tmp = .SortedAltPins(i).Part & "|" & .SortedAltPins(i).Package & "|" & .SortedAltPins(i).Library & "|" & .SortedAltPins(i).Pin & "=" & .SortedAltPins(i).AltPin
                                 obw.WriteLine(tmp)
                                 Dim cnt As Integer = UBound(UsedPins)
-                                UsedPins(cnt).Part = vPrevUPart
-                                UsedPins(cnt).Pkg = vPkg
-                                UsedPins(cnt).Libr = vLibr
+                                UsedPins(cnt).Part = .SortedAltPins(i).Part
+                                UsedPins(cnt).Pkg = .SortedAltPins(i).Package
+                                UsedPins(cnt).Libr = .SortedAltPins(i).Library
                                 UsedPins(cnt).Pin = DBA.SortedAltPins(i).Pin
                                 ReDim Preserve UsedPins(UBound(UsedPins) + 1)
                             End If
@@ -200,7 +203,7 @@ Partial Public Class Main
 
         For i = 0 To UBound(UsedPins) - 1
             If fmat = "XT" Then
-                If UsedPins(i).Part = part And UsedPins(i).Pkg = pkg And UsedPins(i).Libr = libr And UsedPins(i).Typ = UsedPins(i).Typ And UsedPins(i).Pin = pin Then
+                If UsedPins(i).Part = part And UsedPins(i).Pkg = pkg And UsedPins(i).Libr = libr And UsedPins(i).Typ = typ And UsedPins(i).Pin = pin Then
                     Return False
                 End If
             Else
@@ -279,6 +282,7 @@ Partial Public Class Main
                 ' "**Alternate Pin List" fill the XL grid, and lines after it fill column 3 of the
                 ' NL grid.
                 Dim INXR As New StreamReader(.FileName)
+                Try
                 Do
                     tmp = INXR.ReadLine
                     ' ReadLine returns Nothing at the end of the file, and in VB that compares
@@ -322,8 +326,8 @@ Partial Public Class Main
                                 vUpd = True
                             End If
                         Else
+                            XrefType = "X"
                             If Not DBA.DEPI Or Not DBA.DCTI Then
-                                XrefType = "X"
                                 DBA.DEPI = True
                                 DBA.DCTI = True
                                 vUpd = True
@@ -437,7 +441,7 @@ Partial Public Class Main
                             ' Only alternate pin rows whose column 3 is still blank are filled.
                             ' When the file holds several matching lines, the first one wins.
                             If Me.NL.Rows(irec).Cells(2).Style.BackColor = Color.Tomato And CStr(Me.NL.Rows(irec).Cells(3).Value) = "" Then
-                                If ComponentIs(vPart, vPkg, vLibr, vcm) Then
+                                If ComponentIs(CStr(Me.NL.Rows(irec).Cells(1).Value), vPart, vPkg, vLibr, vcm) Then
                                     If CStr(Me.NL.Rows(irec).Cells(2).Value) = vTyp Then
                                         Me.NL.CurrentCell = Me.NL.Rows(irec).Cells(3)
                                         Me.NL.Rows(irec).Cells(3).Value = Lupd2Stng : Me.NL.RefreshEdit()
@@ -451,8 +455,10 @@ Partial Public Class Main
                         Next
                     End If
                 Loop While Not INXR.Peek = -1
+                Finally
                 INXR.Close()
                 INXR.Dispose()
+                End Try
                 ' Moves the selection back to the first cell after the load, which commits the last
                 ' filled XL cell.
                 Me.XL.CurrentCell = Me.XL.Rows(0).Cells(0)
@@ -461,15 +467,16 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' True when any Parts entry matches all four fields, ignoring case. The last Parts slot is not
-    ''' read.
+    ''' True when the Parts entry of component comp matches the four other fields, ignoring case.
+    ''' The last Parts slot is not read.
     ''' </summary>
-    Private Function ComponentIs(ByVal part As String, ByVal pkg As String, ByVal libr As String, ByVal typ As String) As Boolean
+    Private Function ComponentIs(ByVal comp As String, ByVal part As String, ByVal pkg As String, ByVal libr As String, ByVal typ As String) As Boolean
 
         Dim iRec As Integer
         For iRec = 0 To UBound(DBA.Parts) - 1
             With DBA
-                If UCase(.Parts(iRec).Part) = UCase(part) And _
+                If UCase(.Parts(iRec).Component) = UCase(comp) And _
+                    UCase(.Parts(iRec).Part) = UCase(part) And _
                     UCase(.Parts(iRec).Package) = UCase(pkg) And _
                     UCase(.Parts(iRec).Library) = UCase(libr) And _
                     UCase(.Parts(iRec).CompType) = UCase(typ) Then Return True
