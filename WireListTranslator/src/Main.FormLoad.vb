@@ -425,6 +425,7 @@ Partial Public Class Main
             OutPart.Multiline = True : OutPart.ReadOnly = True
             OutPart.Font = New Font("Courier New", 9)
             OutPart.WordWrap = False : OutPart.ScrollBars = RichTextBoxScrollBars.Both
+            RemoveHandler OutPart.SelectionChanged, AddressOf OutPart_SelectionChanged
             AddHandler OutPart.SelectionChanged, AddressOf OutPart_SelectionChanged
             ' RS is called again so the new text box is sized to the tab.
             RS()
