@@ -591,7 +591,7 @@ SkipOpenFile:
                     End If
                 End If
 
-                ErrTitle = InMode & " Output File Errors and Warniings"
+                ErrTitle = GenMode & " Output File Errors and Warniings"
                 Errfiln = WTF.GetFilePathWithNewExt("", "")
                 Errfiln = WTF.GetFilePathWithNewExt(OutputWireListPath, "ERRORS")
             End If
