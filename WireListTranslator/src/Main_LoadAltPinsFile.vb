@@ -45,7 +45,7 @@ Partial Public Class Main
             .CheckFileExists = True
             .DefaultExt = "txt"
             .FileName = "*_AltPins.txt"
-            .Filter = "AltPins Files|*_Xref.txt|AltPins Files|*.txt|All Files|*.*"
+            .Filter = "AltPins Files|*_AltPins.txt|AltPins Files|*.txt|All Files|*.*"
             If LastPath = "" Then
                 .InitialDirectory = BasePath + "Projects\"
             Else
@@ -144,7 +144,7 @@ Partial Public Class Main
 
                     End Select
 
-                    UpdateAPN(Libr, ATyp, PN, PNa, APN, Pin, AltKCV, AltKCC)
+                    UpdateAPN(PNa, ATyp, PN, Pkg, Libr, Pin, APN, AltKCC)
 
                 End If
             End While
@@ -163,14 +163,14 @@ Partial Public Class Main
         For i As Integer = 0 To NL.RowCount - 1
             With NL.Rows(i)
                 Select Case fmat
-                    Case Is = "XTV"
+                    Case Is = "PTV"
                         If CStr(.Cells(1).Value) = comp And CStr(.Cells(2).Value) = pn Then
                             NL.Rows(i).Cells(3).Selected = True
                             NL.Rows(i).Cells(3).Value = apn
                             Exit Sub
                         End If
-                    Case Is = "XT"
-                        ' The part lookup does not depend on the row, so in XT and X only column 2
+                    Case Is = "PT"
+                        ' The part lookup does not depend on the row, so in PT and P only column 2
                         ' tells rows apart.
                         If typ = GetAPCompType(prt, pkg, libr) And CStr(.Cells(2).Value) = pn Then
                             NL.Rows(i).Cells(3).Selected = True
@@ -178,7 +178,7 @@ Partial Public Class Main
 
                             Exit Sub
                         End If
-                    Case Is = "X"
+                    Case Is = "P"
                         If GetAPCompType(prt, pkg, libr) <> "" And CStr(.Cells(2).Value) = pn Then
                             NL.Rows(i).Cells(3).Selected = True
                             NL.Rows(i).Cells(3).Value = apn
