@@ -347,6 +347,7 @@ Module Vars
             If DBA.DTT = False Then
                 .TBNew.ToolTipText = ""
                 .TBOpen.ToolTipText = ""
+                .TBAutoDetectFileFormat.ToolTipText = ""
                 .TBSaveDB.ToolTipText = ""
                 .TBPrint.ToolTipText = ""
                 .TBOF.ToolTipText = ""
@@ -369,7 +370,7 @@ Module Vars
                 .TBToolRemoveEmptyNets.ToolTipText = ""
                 .TBSortOutput.ToolTipText = ""
                 .TBCheckForShorts.ToolTipText = ""
-                .TBSortOutput.ToolTipText = ""
+                .TBToolSort.ToolTipText = ""
                 .TBCompareNetlists.ToolTipText = ""
                 .TBFind.ToolTipText = ""
                 .TBIllegalCharacters.ToolTipText = ""
