@@ -193,6 +193,7 @@ ned:    Next Zn
         Dim esnv As Boolean = False, EPH As Boolean = False, PErrLn As Integer = 0
         Dim ver As Integer = 0, PErrs As String = ""
         Dim reader As StreamReader = New StreamReader(filn)
+        needs = ";%=\-"
         While Not reader.Peek() = -1
             tl = UCase(WTF.ReadLine(reader, ln, False, False)) : If tl = "" Then Continue While Else ver = WTF.SplitString(tl, " ") : If WTF.Aray(0) = "%NET" Then HFI = True
             ' A net line with ver tokens has one name "\N\" (2 backslashes) and ver-1 nodes
@@ -249,8 +250,8 @@ ned:    Next Zn
                 IsContinuation = False
             Else
                 PL = WTF.Aray(0).Split(WTF.BackSlash).Length - 1
-                If PL <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", NetNm, "\", errs, "E")
                 NetNm = WTF.TrimIt(WTF.Aray(0), "\")
+                If PL <> 2 Then DBA.AddToET("NETBM", LineNo, True, "N", NetNm, "\", errs, "E")
                 ' SNCount holds the node count of the previous net. A count of exactly one is
                 ' reported as a single-node net when the next net starts, and at the end for the
                 ' last net.
