@@ -139,6 +139,7 @@ Public Class DraftsmanEEF
 
         Dim p As Integer = 0
         Dim HasPart As Boolean = False
+        needs = "."
         Dim obr As New StreamReader(filn)
         Do While obr.Peek <> -1
             t1 = UCase(WTF.ReadLine(obr, ln, True, True))
