@@ -2,7 +2,8 @@ Partial Public Class DBArrays
     Public Sub UpdateNet(ByVal Net As String, ByVal Component As String, ByVal SkipDupPin As Boolean, ByVal Pin As String, ByVal AltPin As String, ByVal PinName As String, ByVal AltPinName As String, ByVal LineNo As Integer, ByVal NetLineNumber As Integer, ByVal tl As String, ByVal NetLine As String, ByRef NewNet As Boolean, ByRef Errors As String)
         ' A new net with no name is reported with severity "C" and nothing is stored.
         If Net = "" And NewNet Then
-            AddToET("NETNM", LineNo, True, "N", tl, "", Errors, "C")
+            AddToET("NETNM", NetLineNumber, True, "N", NetLine, "", Errors, "C")
+            NewNet = False
             Exit Sub
         End If
         If UBound(Nets) = 0 Then
@@ -51,6 +52,8 @@ Partial Public Class DBArrays
                     .AltPin = AltPin
                     .PinName = PinName
                     .AltPinName = AltPinName
+                    .LineNo = LineNo
+                    .tl = tl
                 End With
                 Exit Sub
             End If
