@@ -249,6 +249,7 @@ Public Class AccelF
         Dim obr As New StreamReader(filn)
 
         GetFileType = ""
+        needs = "()" & Chr(34)
         Do While obr.Peek <> -1
             Txt = UCase(WTF.ReadLine(obr, ln, False, False))
             If (Txt = "") Then Continue Do

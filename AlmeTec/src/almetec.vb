@@ -485,6 +485,7 @@ NextNet:
         'Read the files contents 
         gemx = New IO.StreamReader(filn)
         'Get the headers and project name
+        needs = "*-"
         While gemx.Peek <> -1
             'Read a line
             Section = UCase(WTF.ReadLine(gemx, ln, False, False))

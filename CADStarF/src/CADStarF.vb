@@ -422,6 +422,7 @@ SkipEN:                 temp = 0
         Dim pc As Integer = 0
         Dim pct As String = ""
         Dim ibr As New IO.StreamReader(filn)
+        needs = """._"
         Do Until ibr.Peek = -1
             ' Lines are upper-cased, so keyword tests ignore case. A quote anywhere in the file
             ' marks it as quoted.

@@ -323,6 +323,7 @@ Public Class CADintF
         Dim BeforePunctuationErrors As String = ""
         obr = New StreamReader(filn)
 
+        needs = "(),"
         Do While obr.Peek <> -1
             ' Lines are uppercased only in this pass. LoadWireList matches section headers without
             ' case folding.

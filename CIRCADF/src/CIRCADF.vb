@@ -226,6 +226,7 @@ SkipIt:
         Dim tl As String = "", FileType As String = "", SchSection As Boolean = False, LaySection As Boolean = False, banFound As Boolean = False, noN As Boolean = False, REFID As Boolean = False, EndofFile As Boolean = False
         Dim lnNo As Integer = 0, PunctuationError As String = "", cnt As Integer = 0
         Dim ibr As New StreamReader(filn)
+        needs = "|-"
         While ibr.Peek <> -1
             tl = UCase(WTF.ReadLine(ibr, ln, False, False))
             If tl = "" Then GoTo SkipLine

@@ -317,6 +317,7 @@ nx1:        End While
         Dim UnitF As Boolean = False
 
         Dim ibr As StreamReader = New StreamReader(filn)
+        needs = "*.="
         While Not ibr.Peek = -1
             tl = UCase(WTF.ReadLine(ibr, ln, False, False))
             If tl = "" Then

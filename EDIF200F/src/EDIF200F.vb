@@ -856,6 +856,7 @@ ext:        Return LBFound
         Dim OT As Integer = 0
         Dim PunctErr As String = ""
         Dim ObR As New StreamReader(filn)
+        needs = "()"""
         Do Until ObR.Peek = -1
             tl = VB.UCase(WTF.ReadLine(ObR, ln, False, True))
             If tl = "" Then Continue Do

@@ -660,6 +660,7 @@ SkipTheRest:
         LineNum = 0
         estr = ""
         sr = New System.IO.StreamReader(filn)
+        needs = "(),-"
         Do While sr.Peek <> -1
             V = UCase(WTF.ReadLine(sr, ln, False, False))
 

@@ -259,6 +259,7 @@ NextLoop:
 
         Dim obr As StreamReader
         obr = New StreamReader(filn)
+        needs = "*-"
         While obr.Peek <> -1
             L = UCase(WTF.ReadLine(obr, ln, False, False))
             If L = "" Then GoTo nxtline

@@ -222,6 +222,7 @@ Ckfr1:
         Dim P1 As Integer = 0
         Dim P2 As String = ""
         Dim fl As New IO.StreamReader(filn)
+        needs = Chr(60) & Chr(62) & Chr(36) & Chr(47)
         While fl.Peek <> -1
             tl = UCase(WTF.ReadLine(fl, ln, True, False))
             If tl = "" Then

@@ -280,6 +280,7 @@ Public Class PCBEleganceF
         GetFileType = ""
         Dim obr As New System.IO.StreamReader(filn)
         'This is System.IO.StreamReader for reading lines of text from a file
+        needs = """'-"
         Do While obr.Peek <> -1
 
             tle = UCase(WTF.ReadLine(obr, ln, False, False))

@@ -490,6 +490,7 @@ Public Class P_CADF
         Dim NotWRL As Boolean = False
 
         Dim sr As StreamReader = New StreamReader(filn)
+        needs = "-%;/{}.,"
         Do While sr.Peek <> -1
             tl = UCase(WTF.ReadLine(sr, ln, False, False))
             If tl = "" Then

@@ -183,6 +183,7 @@ Public Class Pad2PadF
         Dim ibs As New StreamReader(filn)
         ' Only the first line is checked for a comma. HasColonPeriods is set if any later line has
         ' period and semicolon counts that match its field count, and it is never cleared.
+        needs = ",.;"
         Do While ibs.Peek <> -1
             lno = UCase(WTF.ReadLine(ibs, ln, False, False))
             If lno <> "" Then

@@ -931,6 +931,7 @@ Public Class ProCADF
         Dim tempp As String = ""
         Dim temporaryln As Integer = 0
 
+        needs = "/,[]():"
         While obr.Peek() <> -1
             ' Lines are trimmed and upper-cased, so marker checks ignore case and indentation.
             tl = Trim(UCase(WTF.ReadLine(obr, ln, False, False)))

@@ -423,6 +423,7 @@ Public Class RedacF
         Dim tl As String = "", sr As StreamReader, ty As String = "", pb As String = ""
         sr = New StreamReader(filn)
         'get file type
+        needs = "._"
         Do While sr.Peek <> -1
             ' Lines are upper-cased, so every marker test below ignores case. The equality tests
             ' need the whole line to match, while Contains tests match anywhere in the line.

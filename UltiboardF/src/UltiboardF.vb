@@ -689,8 +689,8 @@ Public Class UltiboardF
     End Sub
 
     ''' <summary>
-    ''' needs gets its initial value only once per instance. GetFileType then narrows it in place,
-    ''' so a later call on the same instance starts from what the previous call left.
+    ''' needs is reset to this value at the start of each GetFileType call, which then narrows it in
+    ''' place.
     ''' </summary>
     Private needs As String = ",()""*{}-"
     Public Function GetFileType(ByVal filn As String, ByRef ln As Integer) As String
@@ -716,6 +716,7 @@ Public Class UltiboardF
         Dim nrerr As String = ""
         Dim obr As System.IO.StreamReader
         obr = New System.IO.StreamReader(filn)
+        needs = ",()""*{}-"
         Do Until obr.Peek = -1
             tline = UCase(WTF.ReadLine(obr, ln, False, False))
             If tline = "" Then

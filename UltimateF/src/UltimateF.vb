@@ -376,6 +376,7 @@ lv2next:
 
         Dim S As StreamReader
         S = New StreamReader(filn)
+        needs = "*-,()+"
         Do While S.Peek <> -1
             ' Upper-casing makes the banner and WIDTH checks case-insensitive.
             rec = UCase(WTF.ReadLine(S, ln, False, False))

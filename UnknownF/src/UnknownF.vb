@@ -195,6 +195,7 @@ Public Class UnknownF
         ttr = 0
         obr = New IO.StreamReader(filn)
 
+        needs = "$"
         While obr.Peek <> -1
             ' Upper-casing first makes the header and N$1 checks case-insensitive.
             tl = UCase(WTF.ReadLine(obr, ln, False, False))
@@ -222,8 +223,6 @@ Public Class UnknownF
                 'get Punctiation Error
                 Err = DBA.PunctuationErr
             End If
-            ' needs is carried across calls and reset only in the constructor, so it accumulates
-            ' over every file checked.
             needs = DBA.NeedsPunctuation(tl, needs)
         End While
 

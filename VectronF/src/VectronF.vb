@@ -168,8 +168,8 @@ Public Class VectronF
         Dim obr As IO.StreamReader
         obr = New IO.StreamReader(filn)
         Dim ftyp As String = GetFileType(filn, ln)
-        ' needs is a class field that starts as "*". Only NeedsPunctuation inside GetFileType
-        ' changes it, so it carries over from earlier calls.
+        ' needs is a class field that GetFileType resets to "*" and then passes through
+        ' NeedsPunctuation.
         If ftyp = "" Or needs <> "" Then
             DBA.AddToET("IFF", 0, True, "F", "", "", HeaderErrors, "C")
             If needs <> "" Then DBA.AddToET("IFFN", ln, True, "F", out, needs, HeaderErrors, "C")
@@ -199,6 +199,7 @@ Public Class VectronF
         Dim XNet As String = ""
         Dim ObR As IO.StreamReader
         ObR = New IO.StreamReader(filn)
+        needs = "*"
         Do While (ObR.Peek <> -1)
             tl = UCase(WTF.ReadLine(ObR, ln, False, False))
             If tl = "" Then

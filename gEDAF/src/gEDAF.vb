@@ -142,6 +142,7 @@ TheEnd:
         Dim DoubleSpace As Boolean = False
         Dim filr As New IO.StreamReader(filn)
 
+        needs = "-"
         While filr.Peek() <> -1
             Line = UCase(WTF.ReadLine(filr, ln, False, False))
             If Line.Contains("  ") Then DoubleSpace = True
