@@ -1104,7 +1104,7 @@ Over:
                     If AddQuotes.Checked = True Then
                         If P = 0 Then tl &= """""" Else tl &= ","""""
                     Else
-                        If P = 0 Then tl &= "" Else tl &= ","
+                        If P <> 0 Then tl &= ","
                     End If
                 Else
                     If AddQuotes.Checked = True Then
@@ -1145,7 +1145,7 @@ Over:
                         If AddQuotes.Checked = True Then
                             If P = 0 Then tl &= """""" Else tl &= ","""""
                         Else
-                            If P = 0 Then tl &= "" Else tl &= ","
+                            If P <> 0 Then tl &= ","
                         End If
                     Case 1
                         If AddQuotes.Checked = True Then
@@ -1237,7 +1237,7 @@ Over:
                     If AddQuotes.Checked = True Then
                         If P = 0 Then tl &= """""" Else tl &= ","""""
                     Else
-                        If P = 0 Then tl &= "" Else tl &= ","
+                        If P <> 0 Then tl &= ","
                     End If
                 Else
                     If AddQuotes.Checked = True Then
@@ -1278,7 +1278,7 @@ Over:
                         If AddQuotes.Checked = True Then
                             If P = 0 Then tl &= """""" Else tl &= ","""""
                         Else
-                            If P = 0 Then tl &= "" Else tl &= ","
+                            If P <> 0 Then tl &= ","
                         End If
                     Case 1
                         If AddQuotes.Checked = True Then
