@@ -20,7 +20,7 @@ Public Class CalayF
         WTF = WTFX
     End Function
     ''' <summary>
-    ''' Each line holds component, part and package in its first three fields. Errors are collected
+    ''' Each line holds part, component and package in its first three fields. Errors are collected
     ''' in ET and passed to LoadEnd.
     ''' </summary>
     Public Sub LoadPartList(ByVal filn As String, ByRef ProjectName As String, ByRef PartHdr As String, ByRef PartErrors As String, ByRef PartListFile As String)
@@ -51,10 +51,10 @@ Public Class CalayF
                 DBA.AddToET("PCE", LineNum, False, "C", LineText, "", ET, "E")
                 xtry = WTF.RedimIt(WTF.Aray, 6)
             End If
-            Comp = WTF.Aray(0)
-            Part = WTF.Aray(1)
+            Part = WTF.Aray(0)
+            Comp = WTF.Aray(1)
             Pkg = WTF.Aray(2)
-            DBA.AddComponent(Part, True, Comp, True, Pkg, False, "", False, "", LineNum, LineText, False, ET)
+            DBA.AddComponent(Comp, True, Part, True, Pkg, False, "", False, "", LineNum, LineText, False, ET)
         End While
         obr.Close()
         obr.Dispose()
