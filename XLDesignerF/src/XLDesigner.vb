@@ -191,10 +191,10 @@ Public Class XLDesigner
     ' ******************************************************************************************************************************
     Private Function ReadParts(ByVal obr As StreamReader, ByRef PartErrors As String, ByRef LineNo As Integer, ByRef tl As String) As Boolean
         ' ******************************************************************************************************************************
+        Dim Comp As String = ""
         Dim Part As String = ""
-        Dim Pack As String = ""
-        Dim CompType As String = ""
         Dim Value As String = ""
+        Dim Pack As String = ""
         Dim tsp As String = ""
         Dim RV As Integer = 0
         ' ******************************************************************************************************************************
@@ -207,8 +207,8 @@ Public Class XLDesigner
             ' Aray(1) to Aray(4) are read.
             If RV <> 5 Then DBA.AddToET("PCE", LineNo, True, "C", tl, "", tsp, "E") : RV = WTF.RedimIt(WTF.Aray, 5)
             If UCase(WTF.Aray(0)) <> ".PART" Then DBA.AddToET("PRTMM", LineNo, True, "C", tl, ".part", tsp, "E")
-            Part = WTF.Aray(1) : Pack = WTF.Aray(2) : CompType = WTF.Aray(3) : Value = WTF.Aray(4)
-            DBA.AddComponent(Part, True, Pack, True, Value, False, "", False, CompType, LineNo, tl, True, tsp)
+            Comp = WTF.Aray(1) : Part = WTF.Aray(2) : Value = WTF.Aray(3) : Pack = WTF.Aray(4)
+            DBA.AddComponent(Comp, True, Part, True, Pack, False, "", False, Value, LineNo, tl, True, tsp)
         Loop
         ' If the loop ends at end of file rather than at $NETS, the parts section is reported as
         ' not closed.
