@@ -194,8 +194,8 @@ goback:
                     sx = WTF.MMToMil(.x1)
                     sy = WTF.MMToMil(.y1)
                 Else
-                    sx = WTF.MilToInch(WTF.MMToMil(.x1))
-                    sy = WTF.MilToInch(WTF.MMToMil(.y1))
+                    sx = WTF.MMtoInch(.x1)
+                    sy = WTF.MMtoInch(.y1)
                 End If
                 ' MM output keeps four decimals with a "mm" suffix, e.g. 12.5 becomes "12.5000mm
                 ' ". Any other output is rounded to a whole number, e.g. 1249.6 becomes "1250 ".
