@@ -166,10 +166,8 @@ Partial Module Cases
         obw.WriteLine("MenuOptions=OpOutputFritzingSch=" & OpOutputFritzingSch)
         obw.WriteLine("MenuOptions=OpOutputFuturenetNetName=" & OpOutputFuturenetNetName)
         obw.WriteLine("MenuOptions=OpOutputFuturenetNetNumber=" & OpOutputFuturenetNetNumber)
-        ' The PinName and PinNumber keys for Futurenet take their values from the NetName and
-        ' NetNumber variables. So each pair is always written with the same value.
-        obw.WriteLine("MenuOptions=OpOutputFuturenetPinName=" & OpOutputFuturenetNetName)
-        obw.WriteLine("MenuOptions=OpOutputFuturenetPinNumber=" & OpOutputFuturenetNetNumber)
+        obw.WriteLine("MenuOptions=OpOutputFuturenetPinName=" & OpOutputFuturenetPinName)
+        obw.WriteLine("MenuOptions=OpOutputFuturenetPinNumber=" & OpOutputFuturenetPinNumber)
         obw.WriteLine("MenuOptions=OpOutputgEDA=" & OpOutputgEDA)
         obw.WriteLine("MenuOptions=OpOutputGenericPCB=" & OpOutputGenericPCB)
         obw.WriteLine("MenuOptions=OpOutputIntergraph=" & OpOutputIntergraph)
