@@ -56,10 +56,13 @@ Public Class JobsMainTests
         Dim filn As String = Path.Combine(ProgramHarness.WorkDir, "lines.txt")
         File.WriteAllLines(filn, {"NET A", "R1 1"})
         Run("LoadInNetTxt", filn, False)
+        ' A line typed in after the load is numbered, and given back, with the others.
+        Cases._Main.InNet.AppendText(vbLf & "R2 2")
         Cases._Main.AddLineNumbers()
         Assert.StartsWith("1" & vbTab & "NET A", Cases._Main.InNet.Text)
+        Assert.Equal("3" & vbTab & "R2 2", Cases._Main.InNet.Lines(2))
         Cases._Main.RemoveLineNumbers()
-        Assert.Equal({"NET A", "R1 1"}, Cases._Main.InNet.Lines)
+        Assert.Equal({"NET A", "R1 1", "R2 2"}, Cases._Main.InNet.Lines)
     End Sub
 
     ''' <summary>Open (its ClearAll leaves no tab selected), then a first click on a tab shows that page alone.</summary>

@@ -237,7 +237,6 @@ SkipNet:
 
             InNet.Text = TmpRTB.Text
             Lines = InNet.Lines
-            ' InputLineCount must be set before AddLineNumbers, which loops over it.
             InputLineCount = Lines.Length
 
             If AddNumbers Then AddLineNumbers()
@@ -261,6 +260,7 @@ SkipNet:
         InNetTxtLoading = True
 
         Dim Lines() As String = InNet.Lines
+        InputLineCount = Lines.Length
 
         TmpRTB.Clear()
 
@@ -413,6 +413,7 @@ SkipNet:
         InNetTxtLoading = True
 
         Lines = InNet.Lines
+        InputLineCount = Lines.Length
         TmpRTB.Clear()
         For LineNumber As Integer = 0 To InputLineCount - 1
             ' InStr is 1-based, so Remove(0, TabLoc) drops the number and the tab. "12<tab>X"
