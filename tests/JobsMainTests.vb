@@ -65,6 +65,22 @@ Public Class JobsMainTests
         Assert.Equal({"NET A", "R1 1", "R2 2"}, Cases._Main.InNet.Lines)
     End Sub
 
+    ''' <summary>Auto Detect, then Cancel in the file window: the list loaded before stays.</summary>
+    <Fact>
+    Public Sub AutoDetect_CancelledInTheFileWindow_KeepsTheLoadedList()
+        ProgramHarness.LoadSample()
+        Dim Nets = ProgramHarness.NetsText()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal Then t.Stop() : f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Run("DoDoDetectFileFormat")
+        Assert.Equal(Nets, ProgramHarness.NetsText())
+    End Sub
+
     ''' <summary>Open (its ClearAll leaves no tab selected), then a first click on a tab shows that page alone.</summary>
     <Fact>
     Public Sub Tabs_AfterClearAll_AFirstClickShowsOnlyThatPage()

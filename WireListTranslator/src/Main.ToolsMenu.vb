@@ -206,10 +206,6 @@ Partial Public Class Main
 
     Sub DoDoDetectFileFormat()
 
-        ' Current data is cleared before the file dialog opens, so cancelling still leaves
-        ' everything cleared.
-        ClearAll()
-
         With FOpen
             .DefaultExt = "*"
             .FileName = "*.*"
@@ -220,6 +216,9 @@ Partial Public Class Main
             If .ShowDialog = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
+
+            ' Current data is cleared once a file is chosen, so cancelling the file dialog keeps it.
+            ClearAll()
 
             Cases.Detect(.FileName)
 
