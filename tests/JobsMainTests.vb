@@ -81,6 +81,19 @@ Public Class JobsMainTests
         Assert.Equal(Nets, ProgramHarness.NetsText())
     End Sub
 
+    ''' <summary>The message box, hidden after its use, holds up no exit of the program; a close by the user only hides it.</summary>
+    <Fact>
+    Public Sub MessageBox_HiddenAfterUse_LetsTheProgramExit()
+        ProgramHarness.Start()
+        Dim OnClosing = GetType(Form).GetMethod("OnFormClosing", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim e As New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
+        OnClosing.Invoke(Cases._MB, {e})
+        Assert.False(e.Cancel)
+        e = New FormClosingEventArgs(CloseReason.UserClosing, False)
+        OnClosing.Invoke(Cases._MB, {e})
+        Assert.True(e.Cancel)
+    End Sub
+
     ''' <summary>Open (its ClearAll leaves no tab selected), then a first click on a tab shows that page alone.</summary>
     <Fact>
     Public Sub Tabs_AfterClearAll_AFirstClickShowsOnlyThatPage()

@@ -7,11 +7,11 @@ Public Class MB
     Public TitlebarHeight As Integer = Me.Height - ClientSize.Height - 2 * BorderWidth
 
     ''' <summary>
-    ''' A modal box closes with its DialogResult and is only hidden. Any other close is cancelled
-    ''' and the box hidden, so the instance survives for reuse.
+    ''' A modal box closes with its DialogResult and is only hidden. Any other close by the user is
+    ''' cancelled and the box hidden, so the instance survives for reuse.
     ''' </summary>
     Private Sub MB_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Modal Then Exit Sub
+        If Modal Or e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
     End Sub
