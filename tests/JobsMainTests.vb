@@ -94,6 +94,16 @@ Public Class JobsMainTests
         Assert.True(e.Cancel)
     End Sub
 
+    ''' <summary>Ultiboard 6-10 in, OrCAD iscf out: the alternate pad column is headed by the input's type.</summary>
+    <Fact>
+    Public Sub LabelTabs_UltiboardInput_HeadsTheAltPadColumnByItsType()
+        ProgramHarness.LoadSample()
+        Vars.InMode = "Ultiboard" : Vars.DBA.SubInFileFormat = "6-10"
+        Vars.GenMode = "OrCAD" : Vars.DBA.SubOutFileFormat = "iscf"
+        Cases.LabelTabs()
+        Assert.Equal("Alt Pad:Type", Cases._Main.NL.Columns(3).HeaderText)
+    End Sub
+
     ''' <summary>Open (its ClearAll leaves no tab selected), then a first click on a tab shows that page alone.</summary>
     <Fact>
     Public Sub Tabs_AfterClearAll_AFirstClickShowsOnlyThatPage()
