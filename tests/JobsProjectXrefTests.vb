@@ -220,6 +220,12 @@ Public Class JobsProjectXrefTests
         Assert.Equal(1, UBound(DBA.InXref))
         Assert.Equal({"1", "A", "1", "OUT"}, {DBA.InXref(0).AltPin(0).Pin, DBA.InXref(0).AltPin(0).AltPin, DBA.InXref(0).AltPinName(0).Pin, DBA.InXref(0).AltPinName(0).AltPin})
         Assert.Equal(1, UBound(DBA.InXref(0).AltPin))
+        ' The Out Xref file, written alike, reads back alike.
+        DBA.OutXref = DBA.InXref
+        Assert.True(DBF.SaveXref("T", False))
+        Assert.True(DBF.LoadXref("T", False))
+        Assert.Equal({"1", "A", "1", "OUT"}, {DBA.OutXref(0).AltPin(0).Pin, DBA.OutXref(0).AltPin(0).AltPin, DBA.OutXref(0).AltPinName(0).Pin, DBA.OutXref(0).AltPinName(0).AltPin})
+        Assert.Equal(1, UBound(DBA.OutXref(0).AltPin))
         Assert.False(DBF.LoadXref("None", True))
         Assert.Equal(0, UBound(DBA.InXref))
         Assert.False(DBF.SaveXref("", False))

@@ -339,12 +339,20 @@ NextPart:
                     .OutXref(U).XRefID = WTF.Aray(5)
                     If A > 5 Then
                         For B = 6 To A - 1
+                            If WTF.Aray(B) = "<" And WTF.Aray(B + 1) = ">" Then Exit For
                             .OutXref(U).AltPin(UBound(.OutXref(U).AltPin)).Pin = WTF.Aray(B)
                             .OutXref(U).AltPin(UBound(.OutXref(U).AltPin)).AltPin = WTF.Aray(B + 1)
                             ReDim Preserve .OutXref(U).AltPin(UBound(.OutXref(U).AltPin) + 1)
                             B += 1
                         Next B
                     End If
+                    ' As for the In Xref: the pin-name pairs after the "<|>" marker.
+                    For B = B + 2 To A - 1
+                        .OutXref(U).AltPinName(UBound(.OutXref(U).AltPinName)).Pin = WTF.Aray(B)
+                        .OutXref(U).AltPinName(UBound(.OutXref(U).AltPinName)).AltPin = WTF.Aray(B + 1)
+                        ReDim Preserve .OutXref(U).AltPinName(UBound(.OutXref(U).AltPinName) + 1)
+                        B += 1
+                    Next B
                     ReDim Preserve DBA.OutXref(UBound(DBA.OutXref) + 1)
                     ReDim Preserve DBA.OutXref(UBound(DBA.OutXref)).AltPin(0)
                     ReDim Preserve DBA.OutXref(UBound(DBA.OutXref)).AltPinName(0)
