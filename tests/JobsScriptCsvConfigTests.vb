@@ -88,6 +88,21 @@ Public Class JobsScriptCsvConfigTests
         Assert.Subset(New HashSet(Of String)(Nets), New HashSet(Of String)(File.ReadAllLines(ProgramHarness.Kept(Wd("script.net")))))
     End Sub
 
+    ''' <summary>IFNOTENDOFNET once NEXTNODE has passed the last node: its body is skipped.</summary>
+    <Fact>
+    Public Sub Script_IfNotEndOfNet_PastTheLastNode_SkipsItsBody()
+        ProgramHarness.LoadSample()
+        Dim Mark As New String("M"c, 400)
+        File.WriteAllLines(Wd("end.wls"), {"OPENWRITE(x.net)", "BEGINNET()", "BEGINNODE()", "CLEARLINE(~NET)", "WRITELINE()", "NEXTNODE()", "CLEARLINE(" & Mark & ")", "IFNOTENDOFNET()", "WRITELINE()", "ENDIF()", "CLOSEWRITE()"})
+        ScriptText()
+        Answer(Cases._Main.FOpen, Wd("end.wls"))
+        Click(Cases._SCR, "LoadBton")
+        Answer(Cases._Main.FSave, Wd("end.net"))
+        Click(Cases._SCR, "ExecuteBton")
+        Assert.Contains("VCC", File.ReadAllText(Wd("end.net")))
+        Assert.DoesNotContain(Mark, File.ReadAllText(Wd("end.net")))
+    End Sub
+
     <Fact>
     Public Sub Script_WithoutOpen_IsRefusedBeforeAnythingRuns()
         ProgramHarness.LoadSample()

@@ -1308,7 +1308,7 @@ L2:     If br.Peek <> -1 Then GoTo L1
 
     Private Function ScrIfNotEndOfNet(ByVal RV As String, ByRef tl As String) As Boolean
 
-        If NIndx = UBound(DBA.Nets) Then Return True
+        If NIndx = UBound(DBA.Nets) Then Return False
         If DBA.Nets(NIndx + 1).Net = LastNet Then Return True
         Return False
 
