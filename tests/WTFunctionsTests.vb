@@ -19,4 +19,14 @@ Public Class WTFunctionsTests
         Filter.PreFilterMessage(Message.Create(IntPtr.Zero, &H6, New IntPtr(1), IntPtr.Zero))
         Assert.False(WTF.GetCRState())
     End Sub
+
+    ''' <summary>A read at the end of the file, untrimmed with tabs converted, gives Nothing as the reader does.</summary>
+    <Fact>
+    Public Sub ReadLine_AtTheEnd_UntrimmedWithTabsConverted_GivesNothing()
+        Dim WTF As New Functions, ln = 0
+        Using r As New IO.StreamReader(New IO.MemoryStream(Text.Encoding.ASCII.GetBytes("A" & vbTab & "B")))
+            Assert.Equal("A B", WTF.ReadLine(r, ln, False, True))
+            Assert.Null(WTF.ReadLine(r, ln, False, True))
+        End Using
+    End Sub
 End Class

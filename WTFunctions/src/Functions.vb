@@ -300,7 +300,7 @@ Public Class Functions
     Public Function ReadLine(ByVal obr As System.IO.StreamReader, ByRef LineNo As Integer, Optional ByVal Trm As Boolean = True, Optional ByVal ConvertTabs As Boolean = False) As String
         Dim tl As String = obr.ReadLine
         If Trm Then tl = Trim(tl)
-        If ConvertTabs Then tl = tl.Replace(vbTab, " ")
+        If ConvertTabs Then tl = tl?.Replace(vbTab, " ")
         ' LineNo counts every call, including one made at end of stream.
         LineNo += 1
         Return tl
