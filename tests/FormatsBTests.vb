@@ -317,4 +317,17 @@ Public Class FormatsBTests
         Assert.Single(Lines, Function(l) l = "   (rename " & Def & " """ & Def & """)")
         Assert.Equal(2, Lines.Count(Function(l) l = "    (scale 1 (e 1 -8) (unit DISTANCE))"))
     End Sub
+
+    ''' <summary>CADSTAR CSP: a net of twenty pins wraps every eight pairs, each later line led by the pair before it.</summary>
+    <Fact>
+    Public Sub CADStar_CSP_LongNetWrapsEveryEightPairs()
+        ProgramHarness.LoadSample()
+        Dim e = "", x = ""
+        For p = 11 To 30 : Vars.DBA.AddNet("N9", "U1", CStr(p), 5, 5, "", "", True, e) : Next
+        Dim filn = ProgramHarness.Save("CADSTAR", "CSP", "net") & ".full"
+        Vars.CADSTAR_F.SaveWireList(filn, x, x, x, x, x, x)
+        Dim Lines = File.ReadAllLines(filn)
+        Dim i = Array.IndexOf(Lines, """N9""")
+        Assert.Equal({16, 18}, {Lines(i + 1), Lines(i + 2)}.Select(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length))
+    End Sub
 End Class

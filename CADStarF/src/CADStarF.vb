@@ -194,6 +194,7 @@ SkipEN:                 temp = 0
                         FirstCell = LastComp
                         SecondCell = pin
                         ln = ""
+                        temp = 0
                     End If
                 Case "HEA", "HEAQ"
                     pin = DBA.GetPin(i, ARAN)
