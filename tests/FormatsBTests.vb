@@ -330,4 +330,29 @@ Public Class FormatsBTests
         Dim i = Array.IndexOf(Lines, """N9""")
         Assert.Equal({16, 18}, {Lines(i + 1), Lines(i + 2)}.Select(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length))
     End Sub
+
+    ''' <summary>Positions stored in another order than the parts, the first part without one: each part is written at its own place.</summary>
+    <Theory>
+    <InlineData("ProCAD", "Generic", "C1 +0, +0 +0 ;R1 +3000, +4000 +90\.00 ;U1 +5000, +6000 +180\.00 ")>
+    <InlineData("Ultiboard", "5", "C1,CAP,C0805,0,0,0,;R1,RES,R0603,3000,4000,90\.0,;U1,LM358,SO8,5000,6000,180\.0,")>
+    Public Sub PositionsAreWrittenForTheirOwnPart(Mode As String, SubOut As String, Expect As String)
+        ProgramHarness.LoadSample()
+        Dim D = Vars.DBA
+        D.BoardDatum.ID = "I" : D.OutputUnits = "Inch" : D.DoConvert = True
+        D.CompPosition = {New DBArrays.DBArrays.CompPos With {.comp = "R1", .x1 = "3", .y1 = "4", .Rot = "90"},
+                          New DBArrays.DBArrays.CompPos With {.comp = "U1", .x1 = "5", .y1 = "6", .Rot = "180"}, Nothing}
+        ' The user says Yes to converting the positions.
+        Dim T As New Timer With {.Interval = 200}
+        AddHandler T.Tick, Sub() If Cases._CompLoc.Visible Then CType(Cases._CompLoc.Controls.Find("OKBton", True)(0), Button).PerformClick()
+        T.Start()
+        Try
+            Dim Text = File.ReadAllText(ProgramHarness.Save(Mode, SubOut, "net"))
+            If File.Exists(DBF.OutputPartListPath) Then Text &= File.ReadAllText(DBF.OutputPartListPath)
+            For Each Row In Expect.Split(";"c)
+                Assert.Matches(Row, Text)
+            Next
+        Finally
+            T.Stop() : D.DoConvert = False : D.ClearBoardDatum()
+        End Try
+    End Sub
 End Class

@@ -317,27 +317,27 @@ Public Class ProCADF
             DBA.ChkOutVal("LIB", DBA.XLib, tlib, LineNo, True, "C", sh, xerr)
             DBA.ChkOutVal("PRT", DBA.XPart, tpart, LineNo, True, "C", sh, xerr)
 
+            i = DBA.GetCompPosition(ARAP(ic).Component)
             If DBA.BoardDatum.ID = "" Or i = -1 Or DBA.DoConvert = False Then
                 WTF.WriteLine(obw, LineNo, sh)
             Else
 
                 sh = "      " & WTF.PadRight(ARAP(ic).Component, 9)
-                i = DBA.GetCompPosition(ARAP(ic).Component)
                 With DBA
                     ' Coordinates are written unchanged when the board datum already matches the
                     ' output units. Otherwise an inch datum goes through InchToMil and any other
                     ' datum through MMToMil.
                     If UCase(DBA.BoardDatum.ID) = "I" And UCase(DBA.OutputUnits) = "INCH" Or UCase(DBA.BoardDatum.ID) = "MM" And UCase(DBA.OutputUnits) = "MM" Then
-                        xn = DBA.CompPosition(ic).x1
-                        yn = DBA.CompPosition(ic).y1
+                        xn = DBA.CompPosition(i).x1
+                        yn = DBA.CompPosition(i).y1
                     ElseIf UCase(DBA.BoardDatum.ID) = "I" Then
-                        xn = WTF.InchToMil(DBA.CompPosition(ic).x1)
-                        yn = WTF.InchToMil(DBA.CompPosition(ic).y1)
+                        xn = WTF.InchToMil(DBA.CompPosition(i).x1)
+                        yn = WTF.InchToMil(DBA.CompPosition(i).y1)
                     Else
-                        xn = WTF.MMToMil(DBA.CompPosition(ic).x1)
-                        yn = WTF.MMToMil(DBA.CompPosition(ic).y1)
+                        xn = WTF.MMToMil(DBA.CompPosition(i).x1)
+                        yn = WTF.MMToMil(DBA.CompPosition(i).y1)
                     End If
-                    an = DBA.CompPosition(ic).Rot
+                    an = DBA.CompPosition(i).Rot
 
                 End With
                 ' Coordinates are rounded to whole numbers and the angle to two decimals, e.g.

@@ -169,19 +169,19 @@ Public Class UltiboardF
                     ' (mm datum and mm output). Matching units are copied unchanged.
                     If UCase(DBA.BoardDatum.ID) = "I" And UCase(DBA.OutputUnits) = "INCH" Or _
                         UCase(DBA.BoardDatum.ID) = "MM" And UCase(DBA.OutputUnits) = "MM" Then
-                        X = .CompPosition(i).x1
-                        Y = .CompPosition(i).y1
+                        X = .CompPosition(pos).x1
+                        Y = .CompPosition(pos).y1
                     Else
                         ' Any datum other than "I" is treated as millimetres.
                         If UCase(DBA.BoardDatum.ID) = "I" Then
-                            X = WTF.InchToMil(.CompPosition(i).x1)
-                            Y = WTF.InchToMil(.CompPosition(i).y1)
+                            X = WTF.InchToMil(.CompPosition(pos).x1)
+                            Y = WTF.InchToMil(.CompPosition(pos).y1)
                         Else
-                            X = WTF.MMToMil(.CompPosition(i).x1)
-                            Y = WTF.MMToMil(.CompPosition(i).y1)
+                            X = WTF.MMToMil(.CompPosition(pos).x1)
+                            Y = WTF.MMToMil(.CompPosition(pos).y1)
                         End If
                     End If
-                    Rot = .CompPosition(i).Rot
+                    Rot = .CompPosition(pos).Rot
                 End With
                 ' Positions are rounded to whole units and rotation to one decimal, e.g. 1250.4
                 ' gives "1250" and 90 gives "90.0".
