@@ -258,4 +258,12 @@ Public Class FormatsATests
         Run(Made(Of ScicardsF.ScicardsF)(R), "LoadWireList", fn, x)
         Assert.Equal("A10B", R.Nets(0).Pin)
     End Sub
+
+    <Fact>
+    Public Sub JumboCADDetectsASavedFileOfOneNet()
+        Dim W = Sample(), fn = Path.Combine(Path.GetTempPath(), "FormatsA_Jc1.net"), x = ""
+        ReDim Preserve W.Nets(15) : ReDim Preserve W.Nets(16) : W.DSO = False
+        Run(Made(Of JumboCADF.JumboCADF)(W), "SaveWireList", fn, x)
+        Assert.Equal("Standard", Made(Of JumboCADF.JumboCADF)(NewDBA()).GetFileType(fn, 0))
+    End Sub
 End Class

@@ -235,9 +235,8 @@ Ckfr1:
                 If tl.Contains("PATH:") = True And (tl.Split(WTF.Dollar).Length - 1) = 2 Then SavedPart = True
                 If tl = "<PINNET>" Then SavedBom = True
                 If tl = "</PINNET>" Then SavedEnd = True
-                ' The leading net number must be above zero, so net 0 alone never sets LFilled,
-                ' and a file needs at least two written nets to count as Standard.
-                If Val(tl) > 0 And (tl.Split(WTF.Dollar).Length - 1) > 2 Then LFilled = True
+                ' A net line starts with its number, from 0 as WriteNets writes it.
+                If IsNumeric(tl.Split(WTF.Dollar)(0)) And (tl.Split(WTF.Dollar).Length - 1) > 2 Then LFilled = True
                 If tl = "</END>" Then SavedStart = True
                 If P1 = 0 And DBA.HasPuncuation(tl, Chr(123) & Chr(40) & Chr(91) & Chr(39) & Chr(61) & Chr(35) & Chr(42) & Chr(124) & Chr(94)) = True Then
                     P1 = ln : P2 = DBA.PunctuationErr
