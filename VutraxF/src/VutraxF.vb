@@ -318,7 +318,7 @@ Public Class VutraxF
                             ' if the section was closed before end of file.
                             If UCase(tl) <> "ENDPLACE" Then DBA.AddToET("SMM", LineNo, True, "C", tl, "endplace", PartErrors, "E")
                             goodNet = ReadPinListNets(obr, NetErrors, LineNo, tl)
-                            If UCase(tl) <> "ENDWIRES" Then DBA.AddToET("SMM", LineNo, True, "C", tl, "endwires", PartErrors, "E")
+                            If UCase(tl) <> "ENDWIRES" Then DBA.AddToET("SMM", LineNo, True, "N", tl, "endwires", NetErrors, "E")
                         End If
                     End If
                 End While                               'end of the not eof loop
