@@ -11,16 +11,17 @@ Public Class JobsMainTests
     <Fact>
     Public Sub SettingsAndMenuOptions_SurviveARestart()
         ProgramHarness.Start()
-        Vars.GenMode = "Accel" : Vars.SortTop = 123 : Cases.OpOutputAccel = False : Cases.OpOutputFuturenetPinName = False
+        Vars.GenMode = "Accel" : Vars.SortTop = 123 : Cases.OpOutputAccel = False : Cases.OpOutputFuturenetPinName = False : Cases.OpOpenPADSPCB = False
         Cases._Main.SaveIni()
-        Vars.GenMode = "" : Vars.SortTop = 0 : Cases.OpOutputAccel = True : Cases.OpOutputFuturenetPinName = True
+        Vars.GenMode = "" : Vars.SortTop = 0 : Cases.OpOutputAccel = True : Cases.OpOutputFuturenetPinName = True : Cases.OpOpenPADSPCB = True
         Run("LoadIni")
         Assert.Equal("Accel", Vars.GenMode)
         Assert.Equal(123, Vars.SortTop)
         Assert.False(Cases.OpOutputAccel)
         Assert.False(Cases.OpOutputFuturenetPinName)
         Assert.True(Cases.OpOutputFuturenetNetName)
-        Cases.OpOutputAccel = True : Cases.OpOutputFuturenetPinName = True
+        Assert.False(Cases.OpOpenPADSPCB)
+        Cases.OpOutputAccel = True : Cases.OpOutputFuturenetPinName = True : Cases.OpOpenPADSPCB = True
         Cases._Main.SaveIni()
     End Sub
 

@@ -135,6 +135,8 @@ Partial Public Class Main
     ''' One MenuOptions=key=value line: sets the Cases switch of that name (OpOpen..., OpOutput...).
     ''' </summary>
     Private Sub LoadMenuOptions(ByVal IniSR As StreamReader, ByVal Key As String, ByVal Value As String)
+        ' SaveMenuOptions writes OpOpenPADSPCB under the key OpOpenPADS.
+        If Key = "OpOpenPADS" Then Key = "OpOpenPADSPCB"
         Dim fld As Reflection.FieldInfo = GetType(Cases).GetField(Key, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.IgnoreCase)
         If fld Is Nothing Or Value = "" Then Exit Sub
         fld.SetValue(Nothing, CBool(Value))
