@@ -230,4 +230,21 @@ Public Class JobsProjectXrefTests
         Assert.Equal(0, UBound(DBA.InXref))
         Assert.False(DBF.SaveXref("", False))
     End Sub
+
+    ''' <summary>A database written by SaveDatabase loads back its settings and the nets' alternate pins.</summary>
+    <Fact>
+    Public Sub Database_SavedThenLoaded_RestoresTheSettingsAndAltPins()
+        ProgramHarness.LoadSample()
+        DBA.DEPI = True : DBA.DCTI = True : DBA.Nets(7).AltPin = "A7"
+        Try
+            Assert.True(DBF.SaveDatabase(Wd("db.net")))
+            DBA.DEPI = False : DBA.DCTI = False : DBA.Nets(7).AltPin = ""
+            ' The name is built from the folder and "\", a plain name beside the folder here.
+            Assert.True(DBF.LoadDatabase(ProgramHarness.WorkDir & "\db.WLDB"))
+            Assert.True(DBA.DEPI And DBA.DCTI)
+            Assert.Equal("A7", DBA.Nets(7).AltPin)
+        Finally
+            DBA.DEPI = False : DBA.DCTI = False
+        End Try
+    End Sub
 End Class

@@ -798,7 +798,7 @@ NextPart:
             Else
                 If s = "[SETTINGSECTION]" Then LoadSettingSection(sr, s)
                 If s = "[PARTSECTION]" Then LoadPartSection(sr, s)
-                If s = "[NETECTION]" Then LoadNetSection(sr, s)
+                If UCase(s) = "[NETSECTION]" Then LoadNetSection(sr, s)
             End If
         Loop
         sr.Close()
@@ -810,8 +810,8 @@ NextPart:
             tl = UCase(obr.ReadLine)
             If tl = "" Then Exit Sub
             WTF.SplitString(tl, "=")
-            If WTF.Aray(0) = "DEPI=" Then DBA.DEPI = WTF.Aray(1)
-            If WTF.Aray(0) = "DCPI=" Then DBA.DCTI = WTF.Aray(1)
+            If WTF.Aray(0) = "DEPI" Then DBA.DEPI = WTF.Aray(1)
+            If WTF.Aray(0) = "DCTI" Then DBA.DCTI = WTF.Aray(1)
             If tl = "PARTSECTION" Then Exit Sub
             If tl = "NETSECTION" Then Exit Sub
         Loop
@@ -822,7 +822,7 @@ NextPart:
         Do Until obr.Peek = -1
             tl = obr.ReadLine
             If tl = "" Then Continue Do
-            If UCase(tl) = "NETSECTION" Then Exit Sub
+            If UCase(tl) = "[NETSECTION]" Then Exit Sub
             WTF.SplitString(tl, "|")
             For A As Integer = 0 To UBound(DBA.Parts)
                 If DBA.Parts(A).Component = WTF.Aray(0) Then
@@ -845,7 +845,7 @@ NextPart:
             tl = obr.ReadLine
             If tl = "" Then Continue Do
             WTF.SplitString(tl, "|")
-            For A As Integer = 0 To UBound(DBA.Parts)
+            For A As Integer = 0 To UBound(DBA.Nets)
                 If DBA.Nets(A).Net = WTF.Aray(0) And DBA.Nets(A).Component = WTF.Aray(1) And DBA.Nets(A).Pin = WTF.Aray(2) Then
                     DBA.Nets(A).AltPin = WTF.Aray(3)
                     Exit For
