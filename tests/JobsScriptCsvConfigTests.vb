@@ -103,6 +103,20 @@ Public Class JobsScriptCsvConfigTests
         Assert.DoesNotContain(Mark, File.ReadAllText(Wd("end.net")))
     End Sub
 
+    ''' <summary>NETINDEX(n) takes the row from field n of the line, as PARTINDEX does; CLEAR(~LV) empties the left half of the last SPLIT.</summary>
+    <Fact>
+    Public Sub Script_NetIndexFromAField_AndClearOfASplitHalf()
+        ProgramHarness.LoadSample()
+        File.WriteAllLines(Wd("index.wls"), {"OPENWRITE(x.net)", "BEGINNET()", "CLEARLINE(7,3)", "ARRAY(,)", "NETINDEX(1)", "CLEARLINE(~NET)", "WRITELINE()",
+                                             "CLEARLINE(A=B)", "SPLIT(=)", "CLEAR(~LV)", "LINEIS(~LV)", "APPEND(X)", "WRITELINE()", "CLOSEWRITE()"})
+        ScriptText()
+        Answer(Cases._Main.FOpen, Wd("index.wls"))
+        Click(Cases._SCR, "LoadBton")
+        Answer(Cases._Main.FSave, Wd("index.net"))
+        Click(Cases._SCR, "ExecuteBton")
+        Assert.Equal({"VCC", "X"}, File.ReadAllLines(Wd("index.net")).Take(2))
+    End Sub
+
     <Fact>
     Public Sub Script_WithoutOpen_IsRefusedBeforeAnythingRuns()
         ProgramHarness.LoadSample()

@@ -530,7 +530,7 @@ Public Class Script
                         param = param.Replace("~", "")
                         If IsNumeric(param) Then NIndx = CInt(param) - 1
                     Else
-                        If IsNumeric(param) Then AIndx = CInt(param) : NIndx = CInt(WTF.Aray(AIndx)) - 1
+                        If IsNumeric(param) Then AIndx = CInt(param) - 1 : NIndx = CInt(WTF.Aray(AIndx)) - 1
                     End If
 
                 Case "LUTINDEX"
@@ -1943,8 +1943,8 @@ L:      tl = "" : Return False
 
         For I As Integer = 0 To UBound(cr) - 1
             Select Case cr(I)
-                Case "~LV" : LV = ""
-                Case "~RV" : RV = ""
+                Case "~LV" : _LV = ""
+                Case "~RV" : _RV = ""
                 Case "~COMPONENT" : SComponent = ""
                 Case "~PART" : SPart = ""
                 Case "~PACKAGE" : SPackage = ""
@@ -1954,8 +1954,8 @@ L:      tl = "" : Return False
                 Case "~PIN" : SPin = ""
                 Case "~PINNAME" : SPinName = ""
                 Case "~ALL"
-                    LV = ""
-                    RV = ""
+                    _LV = ""
+                    _RV = ""
                     SComponent = ""
                     SPart = ""
                     SPackage = ""
