@@ -191,11 +191,13 @@ Public Class FormatsBTests
         Assert.Contains("R2  R0402 ", ProgramHarness.PartsText())
     End Sub
 
-    ''' <summary>A blank line within a net, or a part line short of its fields, loses nothing else of the file.</summary>
+    ''' <summary>A blank line within a net, a part line short of its fields, or a "*" comment line loses nothing else of the file.</summary>
     <Theory>
     <InlineData("Tango", "Period", "R2.2", "R2.2" & vbLf)>
     <InlineData("Altium", "", "R2-2", "R2-2" & vbLf)>
     <InlineData("Cadvance", "", "={RES,T, 0.000, 0.000, 0.0}", "={RES}")>
+    <InlineData("Cadvance", "", "    comp {", "* parts" & vbLf & "    comp {")>
+    <InlineData("Accel", "", "(netlist", "* netlist" & vbLf & "(netlist")>
     Public Sub AnOddLineLosesNothingElse(Mode As String, SubOut As String, Find As String, Put As String)
         ProgramHarness.LoadSample()
         Dim Nets = ProgramHarness.NetsText(), filn = ProgramHarness.Save(Mode, SubOut, "net") & ".full", x = ""

@@ -252,7 +252,8 @@ Public Class AccelF
         needs = "()" & Chr(34)
         Do While obr.Peek <> -1
             Txt = UCase(WTF.ReadLine(obr, ln, False, False))
-            If (Txt = "") Then Continue Do
+            ' "*" comment lines are skipped, as the loader skips them.
+            If (Txt = "" Or WTF.LeftStr(Txt, 1) = "*") Then Continue Do
             WTF.SplitString(Txt, " ")
             If (WTF.Aray(0) = "(NETLIST") Then
                 netlist = True

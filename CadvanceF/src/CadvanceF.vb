@@ -305,7 +305,8 @@ EOFA:
         Try
         While ibr.Peek() <> -1
             tL = UCase(WTF.ReadLine(ibr, ln, False, False))
-            If tL = "" Then GoTo EOFA
+            ' "*" comment lines are skipped, as the loader skips them.
+            If tL = "" Or WTF.LeftStr(tL, 1) = "*" Then GoTo EOFA
 
             WTF.SplitString(tL, " ")
 
