@@ -266,4 +266,13 @@ Public Class FormatsATests
         Run(Made(Of JumboCADF.JumboCADF)(W), "SaveWireList", fn, x)
         Assert.Equal("Standard", Made(Of JumboCADF.JumboCADF)(NewDBA()).GetFileType(fn, 0))
     End Sub
+
+    <Fact>
+    Public Sub GenericPCBReportsANetLineThatStartsWithAPin()
+        Dim fn = Path.Combine(Path.GetTempPath(), "FormatsA_GpPin.net"), x = ""
+        Run(Made(Of GenericPCBF.GenericPCBF)(Sample()), "SaveWireList", fn, x)
+        File.WriteAllText(fn, File.ReadAllText(fn).Replace("*NETS" & vbLf, "*NETS" & vbLf & "U1-9" & vbLf))
+        Run(Made(Of GenericPCBF.GenericPCBF)(NewDBA()), "LoadWireList", fn, x)
+        Assert.Contains("NETNM", x)
+    End Sub
 End Class

@@ -338,8 +338,8 @@ nxtline:
                 ' A hyphen in the first token makes it a pin rather than a net name, so the net
                 ' has no name.
                 If HyphenPos > 0 Then Net = ""
-                ' Drops the net-name token from the pin list.
-                Pins = WTF.RedimDown(WTF.Aray, 1)
+                ' Drops the net-name token from the pin list; a first token that is a pin stays.
+                If HyphenPos = 0 Then Pins = WTF.RedimDown(WTF.Aray, 1)
             End If
             If Net <> "" Then
                 If Pins = 0 Then
