@@ -533,7 +533,7 @@ Public Class EDIF200F
                 Else
                     ' When empty nets are dropped (DDEN) and the previous net was skipped, its
                     ' header was never written, so no closing lines are written for it either.
-                    If (DBA.IsEmptyNet(ARAN(i).Component, Pin, i, ARAN) Or IsEmpty) And DBA.DDEN Then
+                    If IsEmpty And DBA.DDEN Then
                     Else
                         Line = "      )"
                         Call WTF.WriteLine(obw, LineNo, Line)
@@ -581,13 +581,15 @@ Public Class EDIF200F
             Line = "       )"
             Call WTF.WriteLine(obw, LineNo, Line)
 50:         Next i
-        ' These close, in order, the last net's joined and net, then contents, view and cell
-        ' from WriteCellHeader, and finally the library form opened by WriteLibHeader or
-        ' WriteLibHeaderWLO.
-        Line = "      )"
-        Call WTF.WriteLine(obw, LineNo, Line)
-        Line = "     )"
-        Call WTF.WriteLine(obw, LineNo, Line)
+        ' These close, in order, the last net's joined and net (unless that net was skipped),
+        ' then contents, view and cell from WriteCellHeader, and finally the library form opened
+        ' by WriteLibHeader or WriteLibHeaderWLO.
+        If Not IsEmpty Then
+            Line = "      )"
+            Call WTF.WriteLine(obw, LineNo, Line)
+            Line = "     )"
+            Call WTF.WriteLine(obw, LineNo, Line)
+        End If
         Line = "    )"
         Call WTF.WriteLine(obw, LineNo, Line)
         Line = "   )"
@@ -1101,7 +1103,7 @@ EndLoadHeader:
     ''' pin in that cell. Where several match, the last match wins.
     ''' </summary>
     Private Function SaveNet(ByVal Net As String, ByVal C As String, ByVal Pin As String,
-                             ByVal LineNo As Integer, ByVal NetLineNo As Integer, ByVal tl As String, ByVal NetLine As String, ByVal NewNet As Boolean, ByVal Errors As String) As Boolean
+                             ByVal LineNo As Integer, ByVal NetLineNo As Integer, ByVal tl As String, ByVal NetLine As String, ByVal NewNet As Boolean, ByRef Errors As String) As Boolean
 
         Dim PID As String = ""
         Dim DIRect As String = ""
