@@ -390,4 +390,16 @@ Public Class FormatsBTests
         Assert.Contains("CNF", Vars.NetErrors)
     End Sub
 
+    ''' <summary>Vutrax PinList: the widest package, of twelve characters, reads back whole.</summary>
+    <Fact>
+    Public Sub Vutrax_PinList_TheWidestPackageReadsBack()
+        ProgramHarness.LoadSample()
+        Dim D = Vars.DBA, x = ""
+        D.Parts(3).Package = "SOIC-16-WIDE" : D.OutXref(3).Package = "SOIC-16-WIDE"
+        Dim filn = ProgramHarness.Save("Vutrax", "PinList", "con") & ".full"
+        Vars.VUTRAX_F.SaveWireList(filn, x, x, x, x, x, x)
+        ProgramHarness.Open("Vutrax", filn)
+        Assert.Contains("U1  SOIC-16-WIDE ", ProgramHarness.PartsText("K"))
+    End Sub
+
 End Class

@@ -99,9 +99,10 @@ Public Class VutraxF
             End If
             If Len(Pkg) > PkgWidth Then PkgWidth = Len(Pkg)
         Next j
-        ' Only widths under 10 are widened, to 14, and widths 10 to 13 stay as they are. Example:
-        ' widest package "DIP14" (5) gives 14, while widest "SOIC-16-WIDE" (12) stays 12.
-        If PkgWidth < 10 Then PkgWidth = 14
+        ' Widths under 10 are widened to 14, and a wider one gets one more column, so the widest
+        ' package is still followed by a space. Example: widest package "DIP14" (5) gives 14, while
+        ' widest "SOIC-16-WIDE" (12) gives 13.
+        If PkgWidth < 10 Then PkgWidth = 14 Else PkgWidth += 1
 
         For i = 0 To UBound(ARAP) - 1
             If DBA.DSO Then
