@@ -402,4 +402,15 @@ Public Class FormatsBTests
         Assert.Contains("U1  SOIC-16-WIDE ", ProgramHarness.PartsText("K"))
     End Sub
 
+    ''' <summary>Vutrax RatsNest: a part of fourteen pins is written five pin and net pairs to a line.</summary>
+    <Fact>
+    Public Sub Vutrax_RatsNest_ManyPinsWrapEveryFivePairs()
+        ProgramHarness.LoadSample()
+        Dim e = "", x = ""
+        For p = 11 To 22 : Vars.DBA.AddNet("N9", "R2", CStr(p), 5, 5, "", "", True, e) : Next
+        Dim filn = ProgramHarness.Save("Vutrax", "RatsNest", "wir") & ".full"
+        Vars.VUTRAX_F.SaveWireList(filn, x, x, x, x, x, x)
+        Assert.All(File.ReadAllLines(filn), Sub(l) Assert.InRange(l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length, 0, 12))
+    End Sub
+
 End Class

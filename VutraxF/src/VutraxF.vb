@@ -256,8 +256,8 @@ Public Class VutraxF
                     deviceLine = deviceLine & "      " & ThisPin & " " & ARAN(i).Net
                     DBA.CheckCP(ARAN(i).Component, ThisPin, i, LineNo, line, Neterr, ARAN)
                     PairsOnLine = PairsOnLine + 1
-                    If PairsOnLine = 5 Then
-                        If ARAN(CompCount + 1).Net = ARAN(CompCount).Net Then
+                    If PairsOnLine >= 5 Then
+                        If ARAN(i + 1).Net = ARAN(i).Net Then
                             WTF.WriteLine(obw, LineNo, deviceLine)
                             deviceLine = ""
                             PairsOnLine = 0
