@@ -413,4 +413,18 @@ Public Class FormatsBTests
         Assert.All(File.ReadAllLines(filn), Sub(l) Assert.InRange(l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length, 0, 12))
     End Sub
 
+    ''' <summary>Ultimate parts: a part without a library takes the Ultimate library default.</summary>
+    <Fact>
+    Public Sub Ultimate_PartWithoutLibrary_TakesTheLibraryDefault()
+        ProgramHarness.LoadSample()
+        Dim D = Vars.DBA
+        Dim i = Array.FindIndex(D.DefValues, Function(v) UCase(v.Format) = "ULTIMATE"), Was = D.DefValues(i).Library
+        D.DefValues(i).Library = "ULIB"
+        Try
+            ProgramHarness.Save("Ultimate", "", "NET")
+        Finally
+            D.DefValues(i).Library = Was
+        End Try
+        Assert.Contains("ULIB\R0603,", File.ReadAllText(DBF.OutputPartListPath))
+    End Sub
 End Class

@@ -70,7 +70,7 @@ Public Class UltimateF
             End If
 
             If DBA.XLib = "" Then
-                [lib] = DBA.GetDefault("Ultimate", "Pkg")
+                [lib] = DBA.GetDefault("Ultimate", "Lib")
             Else
                 [lib] = DBA.XLib
             End If
