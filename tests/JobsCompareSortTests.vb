@@ -176,7 +176,7 @@ Public Class JobsCompareSortTests
     End Sub
 
     ''' <summary>
-    ''' Check, Replace then Cancel undoes; Replace and OK keeps, with each net and part still joined;
+    ''' Check, Replace, Check then Cancel undoes, on screen too; Replace and OK keeps, with each net and part still joined;
     ''' Tools > Clear All turns it off.
     ''' </summary>
     <Fact>
@@ -194,8 +194,10 @@ Public Class JobsCompareSortTests
             I.ComponentNamesCB.Checked = True : I.ComponentNamesTB.Text = "/" : I.ReplaceWithCN.Text = ""
             I.ValueCB.Checked = True : I.ValueTB.Text = "-" : I.ReplaceWithVN.Text = "_"
             I.CheckBton.PerformClick() : Lst = I.LstIC.Text
-            I.ReplaceBton.PerformClick() : I.CancelBton.PerformClick()
+            I.ReplaceBton.PerformClick() : I.CheckBton.PerformClick() : I.CancelBton.PerformClick()
         End Sub)
+        ' Check after Replace found nothing; Cancel still shows the names it gave back.
+        Assert.Equal("R/2", M.PL.Rows(2).Cells(0).Value)
         Assert.Contains("/   Found in N/1", Lst)
         Assert.Contains("-   Found in 4K-7", Lst)
         Assert.Equal(Parts, ProgramHarness.PartsText())

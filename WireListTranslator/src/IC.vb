@@ -81,9 +81,8 @@ Public Class IC
         DBA.TmpNets.CopyTo(DBA.Nets, 0)
         ReDim DBA.TmpNets(0)
         ReDim DBA.TmpParts(0)
-        ' LoadAll runs whenever the box holds a report, whether it came from Check or from
-        ' Replace.
-        If LstIC.Text <> "" Then LoadAll(False)
+        ' LoadAll runs on every Cancel: a Check after a Replace may have emptied the box.
+        LoadAll(False)
         LstIC.Text = ""
         Close()
     End Sub
