@@ -880,7 +880,7 @@ ErrFint:
     End Sub
 
     Private Sub InNet_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles InNet.Validating
-        e.Cancel = True
+        e.Cancel = False
 
     End Sub
 
