@@ -61,11 +61,12 @@ Public Class JobsScriptCsvConfigTests
         Ctl(Cases._SCR, "SCR").Text = String.Join(vbLf, lines)
     End Sub
 
+    ''' <summary>A new script, saved and run, reads the nets; an indented comment line is passed over as the run does.</summary>
     <Fact>
     Public Sub Script_NewSaveExecute_ReadsTheNets()
         ProgramHarness.LoadSample()
         File.WriteAllLines(Wd("in.txt"), {"GND,C1,2", "GND,R2,2", "VCC,C1,1"})
-        ScriptText("OPENREAD(" & Wd("in.txt") & ")", "READLINE()", "BEGINNET()", "ARRAY(,)", "NET(1)", "COMPONENT(2)", "PIN(3)", "SAVENODE()", "NEXTNET()", "CLOSEREAD()")
+        ScriptText("OPENREAD(" & Wd("in.txt") & ")", "  * One node a line ", "READLINE()", "BEGINNET()", "ARRAY(,)", "NET(1)", "COMPONENT(2)", "PIN(3)", "SAVENODE()", "NEXTNET()", "CLOSEREAD()")
         Answer(Cases._Main.FSave, Wd("read.wls"))
         Click(Cases._SCR, "SaveBton")
         Click(Cases._SCR, "ExecuteBton")
@@ -103,18 +104,22 @@ Public Class JobsScriptCsvConfigTests
         Assert.DoesNotContain(Mark, File.ReadAllText(Wd("end.net")))
     End Sub
 
-    ''' <summary>NETINDEX(n) takes the row from field n of the line, as PARTINDEX does; CLEAR(~LV) empties the left half of the last SPLIT.</summary>
+    ''' <summary>
+    ''' NETINDEX(n) takes the row from field n of the line, as PARTINDEX does; CLEAR(~LV) empties the left half of the last SPLIT;
+    ''' TRIMEND() drops spaces.
+    ''' </summary>
     <Fact>
     Public Sub Script_NetIndexFromAField_AndClearOfASplitHalf()
         ProgramHarness.LoadSample()
         File.WriteAllLines(Wd("index.wls"), {"OPENWRITE(x.net)", "BEGINNET()", "CLEARLINE(7,3)", "ARRAY(,)", "NETINDEX(1)", "CLEARLINE(~NET)", "WRITELINE()",
-                                             "CLEARLINE(A=B)", "SPLIT(=)", "CLEAR(~LV)", "LINEIS(~LV)", "APPEND(X)", "WRITELINE()", "CLOSEWRITE()"})
+                                             "CLEARLINE(A=B)", "SPLIT(=)", "CLEAR(~LV)", "LINEIS(~LV)", "APPEND(X)", "WRITELINE()",
+                                             "CLEARLINE(C)", "APPEND( )", "TRIMEND()", "APPEND(D)", "WRITELINE()", "CLOSEWRITE()"})
         ScriptText()
         Answer(Cases._Main.FOpen, Wd("index.wls"))
         Click(Cases._SCR, "LoadBton")
         Answer(Cases._Main.FSave, Wd("index.net"))
         Click(Cases._SCR, "ExecuteBton")
-        Assert.Equal({"VCC", "X"}, File.ReadAllLines(Wd("index.net")).Take(2))
+        Assert.Equal({"VCC", "X", "CD"}, File.ReadAllLines(Wd("index.net")).Take(3))
     End Sub
 
     <Fact>

@@ -126,7 +126,7 @@ Public Class Script
         MF = False
 
         For I As Integer = 0 To SCR.Lines.Count - 1
-            ts = SCR.Lines(I).Trim(Chr(9), Chr(20))
+            ts = SCR.Lines(I).Trim(Chr(9), " ")
             ' The first blank line ends the script; lines after it are neither checked nor run.
             If ts = "" Then Exit For
             If WTF.LeftStr(ts, 1) = "*" Then Continue For
@@ -148,7 +148,7 @@ Public Class Script
                 Next
             End If
 
-            Macro = Macro.TrimStart(Chr(9), Chr(20))
+            Macro = Macro.TrimStart(Chr(9), " ")
 
             If UCase(param).Contains("~PART") Then ScrUsePart = True
             If UCase(Macro).Contains("APPENDPARTFORCOMPONENT") Then ScrUsePart = True
@@ -1838,7 +1838,7 @@ L2:     If br.Peek <> -1 Then GoTo L1
     Private Function ScrTrimStart(ByRef tl As String, ByVal rv As String) As Boolean
 
         If UCase(rv) = "~TAB" Then rv = Chr(9)
-        If rv = "" Then tl = tl.TrimStart(Chr(9), Chr(20)) : Return True
+        If rv = "" Then tl = tl.TrimStart(Chr(9), " ") : Return True
         For I As Integer = 0 To Len(rv) - 1
             tl = tl.TrimStart(rv(I))
         Next
@@ -1848,7 +1848,7 @@ L2:     If br.Peek <> -1 Then GoTo L1
     Private Function ScrTrimEnd(ByRef tl As String, ByVal rv As String) As Boolean
 
         If UCase(rv) = "~TAB" Then rv = Chr(9)
-        If rv = "" Then tl = tl.TrimEnd(Chr(9), Chr(20)) : Return True
+        If rv = "" Then tl = tl.TrimEnd(Chr(9), " ") : Return True
         For I As Integer = 0 To Len(rv) - 1
             tl = tl.TrimEnd(rv(I))
         Next
