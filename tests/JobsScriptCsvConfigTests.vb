@@ -72,6 +72,13 @@ Public Class JobsScriptCsvConfigTests
         Click(Cases._SCR, "ExecuteBton")
         Assert.Equal("Scripting", Vars.InMode)
         Assert.Equal({"GND C1.2", "GND R2.2", "VCC C1.1"}, ProgramHarness.NetsText())
+        ' OPENREADNETS of a file that is there reads it, as after its dialog.
+        File.WriteAllLines(Wd("in2.txt"), {"N5,R1,1", "N6,R2,1"})
+        ScriptText("OPENREADNETS(" & Wd("in2.txt") & ")", "READLINE()", "BEGINNET()", "ARRAY(,)", "NET(1)", "COMPONENT(2)", "PIN(3)", "SAVENODE()", "NEXTNET()", "CLOSEREAD()")
+        Answer(Cases._Main.FSave, Wd("read2.wls"))
+        Click(Cases._SCR, "SaveBton")
+        Click(Cases._SCR, "ExecuteBton")
+        Assert.Contains("N6 R2.1", ProgramHarness.NetsText())
     End Sub
 
     <Fact>

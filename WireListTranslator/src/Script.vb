@@ -1002,7 +1002,7 @@ L2:     If br.Peek <> -1 Then GoTo L1
     ''' </summary>
     Private Function ScrOpenRead(ByRef filn As String) As Boolean
 
-        If filn <> "" Then If System.IO.File.Exists(filn) Then Return True
+        If filn <> "" Then If System.IO.File.Exists(filn) Then RW = True : Return True
 
         With _Main.FOpen
 
