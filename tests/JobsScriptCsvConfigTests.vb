@@ -113,14 +113,14 @@ Public Class JobsScriptCsvConfigTests
 
     ''' <summary>
     ''' NETINDEX(n) takes the row from field n of the line, as PARTINDEX does; CLEAR(~LV) empties the left half of the last SPLIT;
-    ''' TRIMEND() drops spaces.
+    ''' TRIMEND() drops spaces; a skipped block skips an IF block in it whole.
     ''' </summary>
     <Fact>
     Public Sub Script_NetIndexFromAField_AndClearOfASplitHalf()
         ProgramHarness.LoadSample()
         File.WriteAllLines(Wd("index.wls"), {"OPENWRITE(x.net)", "BEGINNET()", "CLEARLINE(7,3)", "ARRAY(,)", "NETINDEX(1)", "CLEARLINE(~NET)", "WRITELINE()",
                                              "CLEARLINE(A=B)", "SPLIT(=)", "CLEAR(~LV)", "LINEIS(~LV)", "APPEND(X)", "WRITELINE()",
-                                             "CLEARLINE(C)", "APPEND( )", "TRIMEND()", "APPEND(D)", "WRITELINE()", "CLOSEWRITE()"})
+                                             "CLEARLINE(C)", "APPEND( )", "TRIMEND()", "APPEND(D)", "IFNOTHING()", "IFNOTHING()", "ENDIF()", "APPEND(E)", "ENDIF()", "WRITELINE()", "CLOSEWRITE()"})
         ScriptText()
         Answer(Cases._Main.FOpen, Wd("index.wls"))
         Click(Cases._SCR, "LoadBton")

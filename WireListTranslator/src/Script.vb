@@ -1584,6 +1584,11 @@ L2:     If br.Peek <> -1 Then GoTo L1
                 If UCase(SCR.Lines(x)).Contains("IFEMPY(") Then TC = TC + 1
                 If UCase(SCR.Lines(x)).Contains("IFENDOFLUT(") Then TC = TC + 1
                 If UCase(SCR.Lines(x)).Contains("IFNOTENDOFLUT(") Then TC = TC + 1
+                If UCase(SCR.Lines(x)).Contains("IFNOTHING(") Then TC = TC + 1
+                If UCase(SCR.Lines(x)).Contains("IFNOTNOTHING(") Then TC = TC + 1
+                If UCase(SCR.Lines(x)).Contains("IFNOTEOF(") Then TC = TC + 1
+                If UCase(SCR.Lines(x)).Contains("IFNODECOUNT(") Then TC = TC + 1
+                If UCase(SCR.Lines(x)).Contains("IFNETCOUNT(") Then TC = TC + 1
             End If
             If UCase(SCR.Lines(x)).Contains("ENDIF()") Then
                 If TC = 0 Then Return True
