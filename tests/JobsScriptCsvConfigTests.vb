@@ -113,20 +113,22 @@ Public Class JobsScriptCsvConfigTests
 
     ''' <summary>
     ''' NETINDEX(n) takes the row from field n of the line, as PARTINDEX does; CLEAR(~LV) empties the left half of the last SPLIT;
-    ''' TRIMEND() drops spaces; a skipped block skips an IF block in it whole.
+    ''' TRIMEND() drops spaces; a skipped block skips an IF block in it whole; ~VALUE after SORTPARTS is the sorted row's.
     ''' </summary>
     <Fact>
     Public Sub Script_NetIndexFromAField_AndClearOfASplitHalf()
         ProgramHarness.LoadSample()
+        Vars.DBA.Parts(0).Value = "Z"
         File.WriteAllLines(Wd("index.wls"), {"OPENWRITE(x.net)", "BEGINNET()", "CLEARLINE(7,3)", "ARRAY(,)", "NETINDEX(1)", "CLEARLINE(~NET)", "WRITELINE()",
                                              "CLEARLINE(A=B)", "SPLIT(=)", "CLEAR(~LV)", "LINEIS(~LV)", "APPEND(X)", "WRITELINE()",
-                                             "CLEARLINE(C)", "APPEND( )", "TRIMEND()", "APPEND(D)", "IFNOTHING()", "IFNOTHING()", "ENDIF()", "APPEND(E)", "ENDIF()", "WRITELINE()", "CLOSEWRITE()"})
+                                             "CLEARLINE(C)", "APPEND( )", "TRIMEND()", "APPEND(D)", "IFNOTHING()", "IFNOTHING()", "ENDIF()", "APPEND(E)", "ENDIF()", "WRITELINE()",
+                                             "SORTPARTS(VALUE)", "BEGINPART()", "PARTINDEX(~2)", "CLEARLINE()", "APPEND(~VALUE)", "WRITELINE()", "CLOSEWRITE()"})
         ScriptText()
         Answer(Cases._Main.FOpen, Wd("index.wls"))
         Click(Cases._SCR, "LoadBton")
         Answer(Cases._Main.FSave, Wd("index.net"))
         Click(Cases._SCR, "ExecuteBton")
-        Assert.Equal({"VCC", "X", "CD"}, File.ReadAllLines(Wd("index.net")).Take(3))
+        Assert.Equal({"VCC", "X", "CD", "4K7"}, File.ReadAllLines(Wd("index.net")).Take(4))
     End Sub
 
     <Fact>

@@ -2057,7 +2057,7 @@ L:      tl = "" : Return False
                     If DBA.XLib = "" Then def = DBA.GetDefault("Scripting", "Lib") Else def = DBA.XLib
                     tl = tl + def
                 Case "VALUE"
-                    If Val = "" Then def = DBA.GetDefault("Scripting", "Val") Else def = DBA.Parts(Indx).Value
+                    If Val = "" Then def = DBA.GetDefault("Scripting", "Val") Else def = Val
                     tl = tl + def
                 Case "TYPE"
                     If DBA.GetPinAttribute(Indx, DBA.Nets) = "" Then def = DBA.GetDefault("Scripting", "Type") Else def = DBA.GetPinAttribute(Indx, DBA.Nets)
