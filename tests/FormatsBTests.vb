@@ -279,10 +279,14 @@ Public Class FormatsBTests
         Assert.Equal(Nets, ProgramHarness.NetsText())
     End Sub
 
-    ''' <summary>Positions as the files carry them: Osmond in mm on every part, PCB123 with the side quoted and a short line.</summary>
+    ''' <summary>
+    ''' Positions as the files carry them: Osmond in mm on every part, PCB123 with the side quoted and a short line, ProCAD with a
+    ''' part line of three fields.
+    ''' </summary>
     <Theory>
     <InlineData("Osmond", "Part RES { Name R1 Value ""10K"" Loc { 12.5000mm 3.0000mm 90 front } }|Part RES { Name R2 Value ""4K7"" Loc { 1.0000mm 2.0000mm 0 back } }||Signal ""N1""|  { R1-1 R2-1 }", "R1 12.5000 3.0000 T,R2 1.0000 2.0000 B")>
     <InlineData("PCB123", "PCB123 V2 Netlist for Design X||{ Comp 'R1' 'RES' 'R0603' '1.500in' '0.250in' '90.000' 'Top' }|{ Comp 'R2' 'RES' 'R0603' }||{ Net 'N1'|'R1.1' 'R2.1'|}", "R1 1.5000 0.2500 T,R2 0.0000 0.0000 ")>
+    <InlineData("ProCAD", "Output Format: GENERIC|Input file: x|Date: 1|PARTS:|C1 100, 200 90 1 [NONE]CAP 100N|R1 300, 400|ATTRIBUTES:|CELL:[NONE]CAP|REFERENCES: C1|CELL DATA:|PINS:|C1 (1 ) INOUT 1 VCC", "C1 0.1000 0.2000 ,R1 0.3000 0.4000 ")>
     Public Sub PositionsAreReadFromTheFile(Mode As String, Lines As String, Expect As String)
         ProgramHarness.LoadSample()
         Dim filn = Path.Combine(ProgramHarness.WorkDir, Mode & "Pos.net"), Got As New List(Of String)

@@ -816,8 +816,8 @@ Public Class ProCADF
                 DBA.AddComponent(tempc, True, tempg, False, "", True, cp, False, tempt, LineNo, tl, True, xerr)
                 xn = WTF.MilToInch(WTF.Aray(1))
                 yn = WTF.MilToInch(WTF.Aray(2))
-                ' CDbl throws on a non-numeric angle field.
-                an = CDbl(WTF.Aray(3))
+                ' An empty or non-numeric angle field is read as 0.
+                an = Val(WTF.Aray(3))
                 ' The last CompPosition element is the slot being filled. The ReDim Preserve below
                 ' appends a fresh one, so the array always ends with an unused slot.
                 DBA.CompPosition(UBound(DBA.CompPosition)).x1 = Format(xn, "0.0000")
