@@ -281,17 +281,26 @@ Public Class FormatsBTests
 
     ''' <summary>
     ''' Positions as the files carry them: Osmond in mm on every part, PCB123 with the side quoted and a short line, ProCAD with a
-    ''' part line of three fields.
+    ''' part line of three fields, the Ultiboard 5 part list with a rotation left blank.
     ''' </summary>
     <Theory>
     <InlineData("Osmond", "Part RES { Name R1 Value ""10K"" Loc { 12.5000mm 3.0000mm 90 front } }|Part RES { Name R2 Value ""4K7"" Loc { 1.0000mm 2.0000mm 0 back } }||Signal ""N1""|  { R1-1 R2-1 }", "R1 12.5000 3.0000 T,R2 1.0000 2.0000 B")>
     <InlineData("PCB123", "PCB123 V2 Netlist for Design X||{ Comp 'R1' 'RES' 'R0603' '1.500in' '0.250in' '90.000' 'Top' }|{ Comp 'R2' 'RES' 'R0603' }||{ Net 'N1'|'R1.1' 'R2.1'|}", "R1 1.5000 0.2500 T,R2 0.0000 0.0000 ")>
     <InlineData("ProCAD", "Output Format: GENERIC|Input file: x|Date: 1|PARTS:|C1 100, 200 90 1 [NONE]CAP 100N|R1 300, 400|ATTRIBUTES:|CELL:[NONE]CAP|REFERENCES: C1|CELL DATA:|PINS:|C1 (1 ) INOUT 1 VCC", "C1 0.1000 0.2000 ,R1 0.3000 0.4000 ")>
+    <InlineData("Ultiboard", "C1,CAP,C0805,100,200,90,100N;|R1,RES,R0603,300,400,,10K;|R2,RES,R0603,0,0,0,4K7;|U1,LM358,SO8,0,0,0,LM358;", "C1 0.1000 0.2000 T,R1 0.3000 0.4000 T,R2 0.0000 0.0000 T,U1 0.0000 0.0000 T")>
     Public Sub PositionsAreReadFromTheFile(Mode As String, Lines As String, Expect As String)
         ProgramHarness.LoadSample()
         Dim filn = Path.Combine(ProgramHarness.WorkDir, Mode & "Pos.net"), Got As New List(Of String)
         File.WriteAllLines(filn, Lines.Split("|"c))
-        ProgramHarness.Open(Mode, filn)
+        If Mode = "Ultiboard" Then
+            ' Its part list, opened after the wire list as the user does.
+            Vars.InMode = Mode
+            Cases._Main.OpenWireList(Mode, "net", True, ProgramHarness.Kept(ProgramHarness.Save(Mode, "5", "net")))
+            Cases.OpenPartList(filn, True)
+            Cases._Main.OpenEnd()
+        Else
+            ProgramHarness.Open(Mode, filn)
+        End If
         For i = 0 To UBound(Vars.DBA.CompPosition) - 1
             With Vars.DBA.CompPosition(i) : Got.Add(.comp & " " & .x1 & " " & .y1 & " " & .side) : End With
         Next

@@ -915,9 +915,9 @@ Public Class UltiboardF
                         ' "0.1000".
                         x = WTF.MilToInch(WTF.Aray(3))
                         y = WTF.MilToInch(WTF.Aray(4))
-                        ' Implicit conversion from text; a non-numeric rotation field throws
-                        ' InvalidCastException.
-                        r = WTF.Aray(5)
+                        ' A blank or non-numeric rotation field is read as 0, as MilToInch reads
+                        ' the position.
+                        r = Val(WTF.Aray(5))
                         tx = Format(x, "0.0000")
                         ty = Format(y, "0.0000")
                         tr = Format(r, "0.0000")
