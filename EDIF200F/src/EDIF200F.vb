@@ -545,7 +545,7 @@ Public Class EDIF200F
                 ' With DDEN set, an empty net is skipped without a header. IsEmpty stays True
                 ' so the next name change does not close it. Without DDEN it is written and
                 ' logged as an "EN" entry.
-                If DBA.IsEmptyNet(EndNet, Pin, i, ARAN) Then
+                If DBA.IsEmptyNet(ARAN(i).Component, Pin, i, ARAN) Then
                     If DBA.DDEN Then
                         IsEmpty = True
                         GoTo 50
