@@ -372,7 +372,8 @@ Public Class FormatsBTests
     End Sub
 
     ''' <summary>
-    ''' EDIF200 with empty nets dropped: the forms stay balanced, a net led by a node without its pin is kept; read back, a node of a part the file lacks is reported.
+    ''' EDIF200 with empty nets dropped: the forms stay balanced, a net led by a node without its pin is kept, the design's library
+    ''' is the one written; read back, a node of a part the file lacks is reported.
     ''' </summary>
     <Fact>
     Public Sub EDIF200_DroppedEmptyNetsKeepTheFormsBalanced_AndNetErrorsAreReported()
@@ -383,7 +384,7 @@ Public Class FormatsBTests
         D.AddNet("N1", "R1", "2", 5, 5, "", "", True, e) : D.AddNet("N1", "R2", "1", 5, 5, "", "", True, e)
         D.AddNet("P1", "U1", "", 5, 5, "", "", True, e) : D.AddNet("P1", "U1", "3", 5, 5, "", "", True, e) : D.AddEmptyNet("Z9", 5, "", e)
         With Vars.EDIF200_F.par
-            .OK = True : .WLO = False : .PN = "P" : .RL = "LIB" : .LN = "P" : .CN = "MAIN" : .DL = "P" : .DefaultMode = "Default"
+            .OK = True : .WLO = False : .PN = "P" : .RL = "LIB" : .LN = "P" : .CN = "MAIN" : .DL = "DES" : .DefaultMode = "Default"
         End With
         D.DDEN = True : D.DAR = True
         Try
@@ -395,6 +396,7 @@ Public Class FormatsBTests
         Dim Text = File.ReadAllText(filn)
         Assert.Equal(Text.Count(Function(c) c = "("c), Text.Count(Function(c) c = ")"c))
         Assert.Contains("(rename P1 ""P1"")", Text)
+        Assert.Matches("\(library\s+\(rename DES ", Text)
         File.WriteAllText(filn, Text.Replace("(instanceRef &R1)", "(instanceRef &R9)"))
         Dim T As New Timer With {.Interval = 200}
         AddHandler T.Tick, AddressOf AnswerDialogs

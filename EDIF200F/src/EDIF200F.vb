@@ -376,9 +376,9 @@ Public Class EDIF200F
     Private Sub WriteLibHeader(ByVal obw As StreamWriter, ByVal LibName As String, ByVal ProName As String, ByVal DesignLib As String, ByRef LineNo As Integer)
         Dim Line As String = ""
         If par.DefaultMode = "Default" Then
-            Line = " (library " & LibName
+            Line = " (library"
             Call WTF.WriteLine(obw, LineNo, Line)
-            Line = "  (rename " & ProName & " """ & ProName & """)"
+            Line = "  (rename " & DesignLib & " """ & ProName & """)"
         Else
             Line = " (library " & DesignLib
         End If
@@ -403,9 +403,9 @@ Public Class EDIF200F
     Private Sub WriteLibHeaderWLO(ByVal obw As StreamWriter, ByVal LibName As String, ByVal ProName As String, ByVal DesignLib As String, ByRef LineNo As Integer)
         Dim Line As String = ""
         If par.DefaultMode = "Default" Then
-            Line = " (library " & LibName
+            Line = " (library"
             Call WTF.WriteLine(obw, LineNo, Line)
-            Line = "  (rename " & ProName & " """ & ProName & """)"
+            Line = "  (rename " & DesignLib & " """ & ProName & """)"
         Else
             Line = " (library " & DesignLib
         End If
