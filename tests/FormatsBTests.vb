@@ -373,7 +373,7 @@ Public Class FormatsBTests
 
     ''' <summary>
     ''' EDIF200 with empty nets dropped: the forms stay balanced, a net led by a node without its pin is kept, the design's library
-    ''' is the one written; read back, a node of a part the file lacks is reported.
+    ''' is the one written; read back, a node of a part the file lacks is reported, a node on its portRef's line is read.
     ''' </summary>
     <Fact>
     Public Sub EDIF200_DroppedEmptyNetsKeepTheFormsBalanced_AndNetErrorsAreReported()
@@ -397,7 +397,7 @@ Public Class FormatsBTests
         Assert.Equal(Text.Count(Function(c) c = "("c), Text.Count(Function(c) c = ")"c))
         Assert.Contains("(rename P1 ""P1"")", Text)
         Assert.Matches("\(library\s+\(rename DES ", Text)
-        File.WriteAllText(filn, Text.Replace("(instanceRef &R1)", "(instanceRef &R9)"))
+        File.WriteAllText(filn, Text.Replace("(instanceRef &R1)", "(instanceRef &R9)").Replace("(portRef &2" & Environment.NewLine & "        (instanceRef &C1)", "(portRef &2 (instanceRef &C1)"))
         Dim T As New Timer With {.Interval = 200}
         AddHandler T.Tick, AddressOf AnswerDialogs
         T.Start()
@@ -407,6 +407,7 @@ Public Class FormatsBTests
             T.Stop()
         End Try
         Assert.Contains("CNF", Vars.NetErrors)
+        Assert.Contains("GND C1.2", ProgramHarness.NetsText())
     End Sub
 
     ''' <summary>Vutrax PinList: the widest package, of twelve characters, reads back whole.</summary>

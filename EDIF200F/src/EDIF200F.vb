@@ -1085,6 +1085,7 @@ EndLoadHeader:
                 If SplitEd = 4 Then
                     If VB.UCase(WTF.Aray(2)) = "(INSTANCEREF" Then
                         Comp = WTF.TrimIt(WTF.Aray(3), ")")
+                        Comp = WTF.TrimIt(Comp, "&")
                         Call SaveNet(ConductorName, Comp, pin1, LineNo, NetLineNo, tl, NetLine, NewNet, Errors)
                     End If
                 End If
